@@ -1,0 +1,4 @@
+Partial Class Set_Terminal
+    Inherits SubForm
+
+End Class
