@@ -680,7 +680,7 @@ Module CommonTool
                                 ' Decimal card numbers are clipped to 10 digits. With a
                                 ' 10-character value and width 6, Substring(4, 6) keeps the last
                                 ' six.
-                                If Convert.ToInt32(tprstr(1)) > 10 Then
+                                If System.Convert.ToInt32(tprstr(1)) > 10 Then
                                     tprstr(1) = "10"
                                 End If
                                 tstr = filestr.Substring(10 - tprstr(1), CInt(tprstr(1))) & tprstr(2)
@@ -1095,7 +1095,7 @@ Module CommonTool
                     If SaveStyle = "txt" OrElse SaveStyle = "doc" Then
                         If tprstr(0) = "USER_ID" Then
                             If (MelbeRioContext.Current.CardManage.CardMode = CardMode.Decimal) Then
-                                If Convert.ToInt32(tprstr(1)) > 10 Then
+                                If System.Convert.ToInt32(tprstr(1)) > 10 Then
                                     tprstr(1) = "10"
                                 End If
                                 tstr = filestr.Substring(10 - tprstr(1), CInt(tprstr(1))) & tprstr(2)

@@ -106,7 +106,7 @@ Public Class Department
 
     Private Sub Adds_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Parameter.Status = "Add"
-        Set_Department.ShowDialog()
+        SetDepartment.ShowDialog()
     End Sub
 
     Private Sub Del_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -192,7 +192,7 @@ Public Class Department
                     Parameter.DataS(1) = DataGridView.Rows(DelRow).Cells("department_name").Value.ToString
 
                     Parameter.Status = "Mod"
-                    Set_Department.ShowDialog()
+                    SetDepartment.ShowDialog()
                 Else
                     MsgBox(ini("TDINM") & "!", MsgBoxStyle.Critical)
                 End If

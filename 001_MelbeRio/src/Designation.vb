@@ -91,7 +91,7 @@ Public Class Designation
 
     Private Sub Adds_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Status = "Add"
-        Set_Designation.ShowDialog()
+        SetDesignation.ShowDialog()
     End Sub
 
     Private Sub Del_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -174,7 +174,7 @@ Public Class Designation
             ' Status is set before ShowDialog so that Set_Designation opens in edit mode.
             ' Adds_Click sets "Add" the same way.
             Status = "Mod"
-            Set_Designation.ShowDialog()
+            SetDesignation.ShowDialog()
         Else
             Call MsgBox(ini("TDINM") & "!", MsgBoxStyle.Critical)
         End If

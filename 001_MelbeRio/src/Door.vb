@@ -79,7 +79,7 @@ Public Class Door
     ''' </summary>
     Private Sub Adds_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Status = "Add"
-        Set_Door.ShowDialog()
+        SetDoor.ShowDialog()
     End Sub
 
     ''' <summary>
@@ -151,7 +151,7 @@ Public Class Door
             DataS(17) = DataGridView.Rows(x).Cells("Door_name").Value.ToString
             DataS(18) = DataGridView.Rows(x).Cells("Uid").Value.ToString
             Status = "Mod"
-            Set_Door.ShowDialog()
+            SetDoor.ShowDialog()
         End If
 
     End Sub

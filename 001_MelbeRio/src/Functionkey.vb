@@ -99,7 +99,7 @@ Partial Public Class Functionkey
     Private Sub Adds_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Status is set before the dialog opens so it is already in place while the dialog runs.
         Status = "Add"
-        My.Forms.Set_Functionkey.ShowDialog()
+        My.Forms.SetFunctionkey.ShowDialog()
     End Sub
 #End Region
 
@@ -270,7 +270,7 @@ Partial Public Class Functionkey
             DataS(0) = DataGridView.Rows(SelectRw).Cells("fkey_idx").Value.ToString
             DataS(1) = DataGridView.Rows(SelectRw).Cells("fkey_name").Value.ToString
             Status = "Mod"
-            My.Forms.Set_Functionkey.ShowDialog()
+            My.Forms.SetFunctionkey.ShowDialog()
         End If
     End Sub
 #End Region

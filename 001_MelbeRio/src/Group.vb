@@ -113,7 +113,7 @@ Public Class Group
         End If
         ' Status is "Add" here and "Mod" in Edit_Click before the same Set_Group dialog opens.
         Status = "Add"
-        Set_Group.ShowDialog()
+        SetGroup.ShowDialog()
     End Sub
 
     Private Sub Del_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -236,7 +236,7 @@ Public Class Group
             DataS(4) = DataGridView.Rows(SelectEdit).Cells("TERMINAL_ID").Value.ToString
 
             Status = "Mod"
-            Set_Group.ShowDialog()
+            SetGroup.ShowDialog()
         Else
             MsgBox(ini("TDINM") + "!", MsgBoxStyle.Critical, Nothing)
             Exit Sub

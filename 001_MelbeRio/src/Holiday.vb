@@ -89,7 +89,7 @@ Public Class Holiday
     End Sub
     Private Sub Adds_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Parameter.Status = "Add"
-        Set_Holiday.ShowDialog()
+        SetHoliday.ShowDialog()
     End Sub
 
 
@@ -149,7 +149,7 @@ Public Class Holiday
                 Parameter.DataS(2) = DataGridView.Rows(RecordIndex).Cells("holiday_day").Value.ToString
                 Parameter.DataS(3) = DataGridView.Rows(RecordIndex).Cells("holiday_name").Value.ToString
                 Parameter.Status = "Mod"
-                Set_Holiday.ShowDialog()
+                SetHoliday.ShowDialog()
             Else
                 MsgBox(Parameter.ini.Item("TDINM") & "!", MsgBoxStyle.Critical)
             End If

@@ -73,7 +73,7 @@ Public Class Privilege
     '添加
     Private Sub Adds_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Status = "Add"
-        Set_Privilege.ShowDialog()
+        SetPrivilege.ShowDialog()
     End Sub
     '删除
     Private Sub Del_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -136,7 +136,7 @@ Public Class Privilege
         DataS(1) = DataGridView.Rows(RowIndex).Cells(2).Value.ToString
         DataS(2) = DataGridView.Rows(RowIndex).Cells(3).Value.ToString
         Status = "Mod"
-        Set_Privilege.ShowDialog()
+        SetPrivilege.ShowDialog()
     End Sub
     '返回所有
     Private Sub GetAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

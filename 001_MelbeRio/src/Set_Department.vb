@@ -1,5 +1,5 @@
 Imports MelbeRio.CommonTool
-Public Class Set_Department
+Public Class SetDepartment
 
     ''' <summary>
     ''' Id of the department being edited. On Mod it comes from Parameter.DataS(0) at load; on Add

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class Set_Designation
+Partial Class SetDesignation
     Inherits MelbeRio.SubForm
 
     'Form 覆寫 Dispose 以清除元件清單。

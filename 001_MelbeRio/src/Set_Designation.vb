@@ -1,4 +1,4 @@
-Public Class Set_Designation
+Public Class SetDesignation
     ''' <summary>
     ''' Id of the designation being edited. It comes from Parameter.DataS in Mod mode, or from
     ''' Queryid when adding.

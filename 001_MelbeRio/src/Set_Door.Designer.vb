@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class Set_Door
+Partial Class SetDoor
   Inherits SubForm
 
   'Form overrides dispose to clean up the component list.

@@ -2,7 +2,7 @@
 ''' Window for adding or editing one door on a terminal. The device is written first, and the shared
 ''' Door table is updated only after the device accepts the settings.
 ''' </summary>
-Public Class Set_Door
+Public Class SetDoor
 
   Dim Uid As Double
   Dim Door_type As String = ""

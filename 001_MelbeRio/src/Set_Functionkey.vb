@@ -2,7 +2,7 @@
 ''' Names an existing FKeyData row chosen by function key and number. Both add and edit update that
 ''' row by fkey_idx; no row is inserted here.
 ''' </summary>
-Public Class Set_Functionkey
+Public Class SetFunctionkey
     Dim Fkey_id As Integer
     Private Sub Set_Fun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Set_Fun.Click
         Call Set_data()

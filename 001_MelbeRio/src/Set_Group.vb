@@ -1,4 +1,4 @@
-Public Class Set_Group
+Public Class SetGroup
     Sub New()
 
         ' This call is required by the Windows Form Designer.
@@ -102,7 +102,7 @@ Public Class Set_Group
         Else
             ' In edit mode DataS holds the row being edited: 0 Gid, 1 name, 2 timezone id, 3 door
             ' string, 4 terminal item text.
-            recodeid = Parameter.DataS.Item(0)
+            recodeid = Parameter.DataS(0)
         End If
 
 
@@ -349,7 +349,7 @@ Public Class Set_Group
         Else
             ' Must match an item text exactly, since every later use of SelectedItem expects a
             ' selection.
-            Me.terminal_cb.SelectedItem = Parameter.DataS.Item(4)
+            Me.terminal_cb.SelectedItem = Parameter.DataS(4)
         End If
 
         ' 設定門鎖
@@ -383,11 +383,11 @@ Public Class Set_Group
         If Parameter.Status = "Add" Then
             Me.Group_name.Text = ""
         Else
-            Me.Group_name.Text = Parameter.DataS.Item(1)
-            Me.Timezone.SelectedValue = Parameter.DataS.Item(2)
+            Me.Group_name.Text = Parameter.DataS(1)
+            Me.Timezone.SelectedValue = Parameter.DataS(2)
 
-            If Parameter.DataS.Item(3) <> "" Then
-                TmpDoorS = Parameter.DataS.Item(3).Split(","c)
+            If Parameter.DataS(3) <> "" Then
+                TmpDoorS = Parameter.DataS(3).Split(","c)
 
 
                 For i = 0 To Me.TableLayoutPanel1.Controls.Count - 1

@@ -1,4 +1,4 @@
-Public Class Set_Holiday
+Public Class SetHoliday
     ''' <summary>
     ''' Record key. It is filled from Queryid when adding, or from Parameter.DataS(0) when editing,
     ''' and Mod_Hol uses it to pick the row to update.

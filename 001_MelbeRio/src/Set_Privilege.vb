@@ -1,4 +1,4 @@
-Public Class Set_Privilege
+Public Class SetPrivilege
     Private Sub TreeView1_NodeMouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseClick
         Dim i As Integer
         Dim j As Integer

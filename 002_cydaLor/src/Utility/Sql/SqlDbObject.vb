@@ -50,9 +50,9 @@ Public Class SqlDbObject
     Public Sub New()
         ' Any failure reading "DefaultConnection" is rethrown as a plain Exception carrying the
         ' original text, so the original exception type is lost.
-        Dim cfg As cydaLor.Utility.Configuration.Config = New cydaLor.Utility.Configuration.Config
+        Dim cfg As cydaLor.Utility.Config = New cydaLor.Utility.Config
         Try
-            Constr = cfg.getConStr(cfg("DefaultConnection"))
+            Constr = cfg.getConStr(cfg.getAppValue("DefaultConnection"))
             Con = New SqlConnection(Constr)
         Catch ex As Exception
             Throw New Exception(ex.ToString)
