@@ -65,7 +65,7 @@ Public Class Department
             ToolStrip.Items(Item).DisplayStyle = ToolStripItemDisplayStyle.Image
             ' The path is relative to the working directory. "Del", for example, becomes
             ' images\Icons\Del_in.gif, and Image.FromFile throws if that file is missing.
-            ToolStrip.Items(Item).Image = Image.FromFile("images\Icons\" + ToolStr(Item).ToString + "_in.gif")
+            ToolStrip.Items(Item).Image = Image.FromFile("images/Icons/" + ToolStr(Item).ToString + "_in.gif")
             ToolStrip.Items(Item).ImageScaling = ToolStripItemImageScaling.None
         Next
         AddHandler ToolStrip.Items(0).Click, AddressOf Adds_Click
@@ -305,86 +305,86 @@ Public Class Department
 
     End Sub
     Public Sub Add_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_click.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_click.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Add_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_in.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_in.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Add_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_in.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_in.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Add_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_out.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_out.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Del_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_click.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_click.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Del_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_in.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_in.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Del_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_in.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_in.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Del_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_out.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_out.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     '*************************************************************************
     Public Sub Edit_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_click.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_click.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Edit_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_in.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_in.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Edit_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_in.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_in.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Edit_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_out.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_out.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     '****************************************************
     Public Sub Updata_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_click.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_click.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Updata_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_in.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_in.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Updata_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_in.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_in.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Updata_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_out.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_out.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     '******************************************************
     Public Sub GetAll_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\GetAll_click.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/GetAll_click.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub GetAll_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\GetAll_in.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/GetAll_in.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub GetAll_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\GetAll_in.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/GetAll_in.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub GetAll_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\GetAll_out.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/GetAll_out.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 End Class

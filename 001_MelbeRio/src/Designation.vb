@@ -52,7 +52,7 @@ Public Class Designation
             ToolStrip.Items(i).DisplayStyle = ToolStripItemDisplayStyle.Image
             ' The path is relative to the working directory, so a missing file throws here while
             ' the form is being built.
-            ToolStrip.Items(i).Image = Image.FromFile("images\Icons\" & ToolStr(i).ToString() & "_in.gif")
+            ToolStrip.Items(i).Image = Image.FromFile("images/Icons/" & ToolStr(i).ToString() & "_in.gif")
             ToolStrip.Items(i).ImageScaling = ToolStripItemImageScaling.None
         Next
 
@@ -290,103 +290,103 @@ Public Class Designation
     ''' _in after release or when the mouse leaves.
     ''' </summary>
     Public Sub Add_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)    '按下滑鼠
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_click.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_click.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Public Sub Add_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)    '放開滑鼠
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_in.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_in.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Public Sub Add_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)    '放開滑鼠
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_in.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_in.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
 
     Public Sub Add_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)    '移動滑鼠
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_out.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_out.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Public Sub Del_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)    '按下滑鼠
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_click.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_click.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Public Sub Del_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)    '放開滑鼠
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_in.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_in.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Public Sub Del_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)    '放開滑鼠
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_in.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_in.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Public Sub Del_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)    '移動滑鼠
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_out.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_out.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Public Sub Edit_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)    '按下滑鼠
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_click.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_click.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Public Sub Edit_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)    '放開滑鼠
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_in.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_in.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Public Sub Edit_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)    '放開滑鼠
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_in.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_in.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Public Sub Edit_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)    '移動滑鼠
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_out.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_out.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Public Sub Updata_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)    '按下滑鼠
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_click.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_click.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Public Sub Updata_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)    '放開滑鼠
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_in.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_in.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Public Sub Updata_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)    '放開滑鼠
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_in.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_in.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Public Sub Updata_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)    '移動滑鼠
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_out.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_out.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Public Sub GetAll_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)    '按下滑鼠
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\GetAll_click.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/GetAll_click.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Public Sub GetAll_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)    '放開滑鼠
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\GetAll_in.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/GetAll_in.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Public Sub GetAll_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)    '放開滑鼠
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\GetAll_in.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/GetAll_in.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Public Sub GetAll_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)    '移動滑鼠
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\GetAll_out.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/GetAll_out.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 

@@ -379,7 +379,7 @@ Public Class DoorLog
             ToolStrip.Items(X).DisplayStyle = ToolStripItemDisplayStyle.Image
             ' Image paths are relative, so they resolve against the process's current directory.
             ' Each button needs <name>_in.gif, _out.gif and _click.gif.
-            ToolStrip.Items(X).Image = Image.FromFile("images\Icons\" + ToolStr(X).ToString + "_in.gif")
+            ToolStrip.Items(X).Image = Image.FromFile("images/Icons/" + ToolStr(X).ToString + "_in.gif")
             ToolStrip.Items(X).ImageScaling = ToolStripItemImageScaling.None
 
         Next
@@ -790,140 +790,140 @@ Public Class DoorLog
     ''' or after leaving.
     ''' </summary>
     Sub Del_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\del_click.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/del_click.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Del_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\del_in.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/del_in.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
 
     Sub Del_MouseLeave(ByVal sender As Object, ByVal e As EventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\del_in.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/del_in.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Del_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\del_out.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/del_out.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Sub UpdataC_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\UpdataC_click.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/UpdataC_click.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub UpdataC_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\UpdataC_in.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/UpdataC_in.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub UpdataC_MouseLeave(ByVal sender As Object, ByVal e As EventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\UpdataC_in.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/UpdataC_in.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub UpdataC_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\UpdataC_out.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/UpdataC_out.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Sub Delter_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\delter_Click.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/delter_Click.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Delter_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\delter_in.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/delter_in.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Delter_MouseLeave(ByVal sender As Object, ByVal e As EventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\delter_in.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/delter_in.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Delter_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\delter_out.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/delter_out.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Sub Getall_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\GetAll_click.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/GetAll_click.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Getall_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\GetAll_in.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/GetAll_in.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Getall_MouseLeave(ByVal sender As Object, ByVal e As EventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\GetAll_in.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/GetAll_in.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Getall_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\GetAll_out.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/GetAll_out.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Sub Outport_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\outport_click.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/outport_click.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Outport_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\outport_in.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/outport_in.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Outport_MouseLeave(ByVal sender As Object, ByVal e As EventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\outport_in.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/outport_in.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Outport_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\outport_out.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/outport_out.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Sub Loadlog_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(5).Image = Image.FromFile("images\Icons\Loadlog_click.gif")
+        ToolStrip.Items(5).Image = Image.FromFile("images/Icons/Loadlog_click.gif")
         ToolStrip.Items(5).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Loadlog_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(5).Image = Image.FromFile("images\Icons\Loadlog_in.gif")
+        ToolStrip.Items(5).Image = Image.FromFile("images/Icons/Loadlog_in.gif")
         ToolStrip.Items(5).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Loadlog_MouseLeave(ByVal sender As Object, ByVal e As EventArgs)
-        ToolStrip.Items(5).Image = Image.FromFile("images\Icons\Loadlog_in.gif")
+        ToolStrip.Items(5).Image = Image.FromFile("images/Icons/Loadlog_in.gif")
         ToolStrip.Items(5).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Loadlog_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(5).Image = Image.FromFile("images\Icons\Loadlog_out.gif")
+        ToolStrip.Items(5).Image = Image.FromFile("images/Icons/Loadlog_out.gif")
         ToolStrip.Items(5).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Sub DayLog_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(6).Image = Image.FromFile("images\Icons\DayLog_click.gif")
+        ToolStrip.Items(6).Image = Image.FromFile("images/Icons/DayLog_click.gif")
         ToolStrip.Items(6).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub DayLog_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(6).Image = Image.FromFile("images\Icons\DayLog_in.gif")
+        ToolStrip.Items(6).Image = Image.FromFile("images/Icons/DayLog_in.gif")
         ToolStrip.Items(6).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub DayLog_MouseLeave(ByVal sender As Object, ByVal e As EventArgs)
-        ToolStrip.Items(6).Image = Image.FromFile("images\Icons\DayLog_in.gif")
+        ToolStrip.Items(6).Image = Image.FromFile("images/Icons/DayLog_in.gif")
         ToolStrip.Items(6).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub DayLog_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(6).Image = Image.FromFile("images\Icons\DayLog_out.gif")
+        ToolStrip.Items(6).Image = Image.FromFile("images/Icons/DayLog_out.gif")
         ToolStrip.Items(6).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Sub delAll_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(7).Image = Image.FromFile("images\Icons\delAll_click.gif")
+        ToolStrip.Items(7).Image = Image.FromFile("images/Icons/delAll_click.gif")
         ToolStrip.Items(7).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub delAll_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(7).Image = Image.FromFile("images\Icons\delAll_in.gif")
+        ToolStrip.Items(7).Image = Image.FromFile("images/Icons/delAll_in.gif")
         ToolStrip.Items(7).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub delAll_MouseLeave(ByVal sender As Object, ByVal e As EventArgs)
-        ToolStrip.Items(7).Image = Image.FromFile("images\Icons\delAll_in.gif")
+        ToolStrip.Items(7).Image = Image.FromFile("images/Icons/delAll_in.gif")
         ToolStrip.Items(7).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub delAll_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(7).Image = Image.FromFile("images\Icons\delAll_out.gif")
+        ToolStrip.Items(7).Image = Image.FromFile("images/Icons/delAll_out.gif")
         ToolStrip.Items(7).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 #End Region

@@ -57,7 +57,7 @@ Partial Public Class Functionkey
             ToolStrip.Items.Item(i).DisplayStyle = ToolStripItemDisplayStyle.Image
             ' The file name is built from the button name, so "Add" loads images\Icons\Add_in.gif,
             ' a path relative to the working directory.
-            ToolStrip.Items(i).Image = Image.FromFile("images\Icons\" & ToolStr(i).ToString & "_in.gif")
+            ToolStrip.Items(i).Image = Image.FromFile("images/Icons/" & ToolStr(i).ToString & "_in.gif")
             ToolStrip.Items(i).ImageScaling = ToolStripItemImageScaling.None
         Next
 
@@ -288,95 +288,95 @@ Partial Public Class Functionkey
     ''' size.
     ''' </summary>
     Public Sub Add_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_click.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_click.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Add_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_in.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_in.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Add_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_in.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_in.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Add_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_out.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_out.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 #End Region
 
 #Region "Del圖片事件"
     Public Sub Del_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_click.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_click.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Del_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_in.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_in.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Del_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_in.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_in.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Del_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_out.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_out.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 #End Region
 
 #Region "Edit圖片事件"
     Public Sub Edit_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_click.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_click.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Edit_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_in.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_in.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Edit_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_in.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_in.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Edit_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_out.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_out.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 #End Region
 
 #Region "Updata圖片事件"
     Public Sub Updata_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_click.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_click.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Updata_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_in.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_in.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Updata_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_in.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_in.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Updata_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_out.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_out.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 #End Region
 
 #Region "GetAll圖片事件"
     Public Sub GetAll_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\GetAll_click.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/GetAll_click.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub GetAll_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\GetAll_in.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/GetAll_in.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub GetAll_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\GetAll_in.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/GetAll_in.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub GetAll_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\GetAll_out.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/GetAll_out.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 #End Region

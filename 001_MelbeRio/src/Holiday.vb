@@ -44,7 +44,7 @@ Public Class Holiday
             ' The path is relative to the working directory, and Image.FromFile throws if the file
             ' is missing. The "_in" image is the normal state, "_out" is shown on mouse move and
             ' "_click" while pressed.
-            ToolStrip.Items(k).Image = Image.FromFile("images\Icons\" + ToolStr(k).ToString + "_in.gif")
+            ToolStrip.Items(k).Image = Image.FromFile("images/Icons/" + ToolStr(k).ToString + "_in.gif")
             ToolStrip.Items(k).ImageScaling = ToolStripItemImageScaling.None
         Next
 
@@ -248,94 +248,94 @@ Public Class Holiday
 #Region "按鈕事件"
 #Region "Add"
     Public Sub Add_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_click.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_click.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Add_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_in.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_in.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Add_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_in.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_in.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Add_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_out.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_out.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 #End Region
 
 #Region "Del"
     Public Sub Del_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_click.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_click.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Del_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_in.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_in.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Del_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_in.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_in.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Del_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_out.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_out.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 #End Region
 
 #Region "Edit"
     Public Sub Edit_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_click.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_click.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Edit_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_in.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_in.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Edit_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_in.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_in.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Edit_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_out.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_out.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 #End Region
 
 #Region "Updata"
     Public Sub Updata_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_click.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_click.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Updata_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_in.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_in.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Updata_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_in.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_in.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Updata_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_out.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_out.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 #End Region
 
     Public Sub GetAll_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\GetAll_click.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/GetAll_click.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub GetAll_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\GetAll_in.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/GetAll_in.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub GetAll_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\GetAll_in.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/GetAll_in.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub GetAll_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\GetAll_out.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/GetAll_out.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 #End Region

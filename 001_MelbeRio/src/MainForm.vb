@@ -399,22 +399,22 @@ Public Class MainForm
         Main_UserData.DisplayStyle = ToolStripItemDisplayStyle.Image
         ' Paths are relative to the working directory. The _in, _out and _click images are used
         ' for normal, hover and pressed, and the mouse handlers below swap them.
-        Main_UserData.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\userdata_in.gif")
+        Main_UserData.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/userdata_in.gif")
         Main_UserData.ImageScaling = ToolStripItemImageScaling.None
         Main_TerminalInfo.DisplayStyle = ToolStripItemDisplayStyle.Image
-        Main_TerminalInfo.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\terminalinfo_in.gif")
+        Main_TerminalInfo.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/terminalinfo_in.gif")
         Main_TerminalInfo.ImageScaling = ToolStripItemImageScaling.None
         Main_HistoryLog.DisplayStyle = ToolStripItemDisplayStyle.Image
-        Main_HistoryLog.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\doorlog_in.gif")
+        Main_HistoryLog.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/doorlog_in.gif")
         Main_HistoryLog.ImageScaling = ToolStripItemImageScaling.None
         Main_SytemSetup.DisplayStyle = ToolStripItemDisplayStyle.Image
-        Main_SytemSetup.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\systemsetup_in.gif")
+        Main_SytemSetup.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/systemsetup_in.gif")
         Main_SytemSetup.ImageScaling = ToolStripItemImageScaling.None
         Main_OtherTools.DisplayStyle = ToolStripItemDisplayStyle.Image
-        Main_OtherTools.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\othertool_in.gif")
+        Main_OtherTools.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/othertool_in.gif")
         Main_OtherTools.ImageScaling = ToolStripItemImageScaling.None
         Main_Exit.DisplayStyle = ToolStripItemDisplayStyle.Image
-        Main_Exit.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\exit_in.gif")
+        Main_Exit.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/exit_in.gif")
         Main_Exit.ImageScaling = ToolStripItemImageScaling.None
         Me.Text = "MELBERIO 1.1.1.7 MR-303U"
         Main_UserData.Text = Parameter.ini("Main_UserData")
@@ -757,12 +757,12 @@ Public Class MainForm
     ''' overwrites it and No asks for another target. Cancelling that dialog copies nothing.
     ''' </summary>
     Private Sub Main_Backup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Main_Backup.Click
-        Dim fi As New IO.FileInfo("BF.Mdb")
+        Dim fi As New IO.FileInfo("BF.mdb")
         Dim result As MsgBoxResult
         If IO.Directory.Exists("Bak") = False Then
             IO.Directory.CreateDirectory("Bak")
         End If
-        If IO.File.Exists("Bak\BF.Mdb") Then
+        If IO.File.Exists("Bak/BF.Mdb") Then
 
             result = MsgBox("The file had exist" & vbCrLf & "Is cover this file!", MsgBoxStyle.YesNo, "Check the file want cover")
             If result = MsgBoxResult.No Then
@@ -781,8 +781,8 @@ Public Class MainForm
             End If
         End If
         ' CopyTo overwrites the target. Both paths are relative to the working directory.
-        fi.CopyTo("Bak\BF.Mdb", True)
-        If IO.File.Exists("Bak\BF.Mdb") Then
+        fi.CopyTo("Bak/BF.Mdb", True)
+        If IO.File.Exists("Bak/BF.Mdb") Then
             MsgBox(Parameter.ini("BDIS") & "!")
         Else
             MsgBox(Parameter.ini("BDIF") & "!", MsgBoxStyle.Critical)
@@ -797,122 +797,122 @@ Public Class MainForm
     ''' to _in. Each event loads the file from disk again.
     ''' </summary>
     Private Sub Main_UserData_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Main_UserData.MouseMove
-        Main_UserData.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\userdata_out.gif")
+        Main_UserData.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/userdata_out.gif")
         Main_UserData.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_UserData_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Main_UserData.MouseLeave
-        Main_UserData.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\userdata_in.gif")
+        Main_UserData.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/userdata_in.gif")
         Main_UserData.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_UserData_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Main_UserData.MouseDown
-        Main_UserData.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\userdata_click.gif")
+        Main_UserData.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/userdata_click.gif")
         Main_UserData.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_UserData_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Main_UserData.MouseUp
-        Main_UserData.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\userdata_in.gif")
+        Main_UserData.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/userdata_in.gif")
         Main_UserData.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_TerminalInfo_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Main_TerminalInfo.MouseMove
-        Main_TerminalInfo.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\terminalinfo_out.gif")
+        Main_TerminalInfo.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/terminalinfo_out.gif")
         Main_TerminalInfo.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_TerminalInfo_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Main_TerminalInfo.MouseLeave
-        Main_TerminalInfo.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\terminalinfo_in.gif")
+        Main_TerminalInfo.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/terminalinfo_in.gif")
         Main_TerminalInfo.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_TerminalInfo_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Main_TerminalInfo.MouseDown
-        Main_TerminalInfo.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\terminalinfo_click.gif")
+        Main_TerminalInfo.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/terminalinfo_click.gif")
         Main_TerminalInfo.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_TerminalInfo_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Main_TerminalInfo.MouseUp
-        Main_TerminalInfo.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\terminalinfo_in.gif")
+        Main_TerminalInfo.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/terminalinfo_in.gif")
         Main_TerminalInfo.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_HistoryLog_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Main_HistoryLog.MouseMove
-        Main_HistoryLog.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\doorlog_out.gif")
+        Main_HistoryLog.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/doorlog_out.gif")
         Main_HistoryLog.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_HistoryLog_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Main_HistoryLog.MouseLeave
-        Main_HistoryLog.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\doorlog_in.gif")
+        Main_HistoryLog.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/doorlog_in.gif")
         Main_HistoryLog.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_HistoryLog_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Main_HistoryLog.MouseDown
-        Main_HistoryLog.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\doorlog_click.gif")
+        Main_HistoryLog.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/doorlog_click.gif")
         Main_HistoryLog.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_HistoryLog_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Main_HistoryLog.MouseUp
-        Main_HistoryLog.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\doorlog_in.gif")
+        Main_HistoryLog.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/doorlog_in.gif")
         Main_HistoryLog.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_SytemSetup_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Main_SytemSetup.MouseMove
-        Main_SytemSetup.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\systemsetup_out.gif")
+        Main_SytemSetup.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/systemsetup_out.gif")
         Main_SytemSetup.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_SytemSetup_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Main_SytemSetup.MouseLeave
-        Main_SytemSetup.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\systemsetup_in.gif")
+        Main_SytemSetup.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/systemsetup_in.gif")
         Main_SytemSetup.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_SytemSetup_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Main_SytemSetup.MouseDown
-        Main_SytemSetup.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\systemsetup_click.gif")
+        Main_SytemSetup.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/systemsetup_click.gif")
         Main_SytemSetup.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_SytemSetup_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Main_SytemSetup.MouseUp
-        Main_SytemSetup.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\systemsetup_in.gif")
+        Main_SytemSetup.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/systemsetup_in.gif")
         Main_SytemSetup.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_OtherTools_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Main_OtherTools.MouseMove
-        Main_OtherTools.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\othertool_out.gif")
+        Main_OtherTools.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/othertool_out.gif")
         Main_OtherTools.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_OtherTools_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Main_OtherTools.MouseLeave
-        Main_OtherTools.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\othertool_in.gif")
+        Main_OtherTools.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/othertool_in.gif")
         Main_OtherTools.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_OtherTools_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Main_OtherTools.MouseDown
-        Main_OtherTools.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\othertool_click.gif")
+        Main_OtherTools.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/othertool_click.gif")
         Main_OtherTools.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_OtherTools_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Main_OtherTools.MouseUp
-        Main_OtherTools.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\othertool_in.gif")
+        Main_OtherTools.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/othertool_in.gif")
         Main_OtherTools.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_Exit_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Main_Exit.MouseMove
-        Main_Exit.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\exit_out.gif")
+        Main_Exit.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/exit_out.gif")
         Main_Exit.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_Exit_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Main_Exit.MouseLeave
-        Main_Exit.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\exit_in.gif")
+        Main_Exit.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/exit_in.gif")
         Main_Exit.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_Exit_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Main_Exit.MouseDown
-        Main_Exit.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\exit_click.gif")
+        Main_Exit.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/exit_click.gif")
         Main_Exit.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Private Sub Main_Exit_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Main_Exit.MouseUp
-        Main_Exit.Image = Image.FromFile("Language\" + Parameter.Language + "\images\Buttons\exit_in.gif")
+        Main_Exit.Image = Image.FromFile("Language/" + Parameter.Language + "/images/Buttons/exit_in.gif")
         Main_Exit.ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
@@ -1107,7 +1107,7 @@ Public Class MainForm
                                "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=AF.mdb;Jet OLEDB:Engine Type=5;Jet OLEDB:Database Password=123456")
                 If IO.File.Exists("AF.mdb") Then
                     Dim fi As New IO.FileInfo("AF.mdb")
-                    fi.CopyTo("BF.Mdb", True)
+                    fi.CopyTo("BF.mdb", True)
                     fi.Delete()
                 End If
             Catch ex As Exception

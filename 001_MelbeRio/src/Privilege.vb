@@ -43,7 +43,7 @@ Public Class Privilege
             ToolStrip.Items(i).DisplayStyle = ToolStripItemDisplayStyle.Image
             ' The icon path is built from the item name, e.g. "Add" loads images\Icons\Add_in.gif
             ' relative to the working folder.
-            ToolStrip.Items(i).Image = Drawing.Image.FromFile("images\Icons\" & ToolStr(i).ToString & "_in.gif")
+            ToolStrip.Items(i).Image = Drawing.Image.FromFile("images/Icons/" & ToolStr(i).ToString & "_in.gif")
             ToolStrip.Items(i).ImageScaling = ToolStripItemImageScaling.None
         Next
         ' Handlers are attached by position, so ToolStr must stay in the order Add, Del, Edit,
@@ -204,73 +204,73 @@ Public Class Privilege
     Public Sub Add_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         ' The pressed icon shows on mouse down; up and leave restore the normal one, and move
         ' shows the hover one.
-        ToolStrip.Items(0).Image = Drawing.Image.FromFile("images\Icons\add_click.gif")
+        ToolStrip.Items(0).Image = Drawing.Image.FromFile("images/Icons/add_click.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Add_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(0).Image = Drawing.Image.FromFile("images\Icons\add_in.gif")
+        ToolStrip.Items(0).Image = Drawing.Image.FromFile("images/Icons/add_in.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Add_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(0).Image = Drawing.Image.FromFile("images\Icons\add_in.gif")
+        ToolStrip.Items(0).Image = Drawing.Image.FromFile("images/Icons/add_in.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Add_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(0).Image = Drawing.Image.FromFile("images\Icons\add_out.gif")
+        ToolStrip.Items(0).Image = Drawing.Image.FromFile("images/Icons/add_out.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
 
     Public Sub Del_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(1).Image = Drawing.Image.FromFile("images\Icons\del_click.gif")
+        ToolStrip.Items(1).Image = Drawing.Image.FromFile("images/Icons/del_click.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Del_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(1).Image = Drawing.Image.FromFile("images\Icons\del_in.gif")
+        ToolStrip.Items(1).Image = Drawing.Image.FromFile("images/Icons/del_in.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Del_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(1).Image = Drawing.Image.FromFile("images\Icons\del_in.gif")
+        ToolStrip.Items(1).Image = Drawing.Image.FromFile("images/Icons/del_in.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Del_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(1).Image = Drawing.Image.FromFile("images\Icons\del_out.gif")
+        ToolStrip.Items(1).Image = Drawing.Image.FromFile("images/Icons/del_out.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
 
     Public Sub Edit_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(2).Image = Drawing.Image.FromFile("images\Icons\edit_click.gif")
+        ToolStrip.Items(2).Image = Drawing.Image.FromFile("images/Icons/edit_click.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Edit_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(2).Image = Drawing.Image.FromFile("images\Icons\edit_in.gif")
+        ToolStrip.Items(2).Image = Drawing.Image.FromFile("images/Icons/edit_in.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Edit_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(2).Image = Drawing.Image.FromFile("images\Icons\edit_in.gif")
+        ToolStrip.Items(2).Image = Drawing.Image.FromFile("images/Icons/edit_in.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Edit_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(2).Image = Drawing.Image.FromFile("images\Icons\edit_out.gif")
+        ToolStrip.Items(2).Image = Drawing.Image.FromFile("images/Icons/edit_out.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
 
     Public Sub GetAll_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(3).Image = Drawing.Image.FromFile("images\Icons\GetAll_click.gif")
+        ToolStrip.Items(3).Image = Drawing.Image.FromFile("images/Icons/GetAll_click.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub GetAll_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(3).Image = Drawing.Image.FromFile("images\Icons\GetAll_in.gif")
+        ToolStrip.Items(3).Image = Drawing.Image.FromFile("images/Icons/GetAll_in.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub GetAll_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(3).Image = Drawing.Image.FromFile("images\Icons\GetAll_in.gif")
+        ToolStrip.Items(3).Image = Drawing.Image.FromFile("images/Icons/GetAll_in.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub GetAll_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(3).Image = Drawing.Image.FromFile("images\Icons\GetAll_out.gif")
+        ToolStrip.Items(3).Image = Drawing.Image.FromFile("images/Icons/GetAll_out.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 

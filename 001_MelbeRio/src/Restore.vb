@@ -24,7 +24,7 @@ Public Class Restore
                 Dim f As New System.IO.FileInfo(TextBox1.Text)
                 ' Overwrites the working database BF.Mdb in the program folder with the chosen
                 ' file.
-                f.CopyTo(mydir + "\BF.Mdb", True)
+                f.CopyTo(mydir + "/BF.mdb", True)
                 MsgBox(Parameter.ini("REIS") & "!")
             
             Catch ex As Exception

@@ -56,7 +56,7 @@ Public Class TerminalInfo
             ' The path is relative to the working directory, so "Del" loads
             ' images\Icons\Del_in.gif. A missing file makes Image.FromFile throw and stops the
             ' form from being built.
-            ToolStrip.Items(i).Image = System.Drawing.Image.FromFile("images\Icons\" & ToolStr(i).ToString & "_in" & ".gif")
+            ToolStrip.Items(i).Image = System.Drawing.Image.FromFile("images/Icons/" & ToolStr(i).ToString & "_in" & ".gif")
             ToolStrip.Items(i).ImageScaling = ToolStripItemImageScaling.None
         Next
 
@@ -408,104 +408,104 @@ Public Class TerminalInfo
     Public Sub Add_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         ' Every handler in this region reloads its icon from disk: _click on press, _out on hover,
         ' _in on release or leave.
-        ToolStrip.Items(0).Image = System.Drawing.Image.FromFile("images\Icons\add_click" & ".gif")
+        ToolStrip.Items(0).Image = System.Drawing.Image.FromFile("images/Icons/add_click" & ".gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Add_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(0).Image = System.Drawing.Image.FromFile("images\Icons\add_in" & ".gif")
+        ToolStrip.Items(0).Image = System.Drawing.Image.FromFile("images/Icons/add_in" & ".gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Add_MouseLeave(ByVal sender As Object, ByVal e As EventArgs)
-        ToolStrip.Items(0).Image = System.Drawing.Image.FromFile("images\Icons\add_in" & ".gif")
+        ToolStrip.Items(0).Image = System.Drawing.Image.FromFile("images/Icons/add_in" & ".gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Add_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(0).Image = System.Drawing.Image.FromFile("images\Icons\add_out" & ".gif")
+        ToolStrip.Items(0).Image = System.Drawing.Image.FromFile("images/Icons/add_out" & ".gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     'Del按键图标设置 +++++++++++++++++++++++++++++
     Public Sub Del_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(1).Image = System.Drawing.Image.FromFile("images\Icons\del_click" & ".gif")
+        ToolStrip.Items(1).Image = System.Drawing.Image.FromFile("images/Icons/del_click" & ".gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Del_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(1).Image = System.Drawing.Image.FromFile("images\Icons\del_in" & ".gif")
+        ToolStrip.Items(1).Image = System.Drawing.Image.FromFile("images/Icons/del_in" & ".gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Del_MouseLeave(ByVal sender As Object, ByVal e As EventArgs)
-        ToolStrip.Items(1).Image = System.Drawing.Image.FromFile("images\Icons\del_in" & ".gif")
+        ToolStrip.Items(1).Image = System.Drawing.Image.FromFile("images/Icons/del_in" & ".gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Del_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(1).Image = System.Drawing.Image.FromFile("images\Icons\del_out" & ".gif")
+        ToolStrip.Items(1).Image = System.Drawing.Image.FromFile("images/Icons/del_out" & ".gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     'Edit按键图标设置 +++++++++++++++++++++++++++++
     Public Sub Edit_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(2).Image = System.Drawing.Image.FromFile("images\Icons\edit_click" & ".gif")
+        ToolStrip.Items(2).Image = System.Drawing.Image.FromFile("images/Icons/edit_click" & ".gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Edit_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(2).Image = System.Drawing.Image.FromFile("images\Icons\edit_in" & ".gif")
+        ToolStrip.Items(2).Image = System.Drawing.Image.FromFile("images/Icons/edit_in" & ".gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Edit_MouseLeave(ByVal sender As Object, ByVal e As EventArgs)
-        ToolStrip.Items(2).Image = System.Drawing.Image.FromFile("images\Icons\edit_in" & ".gif")
+        ToolStrip.Items(2).Image = System.Drawing.Image.FromFile("images/Icons/edit_in" & ".gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Edit_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(2).Image = System.Drawing.Image.FromFile("images\Icons\edit_out" & ".gif")
+        ToolStrip.Items(2).Image = System.Drawing.Image.FromFile("images/Icons/edit_out" & ".gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     'GetAll按键图标设置 +++++++++++++++++++++++++++++
     Public Sub GetAll_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(3).Image = System.Drawing.Image.FromFile("images\Icons\GetAll_click" & ".gif")
+        ToolStrip.Items(3).Image = System.Drawing.Image.FromFile("images/Icons/GetAll_click" & ".gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub GetAll_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(3).Image = System.Drawing.Image.FromFile("images\Icons\GetAll_in" & ".gif")
+        ToolStrip.Items(3).Image = System.Drawing.Image.FromFile("images/Icons/GetAll_in" & ".gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub GetAll_MouseLeave(ByVal sender As Object, ByVal e As EventArgs)
-        ToolStrip.Items(3).Image = System.Drawing.Image.FromFile("images\Icons\GetAll_in" & ".gif")
+        ToolStrip.Items(3).Image = System.Drawing.Image.FromFile("images/Icons/GetAll_in" & ".gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub GetAll_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(3).Image = System.Drawing.Image.FromFile("images\Icons\GetAll_out" & ".gif")
+        ToolStrip.Items(3).Image = System.Drawing.Image.FromFile("images/Icons/GetAll_out" & ".gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     'Time按键图标设置 +++++++++++++++++++++++++++++
     Public Sub Time_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(4).Image = System.Drawing.Image.FromFile("images\Icons\Time_click" & ".gif")
+        ToolStrip.Items(4).Image = System.Drawing.Image.FromFile("images/Icons/Time_click" & ".gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Time_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(4).Image = System.Drawing.Image.FromFile("images\Icons\Time_in" & ".gif")
+        ToolStrip.Items(4).Image = System.Drawing.Image.FromFile("images/Icons/Time_in" & ".gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Time_MouseLeave(ByVal sender As Object, ByVal e As EventArgs)
-        ToolStrip.Items(4).Image = System.Drawing.Image.FromFile("images\Icons\Time_in" & ".gif")
+        ToolStrip.Items(4).Image = System.Drawing.Image.FromFile("images/Icons/Time_in" & ".gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Time_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(4).Image = System.Drawing.Image.FromFile("images\Icons\Time_out" & ".gif")
+        ToolStrip.Items(4).Image = System.Drawing.Image.FromFile("images/Icons/Time_out" & ".gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     'Reflesh按键图标设置 +++++++++++++++++++++++++++++
     Public Sub Reflesh_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(5).Image = System.Drawing.Image.FromFile("images\Icons\Reflesh_click" & ".gif")
+        ToolStrip.Items(5).Image = System.Drawing.Image.FromFile("images/Icons/Reflesh_click" & ".gif")
         ToolStrip.Items(5).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Reflesh_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(5).Image = System.Drawing.Image.FromFile("images\Icons\Reflesh_in" & ".gif")
+        ToolStrip.Items(5).Image = System.Drawing.Image.FromFile("images/Icons/Reflesh_in" & ".gif")
         ToolStrip.Items(5).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Reflesh_MouseLeave(ByVal sender As Object, ByVal e As EventArgs)
-        ToolStrip.Items(5).Image = System.Drawing.Image.FromFile("images\Icons\Reflesh_in" & ".gif")
+        ToolStrip.Items(5).Image = System.Drawing.Image.FromFile("images/Icons/Reflesh_in" & ".gif")
         ToolStrip.Items(5).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Public Sub Reflesh_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(5).Image = System.Drawing.Image.FromFile("images\Icons\Reflesh_out" & ".gif")
+        ToolStrip.Items(5).Image = System.Drawing.Image.FromFile("images/Icons/Reflesh_out" & ".gif")
         ToolStrip.Items(5).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 #End Region

@@ -50,7 +50,7 @@ Public Class Time_Zone
             ToolStrip.Items(i).AutoSize = False
             ToolStrip.Items(i).Size = New System.Drawing.Size(50, 40)
             ToolStrip.Items(i).DisplayStyle = ToolStripItemDisplayStyle.Image
-            ToolStrip.Items(i).Image = Image.FromFile("images\Icons\" & ToolStr(i).ToString() & "_in.gif")
+            ToolStrip.Items(i).Image = Image.FromFile("images/Icons/" & ToolStr(i).ToString() & "_in.gif")
             ToolStrip.Items(i).ImageScaling = ToolStripItemImageScaling.None
         Next
 
@@ -479,87 +479,87 @@ Public Class Time_Zone
     ''' the mouse moves over it.
     ''' </summary>
     Sub Add_MouseDown(ByVal sender As System.Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_click.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_click.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Add_MouseUp(ByVal sender As System.Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_in.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_in.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Add_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_in.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_in.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Add_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_out.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_out.gif")
         ToolStrip.Items(0).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Sub Del_MouseDown(ByVal sender As System.Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_click.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_click.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Del_MouseUp(ByVal sender As System.Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_in.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_in.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Del_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_in.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_in.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Del_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_out.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_out.gif")
         ToolStrip.Items(1).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Sub Edit_MouseDown(ByVal sender As System.Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_click.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_click.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Edit_MouseUp(ByVal sender As System.Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_in.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_in.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Edit_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_in.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_in.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Edit_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_out.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_out.gif")
         ToolStrip.Items(2).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Sub Updata_MouseDown(ByVal sender As System.Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_click.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_click.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Updata_MouseUp(ByVal sender As System.Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_in.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_in.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Updata_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_in.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_in.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub Updata_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_out.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_out.gif")
         ToolStrip.Items(3).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 
     Sub GetAll_MouseDown(ByVal sender As System.Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\GetAll_click.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/GetAll_click.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub GetAll_MouseUp(ByVal sender As System.Object, ByVal e As MouseEventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\GetAll_in.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/GetAll_in.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub GetAll_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\GetAll_in.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/GetAll_in.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
     Sub GetAll_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\GetAll_out.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/GetAll_out.gif")
         ToolStrip.Items(4).ImageScaling = ToolStripItemImageScaling.None
     End Sub
 

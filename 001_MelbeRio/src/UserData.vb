@@ -69,7 +69,7 @@ Public Class UserData
             ToolStrip.Items(i).AutoSize = False
             ToolStrip.Items(i).Size = New Size(50, 40)
             ToolStrip.Items(i).DisplayStyle = ToolStripItemDisplayStyle.Image
-            ToolStrip.Items(i).Image = Image.FromFile("images\Icons\" + ToolStr(i).ToString + "_in.gif")
+            ToolStrip.Items(i).Image = Image.FromFile("images/Icons/" + ToolStr(i).ToString + "_in.gif")
             ToolStrip.Items(i).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
         Next
         AddHandler ToolStrip.Items(0).Click, AddressOf Adds_Click
@@ -526,115 +526,115 @@ Public Class UserData
 
     End Sub
     Public Overloads Sub Add_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_click.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_click.gif")
         ToolStrip.Items(0).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub Add_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_in.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_in.gif")
         ToolStrip.Items(0).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub Add_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_in.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_in.gif")
         ToolStrip.Items(0).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub Add_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(0).Image = Image.FromFile("images\Icons\add_out.gif")
+        ToolStrip.Items(0).Image = Image.FromFile("images/Icons/add_out.gif")
         ToolStrip.Items(0).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub Del_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_click.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_click.gif")
         ToolStrip.Items(1).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub Del_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_in.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_in.gif")
         ToolStrip.Items(1).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub Del_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_in.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_in.gif")
         ToolStrip.Items(1).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub Del_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(1).Image = Image.FromFile("images\Icons\del_out.gif")
+        ToolStrip.Items(1).Image = Image.FromFile("images/Icons/del_out.gif")
         ToolStrip.Items(1).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub Edit_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_click.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_click.gif")
         ToolStrip.Items(2).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub Edit_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_in.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_in.gif")
         ToolStrip.Items(2).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub Edit_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_in.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_in.gif")
         ToolStrip.Items(2).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub Edit_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(2).Image = Image.FromFile("images\Icons\edit_out.gif")
+        ToolStrip.Items(2).Image = Image.FromFile("images/Icons/edit_out.gif")
         ToolStrip.Items(2).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub Updata_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_click.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_click.gif")
         ToolStrip.Items(3).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub Updata_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_in.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_in.gif")
         ToolStrip.Items(3).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub Updata_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_in.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_in.gif")
         ToolStrip.Items(3).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub Updata_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(3).Image = Image.FromFile("images\Icons\updata_out.gif")
+        ToolStrip.Items(3).Image = Image.FromFile("images/Icons/updata_out.gif")
         ToolStrip.Items(3).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub Delter_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\delter_Click.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/delter_Click.gif")
         ToolStrip.Items(4).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub Delter_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\delter_in.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/delter_in.gif")
         ToolStrip.Items(4).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub Delter_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\delter_in.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/delter_in.gif")
         ToolStrip.Items(4).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub Delter_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(4).Image = Image.FromFile("images\Icons\delter_out.gif")
+        ToolStrip.Items(4).Image = Image.FromFile("images/Icons/delter_out.gif")
         ToolStrip.Items(4).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub UpdataC_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(5).Image = Image.FromFile("images\Icons\UpdataC_click.gif")
+        ToolStrip.Items(5).Image = Image.FromFile("images/Icons/UpdataC_click.gif")
         ToolStrip.Items(5).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub UpdataC_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(5).Image = Image.FromFile("images\Icons\UpdataC_in.gif")
+        ToolStrip.Items(5).Image = Image.FromFile("images/Icons/UpdataC_in.gif")
         ToolStrip.Items(5).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub UpdataC_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(5).Image = Image.FromFile("images\Icons\UpdataC_in.gif")
+        ToolStrip.Items(5).Image = Image.FromFile("images/Icons/UpdataC_in.gif")
         ToolStrip.Items(5).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub UpdataC_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(5).Image = Image.FromFile("images\Icons\UpdataC_out.gif")
+        ToolStrip.Items(5).Image = Image.FromFile("images/Icons/UpdataC_out.gif")
         ToolStrip.Items(5).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub GetAll_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(6).Image = Image.FromFile("images\Icons\GetAll_click.gif")
+        ToolStrip.Items(6).Image = Image.FromFile("images/Icons/GetAll_click.gif")
         ToolStrip.Items(6).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub GetAll_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(6).Image = Image.FromFile("images\Icons\GetAll_in.gif")
+        ToolStrip.Items(6).Image = Image.FromFile("images/Icons/GetAll_in.gif")
         ToolStrip.Items(6).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub GetAll_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
-        ToolStrip.Items(6).Image = Image.FromFile("images\Icons\GetAll_in.gif")
+        ToolStrip.Items(6).Image = Image.FromFile("images/Icons/GetAll_in.gif")
         ToolStrip.Items(6).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
     Public Overloads Sub GetAll_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ToolStrip.Items(6).Image = Image.FromFile("images\Icons\GetAll_out.gif")
+        ToolStrip.Items(6).Image = Image.FromFile("images/Icons/GetAll_out.gif")
         ToolStrip.Items(6).ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     End Sub
 

@@ -9,7 +9,7 @@ Namespace Utility.Sql
 Public Class OleDbObject
 
 #Region "/*--> Constructor Definition --*/"
-    Protected Con As OleDbConnection = Nothing
+    Private Con As OleDbConnection = Nothing
     ''' <summary>
     ''' Instantiate the DBObject with the specific connection.
     ''' </summary>
