@@ -16,7 +16,7 @@ Imports System.Reflection
             Try
                 Dim value As Object = Nothing
                 If Props(i).GetValue(o, Nothing) Is Nothing = False Then value = Props(i).GetValue(o, Nothing)
-                str += i.ToString + " " + Props(i).Name + " " & IIf(value Is Nothing, "<font color='red'>string.empty</font>", value.ToString) & "<br>"
+                str += i.ToString + " " + Props(i).Name + " " & If(value Is Nothing, "<font color='red'>string.empty</font>", value.ToString) & "<br>"
             Catch ex As Exception
                 str += i.ToString + " " + Props(i).Name + " <font color='red'>error</font><br>"
             End Try
