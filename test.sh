@@ -7,13 +7,15 @@ for p in tests/*/*.vbproj; do
     dotnet build "$p" -nologo -v q -clp:ErrorsOnly
 done
 out=tests/MelbeRio.Tests/bin/Debug/net48
-set +e
-(cd "$out" && xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe $(ls ../../../../*/bin/Debug/net48/*.Tests.dll | sort -u) -parallel none -noshadow -xml results.xml)
-rc=$?
-set -e
-python3 - "$out/results.xml" <<'PY'
+rc=0
+for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
+    name=$(basename "$dll" .dll)
+    rm -f "$out/$name.xml"
+    (cd "$(dirname "$dll")" && xvfb-run -a -s "-screen 0 1280x1024x24" mono "$OLDPWD/$out/xunit.console.exe" "$name.dll" -noappdomain -parallel none -noshadow -xml "$OLDPWD/$out/$name.xml") || rc=1
+done
+python3 - "$out"/*.Tests.xml <<'PY'
 import sys, xml.etree.ElementTree as ET
-a = ET.parse(sys.argv[1]).getroot().findall("assembly")
+a = [x for f in sys.argv[1:] for x in ET.parse(f).getroot().findall("assembly")]
 passed = sum(int(x.get("passed")) for x in a)
 failed = sum(int(x.get("failed")) + int(x.get("errors", 0)) for x in a)
 print(f"{passed} passed, {failed} failed")

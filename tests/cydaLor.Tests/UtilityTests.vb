@@ -21,8 +21,8 @@ Public Class UtilityTests
     ''' </summary>
     <Fact>
     Public Sub Config_ReadsTheAppSettingsAndConnectionStringsOfTheConfigFile()
-        Dim setup As New AppDomainSetup With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory,
-                                              .ConfigurationFile = AppDomain.CurrentDomain.SetupInformation.ConfigurationFile}
+        Dim setup As New AppDomainSetup With {.ApplicationBase = Path.GetDirectoryName(GetType(ConfigReader).Assembly.Location),
+                                              .ConfigurationFile = GetType(ConfigReader).Assembly.Location & ".config"}
         Dim domain As AppDomain = AppDomain.CreateDomain("config", Nothing, setup)
         Try
             Dim reader As ConfigReader = CType(domain.CreateInstanceAndUnwrap(GetType(ConfigReader).Assembly.FullName, GetType(ConfigReader).FullName), ConfigReader)
