@@ -72,6 +72,7 @@ Public Module UI
         t.IsBackground = True
         t.Start()
         ready.WaitOne()
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() host.Invoke(New MethodInvoker(AddressOf Application.ExitThread))
     End Sub
 
     Private ReadOnly seen As New HashSet(Of Form)
