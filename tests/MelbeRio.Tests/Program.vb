@@ -10,6 +10,24 @@ Public Module Program
 
     ''' <summary>Closes every form, puts the seed database back, runs setup SQL on it and starts the program.</summary>
     Public Sub Restart(ParamArray setupSql() As String)
+        CloseAll()
+        IO.File.Copy(IO.Path.Combine(Folder, "seed", "BF.mdb"), IO.Path.Combine(Folder, "BF.mdb"), True)
+        For Each sql As String In setupSql
+            Execute(sql)
+        Next
+        Start()
+    End Sub
+
+    ''' <summary>Starts the program on the BF.mdb that is in the test folder.</summary>
+    Public Sub Start()
+        CloseAll()
+        UI.Messages.Clear()
+        UI.Errors.Clear()
+        UI.Run(Sub() MelbeRio.My.MyProject.Forms.MainForm.Show())
+    End Sub
+
+    ''' <summary>Closes and forgets every form, so the next start builds them anew.</summary>
+    Private Sub CloseAll()
         Environment.CurrentDirectory = Folder
         UI.Run(Sub()
                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -26,15 +44,9 @@ Public Module Program
                End Sub)
         MelbeRio.RemoteDB.Data_Close()
         MelbeRio.Parameter.ini.Clear()
-        IO.File.Copy(IO.Path.Combine(Folder, "seed", "BF.mdb"), IO.Path.Combine(Folder, "BF.mdb"), True)
-        For Each sql As String In setupSql
-            Execute(sql)
-        Next
-        UI.Messages.Clear()
-        UI.Run(Sub() MelbeRio.My.MyProject.Forms.MainForm.Show())
     End Sub
 
-    ''' <summary>Runs SQL on the test folder's BF.mdb, as the program's database layer takes it.</summary>
+    ''' <summary>Runs SQL on the test folder's BF.mdb.</summary>
     Public Sub Execute(ByVal sql As String)
         Using con As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & IO.Path.Combine(Folder, "BF.mdb"))
             con.Open()

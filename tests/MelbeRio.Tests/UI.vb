@@ -12,6 +12,8 @@ Public Module UI
     Private ReadOnly answers As New Queue(Of DialogResult)
     ''' <summary>The texts of the message boxes shown since the last Reset.</summary>
     Public ReadOnly Messages As New List(Of String)
+    ''' <summary>The exceptions that reached the UI thread's message loop since the last Restart.</summary>
+    Public ReadOnly Errors As New List(Of String)
 
     ''' <summary>Runs an action on the UI thread and waits for it; a dialog it opens is handled meanwhile.</summary>
     Public Sub Run(ByVal action As Action)
@@ -59,6 +61,7 @@ Public Module UI
     Private Sub StartThread()
         Dim ready As New ManualResetEvent(False)
         Dim t As New Thread(Sub()
+                                AddHandler Application.ThreadException, Sub(s, e) Errors.Add(e.Exception.ToString())
                                 host = New Control()
                                 host.CreateControl()
                                 Dim handle As IntPtr = host.Handle
@@ -73,6 +76,12 @@ Public Module UI
         t.Start()
         ready.WaitOne()
         AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() host.Invoke(New MethodInvoker(AddressOf Application.ExitThread))
+    End Sub
+
+    ''' <summary>Lets the UI thread run its timers and messages for a while.</summary>
+    Public Sub Wait(ByVal milliseconds As Integer)
+        Thread.Sleep(milliseconds)
+        Run(Sub() Application.DoEvents())
     End Sub
 
     Private ReadOnly seen As New HashSet(Of Form)
@@ -102,7 +111,16 @@ Public Module UI
             End SyncLock
             If handler IsNot Nothing Then
                 seen.Add(f)
-                handler(f)
+                ' Posted, so that this tick ends first: a timer does not tick again during its own tick,
+                ' and the handler may open a message box that the next tick answers.
+                Dim form As Form = f
+                f.BeginInvoke(New MethodInvoker(Sub()
+                                                    Try
+                                                        handler(form)
+                                                    Catch ex As Exception
+                                                        Errors.Add(ex.ToString())
+                                                    End Try
+                                                End Sub))
             End If
         Next
     End Sub
