@@ -320,7 +320,7 @@ Module RemoteDB
         Dim cat As Object
         Dim f1 As Byte() = New Byte(383) {}
         Dim f2 As Byte() = New Byte(383) {}
-        cat = Activator.CreateInstance(Type.GetTypeFromProgID("ADOX.Catalog"))
+        cat = CreateObject("ADOX.Catalog")
         weConnection = New OleDbConnection()
         Try
             cat.Create(("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Name))

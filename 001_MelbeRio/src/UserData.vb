@@ -485,8 +485,8 @@ Public Class UserData
             sql += " US.CARD_STATE = 1 and US.CARD_END = #" + Format(Card_State.Value.Date, "yyyy / MM / dd").ToString + "#"
         End If
 
-        If Count_Start = 0 And Card = "" And Me.Department.SelectedIndex = -1 And Me.Designation.SelectedIndex = -1 And Employee_Id.Text = "" And FirstName.Text = "" And LastName.Text = "" And CheckBox.Checked = False And Card_Check.Checked = False Then
-            sql = StripStr(sql, "Right", 5)
+        If Count_Start = 0 And Card = "" And CheckBox1.Checked = False And CheckBox2.Checked = False And Employee_Id.Text = "" And FirstName.Text = "" And LastName.Text = "" And CheckBox.Checked = False And Card_Check.Checked = False Then
+            sql = StripStr(sql, "Right", 7)
         End If
         If RemoteDB.IsConnOK = False Then RemoteDB.Data_Connect()
         RemoteDB.ExecuteSQL(sql, ds, "UserData")
