@@ -449,7 +449,7 @@ Public Class UserData
             sql += " US.Department_id = " & Me.Department.SelectedValue
         End If
         If Not Me.Designation.SelectedIndex = -1 And CheckBox2.Checked = True Then
-            If Count_Start > 0 Or Card <> "" Or CheckBox1.Checked = True Then
+            If Count_Start > 0 Or Card <> "" Or (Not Me.Department.SelectedIndex = -1 And CheckBox1.Checked = True) Then
                 sql += " and "
             End If
             sql += " US.Designation_id = " & Me.Designation.SelectedValue

@@ -158,6 +158,20 @@ Public Class UserDataTests
         Assert.Contains("3", UI.Get(Function() UI.Find(Of Label)(f, "Label10").Text))
     End Sub
 
+    ''' <summary>
+    ''' With every department deleted the Department box is empty and adds no clause; a ticked
+    ''' Department box then put " and " before the designation clause alone.
+    ''' </summary>
+    <Fact>
+    Public Sub DesignationSearchWithTheEmptyDepartmentBoxTicked()
+        Dim f As MelbeRio.UserData = OpenUserData("DELETE FROM Department")
+        Assert.Equal({"1000", "255"}, Search(f, Sub()
+                                                   UI.Find(Of CheckBox)(f, "CheckBox1").Checked = True
+                                                   UI.Find(Of CheckBox)(f, "CheckBox2").Checked = True
+                                                   Pick(f, "Designation", "Boss")
+                                               End Sub))
+    End Sub
+
     <Fact>
     Public Sub CardSearchFollowsTheCardMode()
         Dim f As MelbeRio.UserData = OpenUserData("UPDATE SETTING SET [value] = 1 WHERE [key] = 'CardMode'")
