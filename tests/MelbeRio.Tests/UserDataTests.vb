@@ -103,7 +103,7 @@ Public Class UserDataTests
         Assert.Equal("Works", bob("DEPARTMENT_NAME"))
         Assert.Equal("Boss", bob("DESIGNATION_NAME"))
         Assert.Equal(3, Rows(f).Count)
-        Assert.Contains("3", UI.Get(Function() UI.Find(Of Label)(f, "Label10").Text))
+        Assert.Equal(MelbeRio.Parameter.ini("Total") & " 3 " & MelbeRio.Parameter.ini("Log1"), UI.Get(Function() UI.Find(Of Label)(f, "Label10").Text))
     End Sub
 
     <Fact>
@@ -155,7 +155,7 @@ Public Class UserDataTests
         Dim f As MelbeRio.UserData = OpenUserData()
         Assert.Equal({"1000", "255", "65546"}, Search(f, Sub()
                                                           End Sub))
-        Assert.Contains("3", UI.Get(Function() UI.Find(Of Label)(f, "Label10").Text))
+        Assert.Equal(MelbeRio.Parameter.ini("Find") & " 3 " & MelbeRio.Parameter.ini("Log1"), UI.Get(Function() UI.Find(Of Label)(f, "Label10").Text))
     End Sub
 
     ''' <summary>
