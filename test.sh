@@ -11,7 +11,7 @@ rc=0
 for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
     name=$(basename "$dll" .dll)
     rm -f "$out/$name.xml"
-    (cd "$(dirname "$dll")" && xvfb-run -a -s "-screen 0 1280x1024x24" mono "$OLDPWD/$out/xunit.console.exe" "$name.dll" -noappdomain -parallel none -noshadow -xml "$OLDPWD/$out/$name.xml") || rc=1
+    (cd "$(dirname "$dll")" && timeout 1200 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$OLDPWD/$out/xunit.console.exe" "$name.dll" -noappdomain -parallel none -noshadow -xml "$OLDPWD/$out/$name.xml") || rc=1
 done
 python3 - "$out"/*.Tests.xml <<'PY'
 import sys, xml.etree.ElementTree as ET
