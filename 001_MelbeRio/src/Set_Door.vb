@@ -264,7 +264,7 @@ Public Class SetDoor
             ElseIf DataS(9) = "3" Then
                 Trigger.SelectedItem = "BF333"
             ElseIf DataS(9) = "4" Then
-                Trigger.SelectedItem = "Built IN"
+                Trigger.SelectedItem = "BUILT_IN"
             ElseIf DataS(9) = "6" Then
                 Trigger.SelectedItem = "BF50"
             End If

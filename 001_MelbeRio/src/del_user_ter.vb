@@ -42,6 +42,7 @@ Public Class del_user_ter
                         System.Windows.Forms.Application.DoEvents()
                         ProgressBar.Value = userindex + 1
                         StatusLabel.Text = ini.Item("DU") & ": " & User(userindex) & ini.Item("Terminal") & ": " & TerminalIDStr
+                        Result = False
                         If IsUserRegistered(TerminalIDStr, Hostip, Port, User(userindex), 1) Then
                             Result = DeleteUser(TerminalIDStr, User(userindex), Hostip, Port, 1)
                         End If
