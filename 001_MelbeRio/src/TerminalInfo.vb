@@ -129,7 +129,7 @@ Public Class TerminalInfo
                 If CType(DataGridView.Rows(i).Cells(0).Value, Boolean) = True Then
                     ' The key is the column name, and the dictionary is cleared after each row.
                     ' Hashtable.Add throws if the same key is added twice.
-                    SqlCondDic.Add(DataGridView.Columns("terminal_id").Name.ToString, DataGridView.Rows(i).Cells("terminal_id").Value)
+                    SqlCondDic.Add(DataGridView.Columns("TERMINAL_ID").Name.ToString, DataGridView.Rows(i).Cells("terminal_id").Value)
                     If Not RemoteDB.IsConnOK Then RemoteDB.Data_Connect()
                     ' UserTerm rows are removed only after the TerminalInfo row was deleted.
                     If RemoteDB.Data("Del", "TerminalInfo", SqlCondDic, Nothing) Then
