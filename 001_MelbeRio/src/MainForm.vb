@@ -528,6 +528,7 @@ Public Class MainForm
     End Function
     Private Sub Auto_Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Auto_Timer.Tick
         Dim ds6 As DataSet = New DataSet
+        Dim dsLog As DataSet = New DataSet
         Dim bFlag, bFlag_Bak As Boolean
         Dim Last_Log_Index As Double
         Dim Query_string, Log_Write_Str As String
@@ -620,17 +621,16 @@ Public Class MainForm
                                         work_day = RemoteDB.Decide_Data("INSERT INTO [AutoLog] ([Time],Message) VALUES ('" + System.DateTime.Now.ToString("s").Replace("T", " ") + "','" + Log_Write_Str + "');")
                                         RemoteDB.Data_Close()
                                     Else
-                                        ' ds6 still holds the AutoBakRule table that drr is
-                                        ' reading. The query result is added to it as table
-                                        ' DoorLog, and the whole set is passed to
-                                        ' ConfSave.getdata.
+                                        ' The query result goes into its own DataSet as table
+                                        ' DoorLog, so that ds6, which drr is still reading, keeps
+                                        ' its AutoBakRule rows.
                                         Query_string = "Select DL.LOGID, DL.TERMINAL_ID, DL.LOG_DAY, DL.LOG_TIME, DL.USER_ID, DL.ACCESS_INDICATION, DL.VERIFICATION_SOURCE, DL.VERIFY, DL.FUNCTION_KEY, DL.SLAVE_TID, DL.DOOR_NUMBER,UD.EMPLOYEE_ID,UD.FIRSTNAME,UD.LASTNAME,DP.DEPARTMENT_NAME,DS.DESIGNATION_NAME ,FK.DESCRIPTION ,FK.FKEY_NAME ,TI.TERMINAL_NAME from ((((DoorLog as DL left join UserData as UD on DL.User_ID = UD.User_ID) left join Department as DP on UD.Department_id = DP.Department_id) left join Designation as DS on UD.Designation_id = DS.Designation_id) left join TERMINALINFO as TI on DL.TERMINAL_ID = TI.TERMINAL_ID) left join FkeyData as FK on DL.Function_key=FK.Fkey_idx where Logid > " & Last_Log_Index
                                         If RemoteDB.IsConnOK = False Then
                                             RemoteDB.Data_Connect()
                                         End If
-                                        work_day = RemoteDB.ExecuteSQL(Query_string, ds6, "DoorLog")
+                                        work_day = RemoteDB.ExecuteSQL(Query_string, dsLog, "DoorLog")
                                         RemoteDB.Data_Close()
-                                        ConfSave.getdata(ds6, False)
+                                        ConfSave.getdata(dsLog, False)
                                     End If
                                 End If
                             End If
@@ -678,9 +678,9 @@ Public Class MainForm
                                         If RemoteDB.IsConnOK = False Then
                                             RemoteDB.Data_Connect()
                                         End If
-                                        work_day = RemoteDB.ExecuteSQL(Query_string, ds6, "DoorLog")
+                                        work_day = RemoteDB.ExecuteSQL(Query_string, dsLog, "DoorLog")
                                         RemoteDB.Data_Close()
-                                        ConfSave.getdata(ds6, False)
+                                        ConfSave.getdata(dsLog, False)
                                     End If
                                 End If
                             End If
@@ -725,9 +725,9 @@ Public Class MainForm
                                     If RemoteDB.IsConnOK = False Then
                                         RemoteDB.Data_Connect()
                                     End If
-                                    work_day = RemoteDB.ExecuteSQL(Query_string, ds6, "DoorLog")
+                                    work_day = RemoteDB.ExecuteSQL(Query_string, dsLog, "DoorLog")
                                     RemoteDB.Data_Close()
-                                    ConfSave.getdata(ds6, False)
+                                    ConfSave.getdata(dsLog, False)
                                 End If
                             End If
                         End If

@@ -1,0 +1,142 @@
+''' <summary>
+''' Users, access logs and doors between the program and the stand-in terminal: upload, delete and
+''' download users, download and erase logs, the scheduled download, and a door's settings.
+''' </summary>
+Public Class TerminalUserLogTests
+    Private Shared Function User(ByVal id As Integer, ByVal overwrite As Integer) As String
+        Return "INSERT INTO UserData (USER_ID, USER_PW, DESIGNATION_ID, DEPARTMENT_ID, FIRSTNAME, LASTNAME, GROUP_ID, STATUS, WORK_MODE, WORK_START, WORK_END, EMPLOYEE_ID, CARD_STATE, CARD_START, CARD_END, FINGER_NUM, REGDATE, REGUSER, REGISTER_MODE, OVERWRITE) " &
+               "VALUES (" & id & ", '', 0, 0, 'Ann" & id & "', 'Lee', 1, 0, 4, '08:00', '17:00', 'E" & id & "', 0, '2025-01-01 00:00:00', '2030-12-31 00:00:00', 0, '2025-01-01 00:00:00', 'admin', 4, " & overwrite & ")"
+    End Function
+
+    ''' <summary>Runs a main-menu item's handler (the items sit in closed drop-downs) and returns the screen it shows.</summary>
+    Private Shared Function Menu(ByVal handler As String, ByVal screen As String) As Form
+        UI.Run(Sub() MelbeRio.My.MyProject.Forms.MainForm.GetType().GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(MelbeRio.My.MyProject.Forms.MainForm, {Nothing, EventArgs.Empty}))
+        Return UI.Get(Function() Application.OpenForms.Cast(Of Form)().Last(Function(f) f.IsMdiChild AndAlso f.Visible AndAlso f.Name = screen))
+    End Function
+
+    Private Shared Sub CheckAllTerminals(ByVal f As Form)
+        Dim list As CheckedListBox = UI.Find(Of CheckedListBox)(f, "Sub_TerminalID")
+        For i As Integer = 0 To list.Items.Count - 1
+            list.SetItemChecked(i, True)
+        Next
+    End Sub
+
+    ''' <summary>Ticks users on the UserData screen and runs a toolbar dialog on the stand-in's terminal.</summary>
+    Private Shared Sub UserDialog(ByVal screen As Form, ByVal tool As Integer, ByVal name As String, ByVal button As String, ParamArray ids() As String)
+        TerminalJobTests.Tick(screen, "re_user_id", ids)
+        TerminalJobTests.Dialog(name, Sub() TerminalJobTests.Tool(screen, tool), Sub(f)
+                                                                                    CheckAllTerminals(f)
+                                                                                    UI.Click(f, button)
+                                                                                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UploadUsersSkipsARegisteredUserWhoseOverwriteIsZero()
+        Using t As New TerminalStandIn(1)
+            Program.Restart(t.Row(), User(11, 1), User(12, 0))
+            Dim screen As Form = Menu("Main_UserData_Click", "UserData")
+            UserDialog(screen, 3, "Up_User", "Send", "11", "12")
+            Assert.Contains("users 2: 11 ""Ann11""", t.Show())
+            Assert.Equal(2L, Program.Scalar("SELECT COUNT(*) FROM UserTerm WHERE TERMINAL_ID = '1'"))
+
+            UserDialog(screen, 3, "Up_User", "Send", "11", "12")
+            Assert.Contains(MelbeRio.Parameter.ini("User_id") & "12" & MelbeRio.Parameter.ini("IE"), TerminalJobTests.Result())
+            Assert.Equal(1L, Program.Scalar("SELECT COUNT(*) FROM UserTerm WHERE USER_ID = 12"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeleteUsersFromTerminalLeavesAUserItDoesNotHold()
+        Using t As New TerminalStandIn(1)
+            Program.Restart(t.Row(), User(11, 1), User(12, 1))
+            Dim screen As Form = Menu("Main_UserData_Click", "UserData")
+            UserDialog(screen, 3, "Up_User", "Send", "11")
+            Program.Execute("INSERT INTO UserTerm VALUES ('1', 12)")
+            UserDialog(screen, 4, "del_user_ter", "Del_user", "11", "12")
+            Assert.Contains("users 0", t.Show())
+            Assert.Contains("cmd 0x01 ok", t.Lines)
+            Assert.Equal(0L, Program.Scalar("SELECT COUNT(*) FROM UserTerm WHERE USER_ID = 11"))
+            ' 12 was never on the terminal: nothing of it is deleted.
+            Assert.Equal(1L, Program.Scalar("SELECT COUNT(*) FROM UserTerm WHERE USER_ID = 12"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DownloadAllUsersAddsThoseNotInTheDatabase()
+        Using t As New TerminalStandIn(1)
+            Program.Restart(t.Row(), User(11, 1), User(12, 1))
+            Dim screen As Form = Menu("Main_UserData_Click", "UserData")
+            UserDialog(screen, 3, "Up_User", "Send", "11", "12")
+            Program.Execute("DELETE FROM UserData WHERE USER_ID = 12")
+            Program.Execute("DELETE FROM UserTerm")
+            TerminalJobTests.Dialog("down_user", Sub() TerminalJobTests.Tool(screen, 5), Sub(f)
+                                                                                             CheckAllTerminals(f)
+                                                                                             UI.Find(Of RadioButton)(f, "Radio1").Checked = True
+                                                                                             UI.Click(f, "Download")
+                                                                                         End Sub)
+            Assert.Equal("Ann12", Program.Scalar("SELECT FIRSTNAME FROM UserData WHERE USER_ID = 12"))
+            Assert.Equal("E12", Program.Scalar("SELECT EMPLOYEE_ID FROM UserData WHERE USER_ID = 12"))
+            Assert.Equal(2L, Program.Scalar("SELECT COUNT(*) FROM UserTerm WHERE TERMINAL_ID = '1'"))
+            Assert.Contains("12", TerminalJobTests.GridColumn(screen, "re_user_id"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DownloadAllLogsWithEraseThenEraseTerminalLogs()
+        Using t As New TerminalStandIn(1)
+            Program.Restart(t.Row(), User(11, 1))
+            t.Swipe(11)
+            t.Swipe(11, 2)
+            Dim screen As Form = Menu("Main_HistoryLog_Click", "DoorLog")
+            TerminalJobTests.Dialog("Down_DoorLog", Sub() TerminalJobTests.Tool(screen, 1), Sub(f)
+                                                                                               CheckAllTerminals(f)
+                                                                                               UI.Find(Of RadioButton)(f, "Down_All").Checked = True
+                                                                                               UI.Find(Of CheckBox)(f, "CheckBox1").Checked = True
+                                                                                               UI.Click(f, "Download")
+                                                                                           End Sub)
+            Assert.Equal(2L, Program.Scalar("SELECT COUNT(*) FROM DoorLog WHERE TERMINAL_ID = '1' AND USER_ID = 11"))
+            Assert.Equal(1L, Program.Scalar("SELECT COUNT(*) FROM DoorLog WHERE DOOR_NUMBER = 2"))
+            Assert.Contains("access log 0 records", t.Show())
+
+            t.Swipe(11)
+            TerminalJobTests.Dialog("Del_DoorLog", Sub() TerminalJobTests.Tool(screen, 2), Sub(f)
+                                                                                              CheckAllTerminals(f)
+                                                                                              UI.Click(f, "Del_Log")
+                                                                                          End Sub)
+            Assert.Contains("access log 0 records", t.Show())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ScheduledDownloadRunsEveryRuleDueAndStoresRowsOnce()
+        Using t As New TerminalStandIn(1)
+            ' The rules are due in the current minute; leave room for the run inside it.
+            If Date.Now.Second > 45 Then Threading.Thread.Sleep((61 - Date.Now.Second) * 1000)
+            Dim rule As String = "INSERT INTO AutoBakRule (TERMINAL_GROUP, EVERY_MODE, BAK_DAY, BAK_HOUR, BAK_MIN, AUTO_CONF, AUTO_DEL) VALUES ('1', 'DAY', 0, " & Date.Now.Hour & ", " & Date.Now.Minute & ", "
+            t.Swipe(11)
+            ' The first rule exports (there is no GetFormat.ini: a message says so), the second does not.
+            Program.Restart(t.Row(), User(11, 1), rule & "1, 0)", rule & "0, 0)")
+            TerminalJobTests.WaitUntil(Function() CLng(Program.Scalar("SELECT COUNT(*) FROM AutoLog WHERE Message = 'Auto Download Log is Success!'")) > 0)
+            Assert.Equal(1L, Program.Scalar("SELECT COUNT(*) FROM DoorLog"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EditingABuiltInDoorKeepsItsRelayTrigger()
+        Using t As New TerminalStandIn(1)
+            Program.Restart(t.Row(), "INSERT INTO Door (UID, TID, DOOR_ID, DOOR_NAME, LOCK_TIME, OPEN_TIME, CARD_PW, NOLOCK, OPEN_BUTTON, FP_PW, ANTI_PASS_IN, ANTI_PASS_OUT, RELAY_TRIGGER, DOOR_TYPE, IN_READER_TYPE, OUT_READER_TYPE, DOUBLE_BADGE, DOUBLE_APPLIED, ACCESS_LOG) " &
+                            "VALUES (1, '1', '0', 'Main', 5, 5, 0, 0, 0, 0, 0, 0, 4, 0, 0, 0, 0, 0, 1)")
+            Dim screen As Form = Menu("Main_Doorset_Click", "Door")
+            UI.Run(Sub()
+                       Dim g As DataGridView = UI.Find(Of DataGridView)(screen, "DataGridView")
+                       g.CurrentCell = g.Rows(0).Cells(1)
+                   End Sub)
+            TerminalJobTests.Dialog("Set_Door", Sub() TerminalJobTests.Tool(screen, 2), Sub(f)
+                                                                                           Assert.Equal("BUILT_IN", CStr(UI.Find(Of ComboBox)(f, "Trigger").SelectedItem))
+                                                                                           UI.Click(f, "Set_Door_Data")
+                                                                                       End Sub)
+            Assert.Contains("cmd 0xA9 ok", t.Lines)
+            Assert.Equal(4L, Program.Scalar("SELECT RELAY_TRIGGER FROM Door WHERE UID = 1"))
+        End Using
+    End Sub
+End Class
