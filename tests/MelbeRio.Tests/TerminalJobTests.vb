@@ -147,6 +147,24 @@ Public Class TerminalJobTests
     End Sub
 
     <Fact>
+    Public Sub SavingTheSyncHourAgainKeepsTheDailySyncOn()
+        Using t As New TerminalStandIn(8)
+            Program.Restart(t.Row())
+            UI.Run(Sub() MelbeRio.My.MyProject.Forms.MainForm.GetType().GetMethod("Main_AutoBackupSetup_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(MelbeRio.My.MyProject.Forms.MainForm, {Nothing, EventArgs.Empty}))
+            Dim ab As Form = UI.Get(Function() Application.OpenForms.Cast(Of Form)().Last(Function(x) x.IsMdiChild AndAlso x.Visible AndAlso x.Name = "AutoBak"))
+            UI.Run(Sub()
+                       UI.Find(Of CheckBox)(ab, "CheckBox2").Checked = True
+                       UI.Find(Of ComboBox)(ab, "set_ter_time").SelectedItem = Date.Now.ToString("HH")
+                       UI.Click(ab, "Button1")
+                       UI.Click(ab, "Button1")
+                   End Sub)
+            Assert.Equal(2, UI.Messages.Count)
+            Assert.Equal(Date.Now.Hour, CInt(Program.Scalar("SELECT parameter_2 FROM SYSTEM_P WHERE sp_name = 'Time_Sync'")))
+            WaitUntil(Function() t.Lines.Contains("cmd 0x13 ok"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DoubleClickOpensTheTerminalsWebPage()
         Using t As New TerminalStandIn(6)
             ' An "explorer" first on PATH that runs stubs/explorer and keeps the page it prints.
