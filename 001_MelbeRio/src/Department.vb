@@ -128,7 +128,7 @@ Public Class Department
                 ' never been ticked holds Nothing, which CBool turns into False.
                 If CBool(DataGridView.Rows(DelRow).Cells(0).Value) Then
                     '将修改过的数据放到Hashtable里
-                    DataSql.Add(DataGridView.Columns("department_id").Name.ToString, DataGridView.Rows(DelRow).Cells("department_id").Value)
+                    DataSql.Add(DataGridView.Columns("DEPARTMENT_ID").Name.ToString, DataGridView.Rows(DelRow).Cells("department_id").Value)
 
 
                     ' The connection is checked for every ticked row, so one that drops mid-loop

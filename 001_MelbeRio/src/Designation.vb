@@ -111,7 +111,7 @@ Public Class Designation
                 ' data columns, so only ticked rows are deleted.
                 If DataGridView.Rows(i).Cells(0).Value Then
 
-                    Hashsave.Add(DataGridView.Columns("designation_id").Name.ToString(), DataGridView.Rows(i).Cells("designation_id").Value)
+                    Hashsave.Add(DataGridView.Columns("DESIGNATION_ID").Name.ToString(), DataGridView.Rows(i).Cells("designation_id").Value)
                     If Not IsConnOK() Then
                         Data_Connect()
                     End If

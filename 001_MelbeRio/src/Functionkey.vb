@@ -120,8 +120,8 @@ Partial Public Class Functionkey
             For i = 0 To DataGridView.Rows.Count - 1
                 ' Cells(0) is the check box column that DataGridView_Type inserts at index 0.
                 If DataGridView.Rows(i).Cells(0).Value Then
-                    RwdelData.Add(DataGridView.Columns("fkey_idx").Name.ToString, DataGridView.Rows(i).Cells("fkey_idx").Value)
-                    RwdelData.Add(DataGridView.Columns("fkey_name").Name.ToString, "")
+                    RwdelData.Add(DataGridView.Columns("FKEY_IDX").Name.ToString, DataGridView.Rows(i).Cells("fkey_idx").Value)
+                    RwdelData.Add(DataGridView.Columns("FKEY_NAME").Name.ToString, "")
                     If Not RemoteDB.IsConnOK Then RemoteDB.Data_Connect() '資料庫開啟
                     ' Del keeps only the result of the last updated row, so the message below
                     ' reflects that row alone.

@@ -145,7 +145,7 @@ Public Class Group
                         ' The key is the column name "Gid", the same for every row. The table is
                         ' cleared after each row because Hashtable.Add throws when a key is
                         ' already present.
-                        hash.Add(DataGridView.Columns("Gid").Name.ToString(), DataGridView.Rows(i).Cells("Gid").Value)
+                        hash.Add(DataGridView.Columns("GID").Name.ToString(), DataGridView.Rows(i).Cells("Gid").Value)
 
                         If IsConnOK() = False Then
                             Data_Connect()

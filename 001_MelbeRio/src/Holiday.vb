@@ -107,7 +107,7 @@ Public Class Holiday
                 If DataGridView.Rows(i).Cells(0).Value Then
                     ' Hashtable.Add throws on a duplicate key, so the table is cleared after each
                     ' call, and every Data call deletes exactly one holiday.
-                    HolidayDatas.Add(DataGridView.Columns("holiday_id").Name.ToString, DataGridView.Rows(i).Cells("holiday_id").Value)
+                    HolidayDatas.Add(DataGridView.Columns("HOLIDAY_ID").Name.ToString, DataGridView.Rows(i).Cells("holiday_id").Value)
                     If IsConnOK() = False Then Data_Connect()
                     ' The connection opened by the first checked row stays open for the rest of
                     ' the loop and is closed only after it.

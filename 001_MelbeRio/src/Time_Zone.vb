@@ -136,7 +136,7 @@ Public Class Time_Zone
                     ' told why.
                     If DataGridView.Rows(DataGridViewCount).Cells("timezone_id").Value <> 0 AndAlso DataGridView.Rows(DataGridViewCount).Cells("timezone_id").Value <> 1 Then
                         'Action here
-                        Collen.Add(DataGridView.Columns("Timezone_id").Name.ToString(), DataGridView.Rows(DataGridViewCount).Cells("Timezone_id").Value)
+                        Collen.Add(DataGridView.Columns("TIMEZONE_ID").Name.ToString(), DataGridView.Rows(DataGridViewCount).Cells("Timezone_id").Value)
                         ' This is overwritten on every row, so the final message reflects only the
                         ' last delete call.
                         SuccessDel = RemoteDB.Data("Del", "Timezone", Collen, Nothing)

@@ -1,0 +1,85 @@
+''' <summary>Shared steps of the reference-data screens: open a menu, press a toolbar item, read a grid.</summary>
+Friend Module Screens
+    ''' <summary>Clicks a menu item of MainForm by name and returns the default instance of the child form it shows.</summary>
+    Public Function Open(ByVal menuItem As String, ByVal formName As String) As Form
+        UI.Run(Sub() Find(menuItem).PerformClick())
+        Return UI.Get(Function() Application.OpenForms.Cast(Of Form)().First(Function(f) f.Name = formName AndAlso f.Visible))
+    End Function
+
+    Public Function Find(ByVal menuItem As String) As ToolStripMenuItem
+        Dim main As Form = MelbeRio.My.MyProject.Forms.MainForm
+        Return CType(main.GetType().GetProperty(menuItem, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(main), ToolStripMenuItem)
+    End Function
+
+    ''' <summary>Presses the toolbar item at this index (the screens add them in code by index).</summary>
+    Public Sub Tool(ByVal f As Form, ByVal index As Integer)
+        UI.Run(Sub() UI.Find(Of ToolStrip)(f, "ToolStrip").Items(index).PerformClick())
+    End Sub
+
+    ''' <summary>The text of one column of every grid row.</summary>
+    Public Function Column(ByVal f As Form, ByVal name As String, Optional ByVal grid As String = "DataGridView") As List(Of String)
+        Return UI.Get(Function() UI.Find(Of DataGridView)(f, grid).Rows.Cast(Of DataGridViewRow)().Select(Function(r) Convert.ToString(r.Cells(name).Value)).ToList())
+    End Function
+
+    ''' <summary>Makes the grid row whose column holds this value the current one; ticks it when asked.</summary>
+    Public Sub Pick(ByVal f As Form, ByVal name As String, ByVal value As String, Optional ByVal tick As Boolean = False, Optional ByVal grid As String = "DataGridView")
+        UI.Run(Sub()
+                   Dim g As DataGridView = UI.Find(Of DataGridView)(f, grid)
+                   Dim row As DataGridViewRow = g.Rows.Cast(Of DataGridViewRow)().First(Function(r) Convert.ToString(r.Cells(name).Value) = value)
+                   g.CurrentCell = row.Cells(name)
+                   If tick Then row.Cells(0).Value = True
+               End Sub)
+    End Sub
+
+    ''' <summary>Runs a step of a dialog after the form handler returns, so that the message boxes it shows are answered.</summary>
+    Public Sub Settle()
+        ' UI's poll forgets a closed dialog only on a tick while it is hidden; a default instance
+        ' shown again at once would be taken as already handled.
+        Threading.Thread.Sleep(300)
+    End Sub
+
+    Public Sub Later(ByVal d As Form, ByVal act As Action)
+        d.BeginInvoke(act)
+    End Sub
+
+    ''' <summary>Queues a handler for the dialog that sets the named text box and presses the named button.</summary>
+    Public Sub Fill(ByVal formName As String, ByVal box As String, ByVal text As String, ByVal button As String)
+        Settle()
+        UI.OnForm(formName, Sub(d)
+                                UI.Find(Of TextBox)(d, box).Text = text
+                                Later(d, Sub()
+                                             UI.Click(d, button)
+                                             d.Close()
+                                         End Sub)
+                            End Sub)
+    End Sub
+End Module
+
+Public Class DepartmentTests
+    <Fact>
+    Public Sub AddEditSearchAndDeleteADepartment()
+        Program.Restart("INSERT INTO Department VALUES (1, 'Sales')",
+                        "INSERT INTO UserData (USER_ID, DEPARTMENT_ID) VALUES (7, 2)")
+        Dim f As Form = Screens.Open("Main_Department", "Department")
+        Screens.Fill("Set_Department", "Set_Department_Name", "Research", "Set_Dep")
+        Screens.Tool(f, 0)
+        Assert.Equal("Research", Program.Scalar("SELECT DEPARTMENT_NAME FROM Department WHERE DEPARTMENT_ID = 2"))
+        Assert.Contains("Research", Screens.Column(f, "department_name"))
+
+        Screens.Pick(f, "department_id", "2")
+        Screens.Fill("Set_Department", "Set_Department_Name", "Labs", "Set_Dep")
+        Screens.Tool(f, 2)
+        Assert.Equal("Labs", Program.Scalar("SELECT DEPARTMENT_NAME FROM Department WHERE DEPARTMENT_ID = 2"))
+
+        UI.Run(Sub() UI.Find(Of TextBox)(f, "Seacher_Department").Text = "ab")
+        UI.Run(Sub() UI.Click(f, "Query"))
+        Assert.Equal({"Labs"}, Screens.Column(f, "department_name"))
+
+        Screens.Pick(f, "department_id", "2", True)
+        UI.Answer(DialogResult.OK)
+        Screens.Tool(f, 1)
+        Assert.Equal(0L, Program.Scalar("SELECT COUNT(*) FROM Department WHERE DEPARTMENT_ID = 2"))
+        Assert.Equal(0L, Program.Scalar("SELECT DEPARTMENT_ID FROM UserData WHERE USER_ID = 7"))
+        Assert.Equal({MelbeRio.Parameter.ini("ADIS") & "!", MelbeRio.Parameter.ini("MDIS") & "!", MelbeRio.Parameter.ini("AYSTDD"), MelbeRio.Parameter.ini("LogDeleted") & "!"}, UI.Messages)
+    End Sub
+End Class
