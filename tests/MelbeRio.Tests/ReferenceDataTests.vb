@@ -44,12 +44,17 @@ Friend Module Screens
 
     ''' <summary>Queues a handler for the dialog that sets the named text box and presses the named button.</summary>
     Public Sub Fill(ByVal formName As String, ByVal box As String, ByVal text As String, ByVal button As String)
+        Dialog(formName, Sub(d) UI.Find(Of TextBox)(d, box).Text = text, button)
+    End Sub
+
+    ''' <summary>Queues a handler for the dialog that fills it (after its Shown) and presses the named button, then closes it.</summary>
+    Public Sub Dialog(ByVal formName As String, ByVal setup As Action(Of Form), ByVal button As String, Optional ByVal close As Boolean = True)
         Settle()
         UI.OnForm(formName, Sub(d)
-                                UI.Find(Of TextBox)(d, box).Text = text
                                 Later(d, Sub()
+                                             setup(d)
                                              UI.Click(d, button)
-                                             d.Close()
+                                             If close AndAlso Not d.IsDisposed AndAlso d.Visible Then d.Close()
                                          End Sub)
                             End Sub)
     End Sub
@@ -81,5 +86,98 @@ Public Class DepartmentTests
         Assert.Equal(0L, Program.Scalar("SELECT COUNT(*) FROM Department WHERE DEPARTMENT_ID = 2"))
         Assert.Equal(0L, Program.Scalar("SELECT DEPARTMENT_ID FROM UserData WHERE USER_ID = 7"))
         Assert.Equal({MelbeRio.Parameter.ini("ADIS") & "!", MelbeRio.Parameter.ini("MDIS") & "!", MelbeRio.Parameter.ini("AYSTDD"), MelbeRio.Parameter.ini("LogDeleted") & "!"}, UI.Messages)
+    End Sub
+End Class
+
+Public Class DesignationTests
+    <Fact>
+    Public Sub AddEditSearchAndDeleteADesignation()
+        Program.Restart("INSERT INTO UserData (USER_ID, DESIGNATION_ID) VALUES (7, 1)")
+        Dim f As Form = Screens.Open("Main_Designation", "Designation")
+        Screens.Fill("Set_Designation", "Set_Designation_Name", "Clerk", "Set_Des")
+        Screens.Tool(f, 0)
+        Assert.Equal("Clerk", Program.Scalar("SELECT DESIGNATION_NAME FROM Designation WHERE DESIGNATION_ID = 1"))
+
+        Screens.Pick(f, "designation_id", "1")
+        Screens.Fill("Set_Designation", "Set_Designation_Name", "Manager", "Set_Des")
+        Screens.Tool(f, 2)
+        Assert.Equal("Manager", Program.Scalar("SELECT DESIGNATION_NAME FROM Designation WHERE DESIGNATION_ID = 1"))
+
+        UI.Run(Sub() UI.Find(Of TextBox)(f, "Seacher_Designation").Text = "nag")
+        UI.Run(Sub() UI.Click(f, "Query"))
+        Assert.Equal({"Manager"}, Screens.Column(f, "designation_name"))
+
+        Screens.Pick(f, "designation_id", "1", True)
+        Screens.Tool(f, 1)
+        Assert.Equal(0L, Program.Scalar("SELECT COUNT(*) FROM Designation WHERE DESIGNATION_ID = 1"))
+        Assert.Equal(0L, Program.Scalar("SELECT DESIGNATION_ID FROM UserData WHERE USER_ID = 7"))
+        Assert.Equal({"NONE"}, Screens.Column(f, "designation_name"))
+    End Sub
+End Class
+
+Public Class HolidayTests
+    <Fact>
+    Public Sub AddEditSearchAndDeleteAHoliday()
+        Program.Restart("INSERT INTO Holiday VALUES (1, 1, 1, 'New Year')")
+        Dim f As Form = Screens.Open("Main_Holiday", "Holiday")
+        Screens.Dialog("Set_Holiday", Sub(d)
+                                          UI.Find(Of ComboBox)(d, "Hol_Mon").SelectedItem = "12"
+                                          UI.Find(Of ComboBox)(d, "Hol_Day").SelectedItem = "25"
+                                          UI.Find(Of TextBox)(d, "Set_Holiday_Name").Text = "Christmas"
+                                      End Sub, "Set_Hol")
+        Screens.Tool(f, 0)
+        Assert.Equal("12/25/Christmas", Program.Scalar("SELECT HOLIDAY_MON || '/' || HOLIDAY_DAY || '/' || HOLIDAY_NAME FROM Holiday WHERE HOLIDAY_ID = 2"))
+
+        Screens.Pick(f, "holiday_id", "2")
+        Screens.Dialog("Set_Holiday", Sub(d)
+                                          UI.Find(Of ComboBox)(d, "Hol_Day").SelectedItem = "26"
+                                          UI.Find(Of TextBox)(d, "Set_Holiday_Name").Text = "Boxing Day"
+                                      End Sub, "Set_Hol")
+        Screens.Tool(f, 2)
+        Assert.Equal("12/26/Boxing Day", Program.Scalar("SELECT HOLIDAY_MON || '/' || HOLIDAY_DAY || '/' || HOLIDAY_NAME FROM Holiday WHERE HOLIDAY_ID = 2"))
+
+        UI.Run(Sub() UI.Find(Of TextBox)(f, "Search_Holiday").Text = "box")
+        UI.Run(Sub() UI.Click(f, "Query"))
+        Assert.Equal({"Boxing Day"}, Screens.Column(f, "holiday_name"))
+
+        Screens.Pick(f, "holiday_id", "2", True)
+        Screens.Tool(f, 1)
+        Assert.Equal(0L, Program.Scalar("SELECT COUNT(*) FROM Holiday WHERE HOLIDAY_ID = 2"))
+        Assert.Equal({"New Year"}, Screens.Column(f, "holiday_name"))
+    End Sub
+End Class
+
+Public Class FunctionkeyTests
+    <Fact>
+    Public Sub NameRenameSearchAndClearAFunctionKey()
+        Program.Restart()
+        Dim f As Form = Screens.Open("Main_FunctionkeyDefine", "Functionkey")
+        Screens.Dialog("Set_Functionkey", Sub(d)
+                                              UI.Find(Of ComboBox)(d, "Set_Functionkey_key").SelectedItem = "F2"
+                                              UI.Find(Of ComboBox)(d, "Set_Number").SelectedItem = "3"
+                                              UI.Find(Of TextBox)(d, "Set_Functionkey_Name").Text = "Lunch"
+                                          End Sub, "Set_Fun")
+        Screens.Tool(f, 0)
+        Assert.Equal("Lunch", Program.Scalar("SELECT FKEY_NAME FROM FkeyData WHERE FKEY_IDX = 16"))
+        Assert.Equal(43L, Program.Scalar("SELECT COUNT(*) FROM FkeyData"))
+        Assert.Equal({"Lunch"}, Screens.Column(f, "fkey_name"))
+
+        Screens.Pick(f, "fkey_idx", "16")
+        Screens.Fill("Set_Functionkey", "Set_Functionkey_Name", "Break", "Set_Fun")
+        Screens.Tool(f, 2)
+        Assert.Equal("Break", Program.Scalar("SELECT FKEY_NAME FROM FkeyData WHERE FKEY_IDX = 16"))
+
+        UI.Run(Sub() UI.Find(Of TextBox)(f, "Seacher_Functionkey").Text = "zzz")
+        UI.Run(Sub() UI.Click(f, "Query"))
+        Assert.Empty(Screens.Column(f, "fkey_name"))
+        UI.Run(Sub() UI.Find(Of TextBox)(f, "Seacher_Functionkey").Text = "rea")
+        UI.Run(Sub() UI.Click(f, "Query"))
+        Assert.Equal({"Break"}, Screens.Column(f, "fkey_name"))
+
+        Screens.Pick(f, "fkey_idx", "16", True)
+        Screens.Tool(f, 1)
+        Assert.Equal("", Program.Scalar("SELECT FKEY_NAME FROM FkeyData WHERE FKEY_IDX = 16"))
+        Assert.Equal(43L, Program.Scalar("SELECT COUNT(*) FROM FkeyData"))
+        Assert.Empty(Screens.Column(f, "fkey_name"))
     End Sub
 End Class
