@@ -100,7 +100,7 @@ Public Class Group
         End If
         Dim TERMINAL_ID As String
 
-        TERMINAL_ID = GetOneDataSet("TERMINALINFO", "TERMINAL_ID", "0")
+        TERMINAL_ID = GetOneDataSet("TERMINALINFO", "TERMINAL_ID")
 
         ' The connection is closed before any dialog opens, so it does not stay open while the
         ' user works.

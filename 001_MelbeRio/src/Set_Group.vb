@@ -273,16 +273,8 @@ Public Class SetGroup
         RemoteDB.Decide_Data(Delete_Sql)
 
 
-        level_data.Add("Group_name", Name)
-        level_data.Add("Tid", Tid.ToString)
-        level_data.Add("Gid", id)
-        level_data.Add("Timezone", Timezone)
-
-        If RemoteDB.IsConnOK = False Then
-            RemoteDB.Data_Connect()
-        End If
-
-        RemoteDB.Data("Add", "Group_1", level_data)
+        ' The new row carries the ticked doors as Add_Group writes them (DOOR_1 mask, DOOR_2).
+        Add_Group(id, Timezone, Name, Tid)
     End Sub
 
 
@@ -384,7 +376,7 @@ Public Class SetGroup
             Me.Group_name.Text = ""
         Else
             Me.Group_name.Text = Parameter.DataS(1)
-            Me.Timezone.SelectedValue = Parameter.DataS(2)
+            Me.Timezone.SelectedValue = CLng(Parameter.DataS(2))
 
             If Parameter.DataS(3) <> "" Then
                 TmpDoorS = Parameter.DataS(3).Split(","c)
