@@ -323,7 +323,7 @@ Public Class AutoBak
             End If
             Time_Sync_Time = set_ter_time.SelectedItem
             MainForm.Time_S = 25
-            If Time_Sync_Enable = True AndAlso MainForm.Timer_Sync.Enabled = False Then
+            If Time_Sync_Enable = True Then
                 MainForm.Timer_Sync.Enabled = True
             Else
                 MainForm.Timer_Sync.Enabled = False
