@@ -13,8 +13,13 @@ Friend Module Screens
 
     ''' <summary>Presses the toolbar item at this index (the screens add them in code by index).</summary>
     Public Sub Tool(ByVal f As Form, ByVal index As Integer)
+        Failure = Nothing
         UI.Run(Sub() UI.Find(Of ToolStrip)(f, "ToolStrip").Items(index).PerformClick())
+        If Failure IsNot Nothing Then Throw New Exception("In the dialog: " & Failure.ToString(), Failure)
     End Sub
+
+    ''' <summary>What a queued dialog step threw; the dialog is then closed so that the job returns.</summary>
+    Public Failure As Exception
 
     ''' <summary>The text of one column of every grid row.</summary>
     Public Function Column(ByVal f As Form, ByVal name As String, Optional ByVal grid As String = "DataGridView") As List(Of String)
@@ -52,9 +57,15 @@ Friend Module Screens
         Settle()
         UI.OnForm(formName, Sub(d)
                                 Later(d, Sub()
-                                             setup(d)
-                                             UI.Click(d, button)
-                                             If close AndAlso Not d.IsDisposed AndAlso d.Visible Then d.Close()
+                                             Try
+                                                 setup(d)
+                                                 UI.Click(d, button)
+                                             Catch ex As Exception
+                                                 Failure = ex
+                                                 close = True
+                                             Finally
+                                                 If close AndAlso Not d.IsDisposed AndAlso d.Visible Then d.Close()
+                                             End Try
                                          End Sub)
                             End Sub)
     End Sub
