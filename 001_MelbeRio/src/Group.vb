@@ -100,7 +100,7 @@ Public Class Group
         End If
         Dim TERMINAL_ID As String
 
-        TERMINAL_ID = GetOneDataSet("TERMINALINFO", "TERMINAL_ID", "0")
+        TERMINAL_ID = GetOneDataSet("TERMINALINFO", "TERMINAL_ID")
 
         ' The connection is closed before any dialog opens, so it does not stay open while the
         ' user works.
@@ -145,7 +145,7 @@ Public Class Group
                         ' The key is the column name "Gid", the same for every row. The table is
                         ' cleared after each row because Hashtable.Add throws when a key is
                         ' already present.
-                        hash.Add(DataGridView.Columns("Gid").Name.ToString(), DataGridView.Rows(i).Cells("Gid").Value)
+                        hash.Add(DataGridView.Columns("GID").Name.ToString(), DataGridView.Rows(i).Cells("Gid").Value)
 
                         If IsConnOK() = False Then
                             Data_Connect()
