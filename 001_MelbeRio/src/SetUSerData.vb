@@ -667,9 +667,9 @@ Public Class SetUSerData
     Private Sub SetUSerData_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
 
         If Status = "Mod" Then
-            Dep.SelectedValue = Depart
-            Des.SelectedValue = Design
-            Me.Group.SelectedValue = Groupt
+            Dep.SelectedValue = CLng(Depart)
+            Des.SelectedValue = CLng(Design)
+            Me.Group.SelectedValue = CLng(Groupt)
             Button1.Enabled = True
             Button2.Enabled = False
             TextBox1.Text = ""
@@ -910,8 +910,8 @@ Public Class SetUSerData
         'First Name
         First_name.Text = SCProtocol.CalcNByteToString(user_data, 49, 63, "big5")
 
-        Me.Group.SelectedValue = user_data(48)
-        Des.SelectedValue = user_data(64)
+        Me.Group.SelectedValue = CLng(user_data(48))
+        Des.SelectedValue = CLng(user_data(64))
         Start_Hour.SelectedIndex = Start_Hour.FindStringExact(user_data(28).ToString.PadLeft(2, "0"))
         Start_Min.SelectedIndex = Start_Min.FindStringExact(user_data(29).ToString.PadLeft(2, "0"))
         End_Hour.SelectedIndex = End_Hour.FindStringExact(user_data(30).ToString.PadLeft(2, "0"))
@@ -921,12 +921,12 @@ Public Class SetUSerData
             Last_Name.Text = SCProtocol.CalcNByteToString(user_data, 65, 79, "big5")
         End If
 
-        Dep.SelectedValue = user_data(80)
+        Dep.SelectedValue = CLng(user_data(80))
 
         If Not Language = "ENGLISH" Then
             Employee_id.Text = SCProtocol.CalcNByteToString(user_data, 81, 95, "big5")
         Else
-            Employee_id.Text = SCProtocol.CalcNByteToString(user_data, 65, 79, "big5")
+            Employee_id.Text = SCProtocol.CalcNByteToString(user_data, 81, 95, "big5")
         End If
 
         'Card Status
@@ -1384,7 +1384,7 @@ Public Class SetUSerData
 
                 temp = MF_Request(hport, 82, TagType(0))
                 temp = MF_Anticoll(hport, 0, snr(0))
-                str = Format(snr(3), "x") & Format(snr(2), "x") & Format(snr(1), "x") & Format(snr(0), "x")
+                str = Format(snr(3), "x2") & Format(snr(2), "x2") & Format(snr(1), "x2") & Format(snr(0), "x2")
 
                 temp = "&H" & str
                 User_Id.Text = temp
