@@ -202,11 +202,7 @@ Public Class DoorLog
             ' disabled.
             ToolStrip1.Enabled = False
 
-            ' toppage holds the page number last typed into the Goto box. It is only set in
-            ' ToolStripButton3_Click.
-            If toppage = pagemax Then
-                topdata = (Total Mod pagetotal).ToString
-            ElseIf page = pagemax Then
+            If page = pagemax Then
                 ' When Total divides evenly, the last page is full. With 1000 rows at 500 per
                 ' page, page 2 gets 500 rows, not 1000 Mod 500 = 0.
                 If Total Mod pagetotal = 0 Then
@@ -464,7 +460,7 @@ Public Class DoorLog
         ' Query runs once here for the first page of results. serch_SQL gets the same conditions,
         ' without the SELECT and without the leading WHERE, and is kept for paging, counting and
         ' export.
-        Dim Query As String = "SELECT * FROM (SELECT TOP " & topdata & " * FROM (Select Top " & (page * pagetotal).ToString & " DL.LOGID, DL.TERMINAL_ID, DL.LOG_DAY, DL.LOG_TIME, DL.USER_ID, DL.ACCESS_INDICATION, DL.VERIFICATION_SOURCE, DL.VERIFY, DL.FUNCTION_KEY, DL.SLAVE_TID, DL.DOOR_NUMBER,UD.EMPLOYEE_ID ,UD.FIRSTNAME ,UD.LASTNAME,DP.DEPARTMENT_NAME,DS.DESIGNATION_NAME ,FK.DESCRIPTION ,FK.FKEY_NAME ,TI.TERMINAL_NAME" & _
+        Dim Query As String = "SELECT * FROM (SELECT TOP " & pagetotal.ToString & " * FROM (Select Top " & pagetotal.ToString & " DL.LOGID, DL.TERMINAL_ID, DL.LOG_DAY, DL.LOG_TIME, DL.USER_ID, DL.ACCESS_INDICATION, DL.VERIFICATION_SOURCE, DL.VERIFY, DL.FUNCTION_KEY, DL.SLAVE_TID, DL.DOOR_NUMBER,UD.EMPLOYEE_ID ,UD.FIRSTNAME ,UD.LASTNAME,DP.DEPARTMENT_NAME,DS.DESIGNATION_NAME ,FK.DESCRIPTION ,FK.FKEY_NAME ,TI.TERMINAL_NAME" & _
                                 " from ((((DoorLog as DL left join UserData as UD on DL.USER_ID = UD.USER_ID)left join Department as DP on UD.Department_id = DP.Department_id)left join Designation as DS" & _
                                 " on UD.Designation_id = DS.Designation_id)left join TERMINALINFO as TI on DL.TERMINAL_ID = TI.TERMINAL_ID)left join FkeyData as FK on DL.Function_key=FK.Fkey_idx WHERE "
 
@@ -608,8 +604,8 @@ Public Class DoorLog
                 serch_SQL = serch_SQL + " and "
             End If
             ' The value is quoted as text. Emploee_txt only accepts digits from the keyboard.
-            Query = Query + "DL.EMPLOYEE_ID = '" + Emploee_txt.Text.Replace("'", "''") + "'"
-            serch_SQL = serch_SQL + "DL.EMPLOYEE_ID = '" + Emploee_txt.Text.Replace("'", "''") + "'"
+            Query = Query + "UD.EMPLOYEE_ID = '" + Emploee_txt.Text.Replace("'", "''") + "'"
+            serch_SQL = serch_SQL + "UD.EMPLOYEE_ID = '" + Emploee_txt.Text.Replace("'", "''") + "'"
         End If
 
         '-----------------------------------------------------------------------------------------------------------------------------------------
@@ -685,7 +681,7 @@ Public Class DoorLog
                         ' The key is the column name and the value is the row's logid, one row per
                         ' call. The table is cleared after each call so the next delete carries
                         ' only its own key.
-                        ht.Add(dgv.Columns("logid").Name.ToString, dgv.Rows(count).Cells("logid").Value)
+                        ht.Add(dgv.Columns("LOGID").Name.ToString, dgv.Rows(count).Cells("LOGID").Value)
                         If Not RemoteDB.IsConnOK() Then RemoteDB.Data_Connect()
                         ' bl keeps the result of the last delete only. The message below reflects
                         ' that call together with total.
