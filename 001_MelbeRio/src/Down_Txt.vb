@@ -85,6 +85,7 @@ Public Class Down_Txt
                         RemoteDB.Data_Close()
                     Catch ex As Exception
                         MsgBox(ex.Message)
+                        ht.Clear()
                     End Try
                 End While
             End Using

@@ -42,6 +42,11 @@ Public Module LogSeed
         Return UI.Get(Function() Screen.dgv.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CInt(r.Cells("LOGID").Value)).ToList())
     End Function
 
+    ''' <summary>Runs the steps on the dialog's UI thread after the handler returns, so the message boxes they open are answered (Mono does not fire a timer again while its tick runs).</summary>
+    Public Sub Later(ByVal d As Form, ByVal steps As Action)
+        d.BeginInvoke(New MethodInvoker(Sub() steps()))
+    End Sub
+
     Public Function Count(ByVal table As String) As Integer
         Return CInt(Program.Scalar("SELECT COUNT(*) FROM " & table))
     End Function
