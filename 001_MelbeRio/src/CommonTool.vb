@@ -344,7 +344,7 @@ Module CommonTool
             If IO.File.Exists(Road & "Log.mdb") = False Then
                 ' ADOX is created late-bound from its ProgID and makes an empty Jet 4.0 database.
                 ' The Jet 4.0 OLE DB provider is only available to 32-bit processes.
-                Dim xcat As Object = Activator.CreateInstance(Type.GetTypeFromProgID("ADOX.Catalog"))
+                Dim xcat As Object = CreateObject("ADOX.Catalog")
                 xcat.Create("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Road & "Log.mdb")
             End If
             Try
@@ -796,7 +796,7 @@ Module CommonTool
         End If
         If SaveStyle = "mdb" Then
             If IO.File.Exists(Road & "Log.mdb") = False Then
-                Dim xcat As Object = Activator.CreateInstance(Type.GetTypeFromProgID("ADOX.Catalog"))
+                Dim xcat As Object = CreateObject("ADOX.Catalog")
                 xcat.Create("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Road & "Log.mdb")
             End If
             Try

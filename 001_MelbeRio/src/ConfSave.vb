@@ -107,7 +107,7 @@ Public Class ConfSave
                     Ga(2) = YG                                          'Num
                     RW = get_field(Ga(0))
                     get_num(Ga(1), RW)
-                    ListBox.Items.Remove(RemoteDB.GetOneDataSet("Table", Parameter.Language, ("Table = 'DoorLog' and Fiel = '" & Ga(0).Replace("'", "''") & "'")))
+                    ListBox.Items.Remove(RemoteDB.GetOneDataSet("Table", Parameter.Language, ("[Table] = 'DoorLog' and Fiel = '" & Ga(0).Replace("'", "''") & "'")))
                     TextBox1.Text += Ga(2)
                 End If
             Next
@@ -213,10 +213,10 @@ Public Class ConfSave
         ElseIf Radio4.Checked Then
             My.Computer.FileSystem.WriteAllText(filedirect, "TYPE=Doc" & vbNewLine, True, System.Text.Encoding.Default)
         End If
-        ' ROAD is always stored ending in a backslash. This also changes the text shown in
+        ' ROAD is always stored ending in a slash. This also changes the text shown in
         ' TextBox3.
-        If Microsoft.VisualBasic.Right(TextBox3.Text, 1) <> "\" Then                    '存檔路徑
-            TextBox3.Text += "\"
+        If Microsoft.VisualBasic.Right(TextBox3.Text, 1) <> "/" Then                    '存檔路徑
+            TextBox3.Text += "/"
         End If
         My.Computer.FileSystem.WriteAllText(filedirect, "ROAD=" & TextBox3.Text & vbNewLine, True, System.Text.Encoding.Default)
         If CheckBox1.Checked = True Then
@@ -276,7 +276,7 @@ Public Class ConfSave
         If RemoteDB.IsConnOK <> True Then
             RemoteDB.Data_Connect()
         End If
-        a = RemoteDB.GetOneDataSet("Table", "Fiel", "Table = 'DoorLog' and " & Parameter.Language & " = '" & ListBox.SelectedItem.ToString.Replace("'", "''") & "'")
+        a = RemoteDB.GetOneDataSet("Table", "Fiel", "[Table] = 'DoorLog' and " & Parameter.Language & " = '" & ListBox.SelectedItem.ToString.Replace("'", "''") & "'")
         If a = "TERMINAL_ID" Then
             Num = 3
         ElseIf a = "LOG_DAY" Then
@@ -397,7 +397,7 @@ Public Class ConfSave
         If RemoteDB.IsConnOK <> True Then
             RemoteDB.Data_Connect()
         End If
-        sel_word = RemoteDB.GetOneDataSet("Table", "Fiel", "Table = 'DoorLog' and " & Parameter.Language & " = '" & ListBox.SelectedItem.ToString.Replace("'", "''") & "'")
+        sel_word = RemoteDB.GetOneDataSet("Table", "Fiel", "[Table] = 'DoorLog' and " & Parameter.Language & " = '" & ListBox.SelectedItem.ToString.Replace("'", "''") & "'")
         RemoteDB.Data_Close()
         select_Symbol = get_field(sel_word)
         num_end = Number.SelectedItem.ToString
@@ -535,7 +535,7 @@ Public Class ConfSave
             If RemoteDB.IsConnOK <> True Then
                 RemoteDB.Data_Connect()
             End If
-            ListBox.Items.Add(RemoteDB.GetOneDataSet("Table", Parameter.Language, "Table = 'DoorLog' and Fiel = '" & stg(0).Replace("'", "''") & "'"))
+            ListBox.Items.Add(RemoteDB.GetOneDataSet("Table", Parameter.Language, "[Table] = 'DoorLog' and Fiel = '" & stg(0).Replace("'", "''") & "'"))
             RemoteDB.Data_Close()
             ReDim Preserve StrData(UBound(StrData) - 1)
         Else

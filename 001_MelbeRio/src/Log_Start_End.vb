@@ -418,8 +418,8 @@ Public Class Log_Start_End
         Else
             ' The backslash is added to the text box itself, so later clicks find it already
             ' there.
-            If Microsoft.VisualBasic.Right(TextBox2.Text, 1) <> "\" Then
-                TextBox2.Text &= "\"
+            If Microsoft.VisualBasic.Right(TextBox2.Text, 1) <> "/" Then
+                TextBox2.Text &= "/"
             End If
             Filename = TextBox2.Text & Format(Now, "yyyyMMdd")
         End If
@@ -872,8 +872,8 @@ Public Class Log_Start_End
             If TextBox2.Text = "" Then
                 Filename = Format(Now, "yyyyMMdd")
             Else
-                If Microsoft.VisualBasic.Right(TextBox2.Text, 1) <> "\" Then
-                    TextBox2.Text &= "\"
+                If Microsoft.VisualBasic.Right(TextBox2.Text, 1) <> "/" Then
+                    TextBox2.Text &= "/"
                 End If
                 Filename = TextBox2.Text & Format(Now, "yyyyMMdd")
             End If
@@ -1132,8 +1132,8 @@ Public Class Log_Start_End
         Else
             ' Same folder and name rule as Button3_Click, so the lines go into the file that holds
             ' its header.
-            If Microsoft.VisualBasic.Right(TextBox2.Text, 1) <> "\" Then
-                TextBox2.Text &= "\"
+            If Microsoft.VisualBasic.Right(TextBox2.Text, 1) <> "/" Then
+                TextBox2.Text &= "/"
             End If
             Filename = TextBox2.Text & Format(Now, "yyyyMMdd")
         End If

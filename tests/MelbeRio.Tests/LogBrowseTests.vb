@@ -42,9 +42,31 @@ Public Module LogSeed
         Return UI.Get(Function() Screen.dgv.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CInt(r.Cells("LOGID").Value)).ToList())
     End Function
 
-    ''' <summary>Runs the steps on the dialog's UI thread after the handler returns, so the message boxes they open are answered (Mono does not fire a timer again while its tick runs).</summary>
+    ''' <summary>Runs the steps on the dialog's UI thread after the handler returns, once no message box is open, so the message boxes they open are answered (Mono does not fire a timer again while its tick runs).</summary>
     Public Sub Later(ByVal d As Form, ByVal steps As Action)
-        d.BeginInvoke(New MethodInvoker(Sub() steps()))
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               If Application.OpenForms.Cast(Of Form)().Any(Function(x) x.GetType().Name = "MessageBoxForm" AndAlso x.Visible) Then Return
+                               t.Stop()
+                               t.Dispose()
+                               Try
+                                   steps()
+                               Catch ex As Exception
+                                   LaterError = ex
+                                   d.Close()
+                               End Try
+                           End Sub
+        t.Start()
+    End Sub
+
+    ''' <summary>What the last steps given to Later threw; Opened rethrows it.</summary>
+    Public LaterError As Exception
+
+    ''' <summary>Runs the action that opens a dialog (its steps queued with Later), then rethrows what the steps threw.</summary>
+    Public Sub Opened(ByVal open As Action)
+        LaterError = Nothing
+        UI.Run(open)
+        If LaterError IsNot Nothing Then Throw New Exception("In the dialog: " & LaterError.ToString(), LaterError)
     End Sub
 
     Public Function Count(ByVal table As String) As Integer

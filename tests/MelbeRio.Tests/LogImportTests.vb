@@ -11,7 +11,7 @@ Public Class LogImportTests
                                                d.Close()
                                            End Sub)
                               End Sub)
-        UI.Run(Sub() f.ToolStrip.Items(5).PerformClick())
+        Opened(Sub() f.ToolStrip.Items(5).PerformClick())
     End Sub
 
     <Fact>
@@ -50,7 +50,7 @@ Public Class LogImportTests
                                                d.Close()
                                            End Sub)
                               End Sub)
-        UI.Run(Sub() f.ToolStrip.Items(5).PerformClick())
+        Opened(Sub() f.ToolStrip.Items(5).PerformClick())
         Assert.Equal({MelbeRio.Parameter.ini("TFNE")}, UI.Messages)
     End Sub
 End Class
