@@ -175,6 +175,11 @@ Namespace Global.System.Data.OleDb
         Public Function Read() As Boolean
             Return reader.Read()
         End Function
+        Default Public ReadOnly Property Item(ByVal ordinal As Integer) As Object
+            Get
+                Return reader(ordinal)
+            End Get
+        End Property
         Default Public ReadOnly Property Item(ByVal name As String) As Object
             Get
                 Return reader(name)
