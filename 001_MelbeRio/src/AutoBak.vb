@@ -258,7 +258,7 @@ Public Class AutoBak
 
         HashData.Add("terminal_group", TerminalGroup)
         HashData.Add("every_mode", EveryMode)
-        If EveryMode <> "Day" Then ''取值
+        If EveryMode <> "DAY" Then ''取值
             SelDay = Add_Day.SelectedIndex
             If EveryMode = "MONTH" Then ''dayid
                 ' Month days are listed from "01", so index 14 ("15") is stored as day 15. Week
