@@ -60,7 +60,7 @@ Public Class AutoRunTests
     ''' <summary>Opens the automatic-run log from AutoBak's CheckLog button and runs the steps on it.</summary>
     Private Shared Sub RunLog(ByVal steps As Action(Of MelbeRio.AutoLog))
         Dim f = Rules()
-        UI.OnForm("AutoLog", Sub(x) Later(x, Sub()
+        UI.OnForm("AutoLog", Sub(x) LogSeed.Later(x, Sub()
                                                  steps(CType(x, MelbeRio.AutoLog))
                                                  x.Close()
                                              End Sub))

@@ -25,7 +25,7 @@ Public Class LogExportTests
     Private Shared Sub Layout(ByVal steps As Action(Of MelbeRio.ConfSave))
         ' The dialog is the same default instance each time: UI's poll must see it closed before it opens again.
         Threading.Thread.Sleep(300)
-        UI.OnForm("ConfSave", Sub(d) Later(d, Sub()
+        UI.OnForm("ConfSave", Sub(d) LogSeed.Later(d, Sub()
                                                   steps(CType(d, MelbeRio.ConfSave))
                                                   d.Close()
                                               End Sub))

@@ -6,7 +6,7 @@ Public Class LogImportTests
         Dim f = OpenLogs()
         UI.OnForm("Down_Txt", Sub(d)
                                   UI.Find(Of TextBox)(d, "TextBox1").Text = path
-                                  Later(d, Sub()
+                                  LogSeed.Later(d, Sub()
                                                UI.Click(d, "Button2")
                                                d.Close()
                                            End Sub)
@@ -45,7 +45,7 @@ Public Class LogImportTests
         Dim f = OpenLogs()
         UI.OnForm("Down_Txt", Sub(d)
                                   UI.Find(Of TextBox)(d, "TextBox1").Text = IO.Path.Combine(Program.Folder, "none.txt")
-                                  Later(d, Sub()
+                                  LogSeed.Later(d, Sub()
                                                UI.Click(d, "Button2")
                                                d.Close()
                                            End Sub)

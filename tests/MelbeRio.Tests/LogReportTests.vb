@@ -13,7 +13,7 @@ Public Class LogReportTests
         Dim f = OpenLogs()
         ' The dialog is the same default instance each time: UI's poll must see it closed before it opens again.
         Threading.Thread.Sleep(300)
-        UI.OnForm("Log_Start_End", Sub(x) Later(x, Sub()
+        UI.OnForm("Log_Start_End", Sub(x) LogSeed.Later(x, Sub()
                                                        Dim d = CType(x, MelbeRio.Log_Start_End)
                                                        d.TextBox2.Text = folder
                                                        d.Start_Date.Value = New Date(2026, 3, 1)

@@ -23,6 +23,8 @@ Public Module Program
         CloseAll()
         UI.Messages.Clear()
         UI.Errors.Clear()
+        ' A new process reads the card display mode afresh; this one keeps it in memory.
+        MelbeRio.Zalvilin.MelbeRio.WinAP.MelbeRioContext.Current.CardManage.UpdateCardMode()
         UI.Run(Sub() MelbeRio.My.MyProject.Forms.MainForm.Show())
     End Sub
 
