@@ -251,10 +251,10 @@ Public Class SetDoor
             TextBox1.Text = DataS(17)
             Lock_Release_Time.Text = DataS(1)
             Door_Open_Time.Text = DataS(2)
-            CARD_PW.SelectedValue = (DataS(3))
-            Lock_Release.SelectedValue = DataS(4)
-            Exit_Button.SelectedValue = DataS(5)
-            FP_PW.SelectedValue = DataS(6)
+            CARD_PW.SelectedValue = CLng(DataS(3))
+            Lock_Release.SelectedValue = CLng(DataS(4))
+            Exit_Button.SelectedValue = CLng(DataS(5))
+            FP_PW.SelectedValue = CLng(DataS(6))
             Anti_Pass_in.SelectedIndex = DataS(7)
             Anti_Pass_out.SelectedIndex = DataS(8)
             If DataS(9) = "0" Then
@@ -291,7 +291,7 @@ Public Class SetDoor
                 Out_Reader_Type.SelectedIndex = DataS(12) - 1
             End If
 
-            Double_Badge.SelectedValue = DataS(13)
+            Double_Badge.SelectedValue = CLng(DataS(13))
             Double_Badge_Applied.SelectedIndex = DataS(14)
             Access_Log.SelectedIndex = DataS(15)
 

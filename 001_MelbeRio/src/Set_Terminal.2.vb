@@ -175,7 +175,7 @@ Partial Public Class Set_Terminal
         External_Reader.SelectedItem = "OUT"
         WG_Input.SelectedItem = "34 Bits"
         WG_Output.SelectedItem = "26 Bits"
-        Security_Level.SelectedItem = "2"
+        Security_Level.SelectedValue = 2
         Tmpsize.SelectedItem = "352"
 
         Key_1.Text = "00"
@@ -260,7 +260,7 @@ Partial Public Class Set_Terminal
         If DataS(21) = "" Then
             Security_Level.SelectedItem = ""
         Else
-            Security_Level.SelectedValue = DataS(21)
+            Security_Level.SelectedValue = CInt(DataS(21))
         End If
 
         If DataS(22) = "0" Then
