@@ -19,7 +19,7 @@ Public Class TerminalRunTests
     Public Sub NewTerminalGetsSecurityLevelTwoAndAnEditedOneKeepsItsLevel()
         Using t As New TerminalStandIn(4)
             Program.Restart(t.Row(), "UPDATE TerminalInfo SET SECURITY_LEVEL = 3")
-            Dim screen As Form = MelbeRio.My.MyProject.Forms.TerminalInfo
+            Dim screen As Form = UI.Get(Function() MelbeRio.My.MyProject.Forms.TerminalInfo)
             TerminalJobTests.Tick(screen, "terminal_id", "4")
             UI.Run(Sub() UI.Find(Of DataGridView)(screen, "DataGridView").CurrentCell = UI.Find(Of DataGridView)(screen, "DataGridView").Rows(0).Cells(1))
             TerminalJobTests.Dialog("Set_Terminal", Sub() TerminalJobTests.Tool(screen, 2), Sub(f) UI.Click(f, "Set_Ter"))
