@@ -1,6 +1,6 @@
 ''' <summary>
-''' Faults a run by hand against the stand-in terminals showed: the status column, a new terminal's
-''' security level, and a door edited after one was added in the same session.
+''' The Terminal screen's status column, and what a run by hand against the stand-in terminals
+''' showed wrong: the security level of a new or edited terminal, and the edit of a door.
 ''' </summary>
 Public Class TerminalRunTests
     <Fact>
