@@ -3,8 +3,9 @@
 ''' delete, clocks, user counts, status column, the daily clock sync and the web page.
 ''' </summary>
 Public Class TerminalJobTests
+    ''' <summary>The screen the program shows: the default instance of the UI thread (each thread has its own).</summary>
     Private Shared Function Screen() As Form
-        Return MelbeRio.My.MyProject.Forms.TerminalInfo
+        Return UI.Get(Function() MelbeRio.My.MyProject.Forms.TerminalInfo)
     End Function
 
     Friend Shared Sub Tool(ByVal f As Form, ByVal index As Integer)
