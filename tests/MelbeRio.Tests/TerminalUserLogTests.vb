@@ -110,8 +110,9 @@ Public Class TerminalUserLogTests
     <Fact>
     Public Sub ScheduledDownloadRunsEveryRuleDueAndStoresRowsOnce()
         Using t As New TerminalStandIn(1)
-            ' The rules are due in the current minute; leave room for the run inside it.
-            If Date.Now.Second > 45 Then Threading.Thread.Sleep((61 - Date.Now.Second) * 1000)
+            ' The rules are due in the current minute; leave room for the run inside it. The
+            ' timer skips minute 0 of an hour on its first tick, so that minute is not used.
+            If Date.Now.Second > 45 OrElse Date.Now.Minute = 0 Then Threading.Thread.Sleep((61 - Date.Now.Second) * 1000)
             Dim rule As String = "INSERT INTO AutoBakRule (TERMINAL_GROUP, EVERY_MODE, BAK_DAY, BAK_HOUR, BAK_MIN, AUTO_CONF, AUTO_DEL) VALUES ('1', 'DAY', 0, " & Date.Now.Hour & ", " & Date.Now.Minute & ", "
             t.Swipe(11)
             ' The first rule exports (there is no GetFormat.ini: a message says so), the second does not.
