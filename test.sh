@@ -10,14 +10,21 @@ out=tests/MelbeRio.Tests/bin/Debug/net48
 rc=0
 for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
     name=$(basename "$dll" .dll)
-    rm -f "$out/$name.xml"
-    (cd "$(dirname "$dll")" && timeout 1200 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$OLDPWD/$out/xunit.console.exe" "$name.dll" -noappdomain -parallel none -noshadow -xml "$OLDPWD/$out/$name.xml") || rc=1
+    # The results file decides; a run that ends without it (mono or libgdiplus crashing under
+    # Xvfb) is run once more, and fails the whole run if it ends so again.
+    for try in 1 2; do
+        rm -f "$out/$name.xml"
+        (cd "$(dirname "$dll")" && timeout 1200 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$OLDPWD/$out/xunit.console.exe" "$name.dll" -noappdomain -parallel none -noshadow -xml "$OLDPWD/$out/$name.xml") || true
+        [ -f "$out/$name.xml" ] && break
+    done
+    [ -f "$out/$name.xml" ] || { echo "$name: no results"; rc=1; }
 done
-python3 - "$out"/*.Tests.xml <<'PY'
+python3 - "$out"/*.Tests.xml <<'PY' || rc=1
 import sys, xml.etree.ElementTree as ET
 a = [x for f in sys.argv[1:] for x in ET.parse(f).getroot().findall("assembly")]
 passed = sum(int(x.get("passed")) for x in a)
 failed = sum(int(x.get("failed")) + int(x.get("errors", 0)) for x in a)
 print(f"{passed} passed, {failed} failed")
+sys.exit(1 if failed else 0)
 PY
 exit $rc
