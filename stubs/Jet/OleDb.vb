@@ -140,27 +140,15 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Function ExecuteNonQuery() As Integer
-            Try
-                Return ToSqlite().ExecuteNonQuery()
-            Catch ex As Exception
-                Throw New OleDbException(ex.Message, ex)
-            End Try
+            Return JetSql.Run(Function() ToSqlite().ExecuteNonQuery())
         End Function
 
         Public Function ExecuteScalar() As Object
-            Try
-                Return ToSqlite().ExecuteScalar()
-            Catch ex As Exception
-                Throw New OleDbException(ex.Message, ex)
-            End Try
+            Return JetSql.Run(Function() ToSqlite().ExecuteScalar())
         End Function
 
         Public Function ExecuteReader() As OleDbDataReader
-            Try
-                Return New OleDbDataReader(ToSqlite().ExecuteReader())
-            Catch ex As Exception
-                Throw New OleDbException(ex.Message, ex)
-            End Try
+            Return JetSql.Run(Function() New OleDbDataReader(ToSqlite().ExecuteReader()))
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
@@ -201,28 +189,12 @@ Namespace Global.System.Data.OleDb
             Me.New(New OleDbCommand(sql, connection))
         End Sub
 
-        Private Function Adapter() As SqliteDataAdapter
-            Try
-                Return New SqliteDataAdapter(command.ToSqlite())
-            Catch ex As Exception
-                Throw New OleDbException(ex.Message, ex)
-            End Try
-        End Function
-
         Public Function Fill(ByVal dataSet As DataSet, ByVal srcTable As String) As Integer
-            Try
-                Return Adapter().Fill(dataSet, srcTable)
-            Catch ex As Exception
-                Throw New OleDbException(ex.Message, ex)
-            End Try
+            Return JetSql.Run(Function() New SqliteDataAdapter(command.ToSqlite()).Fill(dataSet, srcTable))
         End Function
 
         Public Function Fill(ByVal dataTable As DataTable) As Integer
-            Try
-                Return Adapter().Fill(dataTable)
-            Catch ex As Exception
-                Throw New OleDbException(ex.Message, ex)
-            End Try
+            Return JetSql.Run(Function() New SqliteDataAdapter(command.ToSqlite()).Fill(dataTable))
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
@@ -235,6 +207,15 @@ Namespace Global.System.Data.OleDb
     ''' sortable form ('yyyy-MM-dd HH:mm:ss'; a time alone on 1899-12-30, as Jet keeps it).
     ''' </summary>
     Friend Module JetSql
+
+        ''' <summary>Runs work on SQLite; any failure comes out as the OleDbException that Jet raises.</summary>
+        Public Function Run(Of T)(ByVal work As Func(Of T)) As T
+            Try
+                Return work()
+            Catch ex As Exception
+                Throw New OleDbException(ex.Message, ex)
+            End Try
+        End Function
 
         Public Function Translate(ByVal sql As String, ByVal con As SqliteConnection) As String
             sql = Regex.Replace(sql, "'[^']*'|#([^#']+)#", Function(m) If(m.Value.StartsWith("'"), m.Value, "'" & CanonicalDate(m.Groups(1).Value) & "'"))
