@@ -227,13 +227,13 @@ Public Class DoorLog
                 Query = "SELECT * FROM (SELECT TOP " & topdata & " * FROM (Select Top " & (page * pagetotal).ToString & " DL.LOGID, DL.TERMINAL_ID, DL.LOG_DAY, DL.LOG_TIME, DL.USER_ID, DL.ACCESS_INDICATION, DL.VERIFICATION_SOURCE, DL.VERIFY, DL.FUNCTION_KEY, DL.SLAVE_TID, DL.DOOR_NUMBER,UD.EMPLOYEE_ID,UD.FIRSTNAME ,UD.LASTNAME,DP.DEPARTMENT_NAME,DS.DESIGNATION_NAME ,FK.DESCRIPTION ,FK.FKEY_NAME ,TI.TERMINAL_NAME" & _
                         " from ((((DoorLog as DL left join UserData as UD on DL.USER_ID = UD.USER_ID)left join Department as DP on UD.Department_id = DP.Department_id)left join Designation as DS" & _
                         " on UD.Designation_id = DS.Designation_id)left join TERMINALINFO as TI on DL.TERMINAL_ID = TI.TERMINAL_ID)left join FkeyData as FK on DL.Function_key=FK.Fkey_idx" & _
-                        " WHERE " & serch_SQL & " order by DL.LOGID desc, DL.LOG_DAY desc, DL.LOG_TIME desc, DL.USER_ID desc" & _
+                        " WHERE " & serch_SQL & " order by DL.LOG_DAY desc, DL.LOG_TIME desc" & _
                         ",DL.LOGID DESC) t ORDER BY LOG_DAY ASC,LOG_TIME ASC,DL.LOGID ASC) t1 ORDER BY LOG_DAY DESC,LOG_TIME DESC,DL.LOGID DESC"
             Else
                 Query = "SELECT * FROM (SELECT TOP " & topdata & " * FROM (Select Top " & (page * pagetotal).ToString & " DL.LOGID, DL.TERMINAL_ID, DL.LOG_DAY, DL.LOG_TIME, DL.USER_ID, DL.ACCESS_INDICATION, DL.VERIFICATION_SOURCE, DL.VERIFY, DL.FUNCTION_KEY, DL.SLAVE_TID, DL.DOOR_NUMBER,UD.EMPLOYEE_ID,UD.FIRSTNAME ,UD.LASTNAME,DP.DEPARTMENT_NAME,DS.DESIGNATION_NAME ,FK.DESCRIPTION ,FK.FKEY_NAME ,TI.TERMINAL_NAME" & _
                              " from ((((DoorLog as DL left join UserData as UD on DL.USER_ID = UD.USER_ID)left join Department as DP on UD.Department_id = DP.Department_id)left join Designation as DS" & _
                              " on UD.Designation_id = DS.Designation_id)left join TERMINALINFO as TI on DL.TERMINAL_ID = TI.TERMINAL_ID)left join FkeyData as FK on DL.Function_key=FK.Fkey_idx" & _
-                             " WHERE 1=1 order by DL.LOGID desc, DL.LOG_DAY desc, DL.LOG_TIME desc, DL.USER_ID desc,DL.LOGID DESC) t ORDER BY LOG_DAY ASC,LOG_TIME ASC,DL.LOGID ASC) t1 ORDER BY LOG_DAY DESC,LOG_TIME DESC,DL.LOGID DESC"
+                             " WHERE 1=1 order by DL.LOG_DAY desc, DL.LOG_TIME desc,DL.LOGID DESC) t ORDER BY LOG_DAY ASC,LOG_TIME ASC,DL.LOGID ASC) t1 ORDER BY LOG_DAY DESC,LOG_TIME DESC,DL.LOGID DESC"
 
             End If
 
@@ -633,8 +633,8 @@ Public Class DoorLog
             Query = Query & "1=1"
         End If
         '---------------------------------------------------------------------------------------------------------------------------------------
-        Query = Query + " order by DL.LOG_DAY desc, DL.LOG_TIME desc, DL.USER_ID desc" & _
-                ") t ORDER BY LOG_TIME ASC) t1 ORDER BY LOG_TIME DESC"
+        Query = Query + " order by DL.LOG_DAY desc, DL.LOG_TIME desc, DL.LOGID desc" & _
+                ") t ORDER BY LOG_DAY ASC,LOG_TIME ASC,DL.LOGID ASC) t1 ORDER BY LOG_DAY DESC,LOG_TIME DESC,DL.LOGID DESC"
 
         If Not RemoteDB.IsConnOK() Then RemoteDB.Data_Connect()
         RemoteDB.ExecuteSQL(Query, ds, "DoorLog")

@@ -100,6 +100,31 @@ Public Class LogBrowseTests
     End Sub
 
     <Fact>
+    Public Sub PagesShowEachLogOnceNewestFirstWhenIdsRunAgainstDates()
+        ' Logs 61-150 were loaded later but are older, one a day back from 2025-12-31 at 23:00; the odd ones are on terminal 001.
+        Program.Restart(People.Concat({Logs(60),
+            "WITH RECURSIVE c(x) AS (SELECT 61 UNION ALL SELECT x + 1 FROM c WHERE x < 150) " &
+            "INSERT INTO DoorLog (LOGID, TERMINAL_ID, LOG_DAY, LOG_TIME, USER_ID, ACCESS_INDICATION, VERIFICATION_SOURCE, VERIFY, FUNCTION_KEY, SLAVE_TID, DOOR_NUMBER) " &
+            "SELECT x, CASE x % 2 WHEN 1 THEN '001' ELSE '002' END, date('2025-12-31', '-' || (x - 61) || ' days') || ' 00:00:00', '1899-12-30 23:00:00', 1001, 'IN', 'CARD', 'ok', 0, 1, 0 FROM c"}).ToArray())
+        Dim f = OpenLogs()
+        Dim walk = Function() As List(Of Integer)
+                       Dim all As List(Of Integer) = Shown()
+                       While UI.Get(Function() f.ToolStripButton4.Enabled)
+                           UI.Run(Sub() f.ToolStripButton4.PerformClick())
+                           all.AddRange(Shown())
+                       End While
+                       Return all
+                   End Function
+        UI.Run(Sub() f.pagesize_cb.SelectedItem = "100")
+        Assert.Equal(Enumerable.Range(1, 60).Reverse().Concat(Enumerable.Range(61, 90)), walk())
+        UI.Run(Sub()
+                   f.Base_TerminalID.SetItemChecked(0, True)
+                   f.Query.PerformClick()
+               End Sub)
+        Assert.Equal(Enumerable.Range(1, 60).Reverse().Concat(Enumerable.Range(30, 45).Select(Function(i) 2 * i + 1)), walk())
+    End Sub
+
+    <Fact>
     Public Sub PagesAfterGotoTheLastPageAreFull()
         Program.Restart(People.Concat({Logs(1000)}).ToArray())
         Dim f = OpenLogs()
