@@ -464,6 +464,8 @@ Public Class MainForm
         TerminalInfo.WindowState = FormWindowState.Maximized
         TerminalInfo.ControlBox = False
         TerminalInfo.Show()
+        ' Polling, paused on Deactivate, resumes whenever the screen is shown again.
+        TerminalInfo.Timer.Enabled = True
     End Sub
 
     Private Sub Main_Department_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Main_Department.Click

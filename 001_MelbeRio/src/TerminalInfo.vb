@@ -563,7 +563,7 @@ Public Class TerminalInfo
     End Sub
 
     Private Sub TerminalInfo_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
-        ' Polling stops while the form is inactive and is only restarted by StyleChanged.
+        ' Polling stops while the form is inactive and is restarted by StyleChanged and the Terminal menu.
         Timer.Enabled = False
     End Sub
 

@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class TerminalRunTests
     <Fact>
-    Public Sub StatusColumnShowsOnlineForARunningTerminalAndOfflineForOneWithout()
+    Public Sub StatusColumnShowsOnlineForARunningTerminalAndOfflineForOneWithoutAlsoAfterComingBack()
         Using t As New TerminalStandIn(1)
             ' Nothing listens on 127.0.0.250.
             Program.Restart(t.Row(), t.Row(id:=2, address:="127.0.0.250"))
@@ -12,6 +12,11 @@ Public Class TerminalRunTests
             Dim screen As Form = UI.Get(Function() MelbeRio.My.MyProject.Forms.TerminalInfo)
             TerminalJobTests.WaitUntil(Function() TerminalJobTests.GridColumn(screen, "Status").All(Function(s) s <> ""))
             Assert.Equal({"Online", "Offline"}, TerminalJobTests.GridColumn(screen, "Status"))
+            ' Another screen, back to the Terminal screen, then the terminal stops: the next polls show it.
+            UI.Run(Sub() MelbeRio.My.MyProject.Forms.MainForm.Main_UserData.PerformClick())
+            UI.Run(Sub() MelbeRio.My.MyProject.Forms.MainForm.Main_TerminalInfo.PerformClick())
+            t.Dispose()
+            TerminalJobTests.WaitUntil(Function() TerminalJobTests.GridColumn(screen, "Status")(0) = "Offline")
         End Using
     End Sub
 
