@@ -209,15 +209,6 @@ Public Class down_user
                         If Not RemoteDB.IsConnOK() Then
                             RemoteDB.Data_Connect()
                         End If
-                        userinfo = RemoteDB.GetOneDataSet("UserData", "User_Id", UserId)
-                        ' Unlike the all-users path, an existing copy is deleted from both tables
-                        ' so that the downloaded record replaces it.
-                        If userinfo <> "0" Then
-                            UserId = "Delete From UserData Where User_Id = " & strOneUserid
-                            RemoteDB.Decide_Data(UserId)
-                            UserId = "Delete from userterm where user_id = " & strOneUserid
-                            RemoteDB.Decide_Data(UserId)
-                        End If
                         ' The user is requested only when the id appears in this terminal's list.
                         If Array.IndexOf(ApplyUsers, strOneUserid) <> -1 Then
                             Dim reValue As Integer = SCProtocol.GetUserDatas(ter_id, ip, iport_, 1, strOneUserid, UserInfo_down, User_Attr_down, RData_down, Parameter.Language)
@@ -228,6 +219,15 @@ Public Class down_user
                                 End While
                             End If
                             If reValue = 0 Then
+                                userinfo = RemoteDB.GetOneDataSet("UserData", "User_Id", UserId)
+                                ' Unlike the all-users path, an existing copy is deleted from both tables
+                                ' so that the downloaded record replaces it.
+                                If userinfo <> "0" Then
+                                    UserId = "Delete From UserData Where User_Id = " & strOneUserid
+                                    RemoteDB.Decide_Data(UserId)
+                                    UserId = "Delete from userterm where user_id = " & strOneUserid
+                                    RemoteDB.Decide_Data(UserId)
+                                End If
                                 ht.Add("user_pw", User_Attr_down(2))
                                 ht.Add("firstname", User_Attr_down(0))
                                 ht.Add("Employee_id", User_Attr_down(1))

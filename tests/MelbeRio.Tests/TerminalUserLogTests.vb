@@ -62,7 +62,7 @@ Public Class TerminalUserLogTests
     End Sub
 
     <Fact>
-    Public Sub DownloadAllUsersAddsThoseNotInTheDatabase()
+    Public Sub DownloadAllUsersAddsThoseNotInTheDatabaseAndOneUserReplacesOnlyAUserTheTerminalHolds()
         Using t As New TerminalStandIn(1)
             Program.Restart(t.Row(), User(11, 1), User(12, 1))
             Dim screen As Form = Menu("Main_UserData_Click", "UserData")
@@ -78,6 +78,21 @@ Public Class TerminalUserLogTests
             Assert.Equal("E12", Program.Scalar("SELECT EMPLOYEE_ID FROM UserData WHERE USER_ID = 12"))
             Assert.Equal(2L, Program.Scalar("SELECT COUNT(*) FROM UserTerm WHERE TERMINAL_ID = '1'"))
             Assert.Contains("12", TerminalJobTests.GridColumn(screen, "re_user_id"))
+
+            ' One user: 13 is not on the terminal and stays as it is; 11 is, and the terminal's record replaces the changed one.
+            Program.Execute(User(13, 1))
+            Program.Execute("UPDATE UserData SET FIRSTNAME = 'Changed' WHERE USER_ID = 11")
+            For Each id As String In {"13", "11"}
+                TerminalJobTests.Dialog("down_user", Sub() TerminalJobTests.Tool(screen, 5), Sub(f)
+                                                                                                 CheckAllTerminals(f)
+                                                                                                 UI.Find(Of RadioButton)(f, "Radio2").Checked = True
+                                                                                                 UI.Find(Of TextBox)(f, "TextBox1").Text = id
+                                                                                                 UI.Click(f, "Download")
+                                                                                             End Sub)
+            Next
+            Assert.Contains(MelbeRio.Parameter.ini("User_id") & MelbeRio.Parameter.ini("INITT") & "!", UI.Messages)
+            Assert.Equal("Ann13", Program.Scalar("SELECT FIRSTNAME FROM UserData WHERE USER_ID = 13"))
+            Assert.Equal("Ann11", Program.Scalar("SELECT FIRSTNAME FROM UserData WHERE USER_ID = 11"))
         End Using
     End Sub
 
