@@ -755,7 +755,7 @@ Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Copies BF.Mdb into Bak\BF.Mdb, creating the folder if needed. If that file exists, Yes
+    ''' Copies BF.mdb into Bak/BF.mdb, creating the folder if needed. If that file exists, Yes
     ''' overwrites it and No asks for another target. Cancelling that dialog copies nothing.
     ''' </summary>
     Private Sub Main_Backup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Main_Backup.Click
@@ -764,7 +764,7 @@ Public Class MainForm
         If IO.Directory.Exists("Bak") = False Then
             IO.Directory.CreateDirectory("Bak")
         End If
-        If IO.File.Exists("Bak/BF.Mdb") Then
+        If IO.File.Exists("Bak/BF.mdb") Then
 
             result = MsgBox("The file had exist" & vbCrLf & "Is cover this file!", MsgBoxStyle.YesNo, "Check the file want cover")
             If result = MsgBoxResult.No Then
@@ -783,8 +783,8 @@ Public Class MainForm
             End If
         End If
         ' CopyTo overwrites the target. Both paths are relative to the working directory.
-        fi.CopyTo("Bak/BF.Mdb", True)
-        If IO.File.Exists("Bak/BF.Mdb") Then
+        fi.CopyTo("Bak/BF.mdb", True)
+        If IO.File.Exists("Bak/BF.mdb") Then
             MsgBox(Parameter.ini("BDIS") & "!")
         Else
             MsgBox(Parameter.ini("BDIF") & "!", MsgBoxStyle.Critical)

@@ -22,7 +22,7 @@ Public Class Restore
             Try
 
                 Dim f As New System.IO.FileInfo(TextBox1.Text)
-                ' Overwrites the working database BF.Mdb in the program folder with the chosen
+                ' Overwrites the working database BF.mdb in the program folder with the chosen
                 ' file.
                 f.CopyTo(mydir + "/BF.mdb", True)
                 MsgBox(Parameter.ini("REIS") & "!")
