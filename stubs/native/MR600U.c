@@ -82,14 +82,13 @@ int MF_Anticoll(int hPort, uint8_t bytCnt, uint8_t *pSnr)
     (void)bytCnt;
     if (!valid(hPort) || !card_active || pSnr == NULL)
         return 0;
-    memcpy(pSnr, card_serial, 4);
-    return 1;
+    return card_serial(pSnr);
 }
 
 /* Selects the card whose serial is pSnr; pSak gets its SAK (08). */
 int MF_Select(int hPort, const uint8_t *pSnr, uint8_t *pSak)
 {
-    if (!valid(hPort) || !card_active || pSnr == NULL || memcmp(pSnr, card_serial, 4) != 0)
+    if (!valid(hPort) || !card_active || !card_serial_is(pSnr))
         return 0;
     card_selected = 1;
     auth_sector = -1;
@@ -105,8 +104,8 @@ int MF_AuthKey(int hPort, uint8_t bytMode, const uint8_t *pSnr, const uint8_t *p
     if (!valid(hPort) || !card_selected)
         return 0;
     auth_sector = -1;
-    if (bytMode != MF_KEY_A || argBlock >= CARD_BLOCKS || pSnr == NULL
-        || memcmp(pSnr, card_serial, 4) != 0 || !card_key_a_matches(argBlock / 4, pKey)) {
+    if (bytMode != MF_KEY_A || argBlock >= CARD_BLOCKS
+        || !card_serial_is(pSnr) || !card_key_a_matches(argBlock / 4, pKey)) {
         card_reset();
         return 0;
     }

@@ -66,16 +66,17 @@ short dc_exit(int icdev)
  * the first serial byte the least significant. */
 short dc_card(int icdev, short mode, int *snr)
 {
+    uint8_t serial[4];
     (void)mode;
     if (!valid(icdev))
         return DC_ERR_HANDLE;
     card_selected = 0;
     auth_sector = -1;
-    if (!card_present())
+    if (!card_serial(serial))
         return DC_ERR_NOCARD;
     if (snr != NULL)
-        *snr = (int)((uint32_t)card_serial[0] | (uint32_t)card_serial[1] << 8
-                     | (uint32_t)card_serial[2] << 16 | (uint32_t)card_serial[3] << 24);
+        *snr = (int)((uint32_t)serial[0] | (uint32_t)serial[1] << 8
+                     | (uint32_t)serial[2] << 16 | (uint32_t)serial[3] << 24);
     card_selected = 1;
     return DC_OK;
 }

@@ -7,13 +7,14 @@
  * 64 blocks of 16 bytes, block n at offset n*16. Every operation opens the file,
  * so both readers (and a restarted program) see the same card. If the file is
  * missing it is created blank:
- *   block 0        manufacturer block: serial (4 bytes), BCC (xor of the serial),
- *                  SAK 08, ATQA 04 00, then "STAND-IN" as manufacturer data;
- *                  read-only, as on a real card
+ *   block 0        manufacturer block: serial (4 bytes, 3C 0A 5E B2 on a blank
+ *                  card), BCC (xor of the serial), SAK 08, ATQA 04 00, then
+ *                  "STAND-IN" as manufacturer data; read-only, as on a real card
  *   sector trailer (blocks 3, 7, ..., 63): key A FF FF FF FF FF FF,
  *                  access bits FF 07 80 69, key B FF FF FF FF FF FF
  *   other blocks   00 x 16
- * A file of another size counts as no card on the reader.
+ * A file of another size counts as no card on the reader. Both readers take the
+ * card's serial from block 0, so other bytes there present another card.
  *
  * As on a real card, authentication checks the key given against key A
  * (trailer bytes 0-5) of the sector, and reading a trailer returns key A as
@@ -35,8 +36,8 @@
 #define CARD_BLOCK_SIZE 16
 #define CARD_SIZE (CARD_BLOCKS * CARD_BLOCK_SIZE)
 
-/* The card's fixed serial, in the order the card sends it (byte 0 first). */
-static const uint8_t card_serial[4] = { 0x3C, 0x0A, 0x5E, 0xB2 };
+/* A blank card's serial, in the order the card sends it (byte 0 first). */
+static const uint8_t blank_serial[4] = { 0x3C, 0x0A, 0x5E, 0xB2 };
 
 static int card_is_trailer(int block) { return block % 4 == 3; }
 
@@ -47,8 +48,8 @@ static void card_blank(uint8_t image[CARD_SIZE])
         0xFF, 0xFF, 0xFF, 0xFF, 0xFF, 0xFF };
     int b;
     memset(image, 0, CARD_SIZE);
-    memcpy(image, card_serial, 4);
-    image[4] = card_serial[0] ^ card_serial[1] ^ card_serial[2] ^ card_serial[3];
+    memcpy(image, blank_serial, 4);
+    image[4] = blank_serial[0] ^ blank_serial[1] ^ blank_serial[2] ^ blank_serial[3];
     image[5] = 0x08;            /* SAK: Mifare Classic 1K */
     image[6] = 0x04;            /* ATQA */
     image[7] = 0x00;
@@ -134,6 +135,23 @@ static int card_write_block(int block, const uint8_t in[CARD_BLOCK_SIZE])
          && fflush(f) == 0;
     fclose(f);
     return ok;
+}
+
+/* The card's serial: bytes 0-3 of block 0. Returns 1 on success. */
+static int card_serial(uint8_t out[4])
+{
+    uint8_t block0[CARD_BLOCK_SIZE];
+    if (!card_load_block(0, block0))
+        return 0;
+    memcpy(out, block0, 4);
+    return 1;
+}
+
+/* 1 if snr (4 bytes) is the serial of the card on the reader. */
+static int card_serial_is(const uint8_t *snr)
+{
+    uint8_t serial[4];
+    return snr != NULL && card_serial(serial) && memcmp(snr, serial, 4) == 0;
 }
 
 /* 1 if key (6 bytes) is key A of the sector, as stored in its trailer. */

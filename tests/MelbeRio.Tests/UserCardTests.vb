@@ -123,7 +123,7 @@ Public Class UserCardTests
     End Sub
 
     <Fact>
-    Public Sub AddReadsTheSameCardIdWithTheMr601U()
+    Public Sub AddReadsTheSameCardIdWithTheMr601UAndAnotherCardsIdWithEachReader()
         Fresh()
         Dialog(0, Sub(f) UseReader(f, 1))
         Dialog(0, Sub(f)
@@ -134,6 +134,19 @@ Public Class UserCardTests
                   End Sub)
         Assert.Equal({MelbeRio.Parameter.ini("ADIS")}, UI.Messages.ToArray())
         Assert.Equal(4L, Program.Scalar("SELECT WORK_MODE FROM UserData WHERE USER_ID = " & CardId))
+
+        ' Another card: serial 11 22 33 44 (and its BCC) in block 0.
+        Dim card As Byte() = IO.File.ReadAllBytes(CardFile)
+        Array.Copy(New Byte() {&H11, &H22, &H33, &H44, &H44}, card, 5)
+        IO.File.WriteAllBytes(CardFile, card)
+        Dialog(0, Sub(f)
+                      Assert.Equal("1144201745", Text(f, "User_Id"))
+                      Pick(f, "Work_Mode", "Card")
+                      UI.Click(f, "Set_UserData")
+                  End Sub)
+        Dialog(0, Sub(f) UseReader(f, 0))
+        Dialog(0, Sub(f) Assert.Equal("1144201745", Text(f, "User_Id")))
+        Assert.Equal(2L, Program.Scalar("SELECT COUNT(*) FROM UserData WHERE USER_ID IN (" & CardId & ", 1144201745)"))
     End Sub
 
     <Fact>
