@@ -74,6 +74,20 @@ Module Program
         gv.DataBind()
         Console.WriteLine("SetFormat: CssClass " & gv.CssClass & ", AutoGenerateColumns " & gv.AutoGenerateColumns)
         Console.WriteLine("GridView HTML = " & web.ControlToHTML(gv).Replace(vbCrLf, "").Replace(vbLf, "").Replace(vbTab, ""))
+
+        ' The page-bound members in their host: ASP.NET serves site/Default.aspx, whose page class calls them.
+        Dim site As Site = Site.Start("site")
+        ' A request with a value for the page's TextBox: the values the page shows, then its stylesheet link,
+        ' TextBox and alert scripts as they are sent.
+        Dim page As String = site.Request("name=new")
+        Console.WriteLine(Regex.Match(page, "<pre>(.*)</pre>", RegexOptions.Singleline).Groups(1).Value.Trim())
+        For Each sent As Match In Regex.Matches(page, "<link[^>]*>|<input type=""text""[^>]*>|alert\(.*;")
+            Console.WriteLine("in the page: " & sent.Value)
+        Next
+        ' Requests asking for the export, in its two forms: the response's type, file name and body.
+        For Each query As String In {"excel=1", "excel=Doors"}
+            Console.WriteLine("Request(" & query & ") = " & site.Request(query).Replace(vbTab, "").Replace(vbLf, " "))
+        Next
     End Sub
 
 End Module
