@@ -39,8 +39,11 @@ Public Class SitePage
         doors.Rows.Add("2", "Back")
         gvDoors.DataSource = doors
         gvDoors.DataBind()
-        If Request("excel") = "1" Then cydaLor.Web.Control.General.Instance.ExportExcel(gvDoors)
-        If Request("excel") IsNot Nothing Then cydaLor.Web.Control.General.Instance.ExportExcel(gvDoors, Request("excel"))
+        If Request("excel") = "1" Then
+            cydaLor.Web.Control.General.Instance.ExportExcel(gvDoors)
+        ElseIf Request("excel") IsNot Nothing Then
+            cydaLor.Web.Control.General.Instance.ExportExcel(gvDoors, Request("excel"))
+        End If
     End Sub
 
     ' The grid is exported from inside the page's form, which ASP.NET allows once this check is passed over.

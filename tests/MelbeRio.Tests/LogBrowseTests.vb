@@ -102,10 +102,8 @@ Public Class LogBrowseTests
     <Fact>
     Public Sub PagesShowEachLogOnceNewestFirstWhenIdsRunAgainstDates()
         ' Logs 61-150 were loaded later but are older, one a day back from 2025-12-31 at 23:00; the odd ones are on terminal 001.
-        Program.Restart(People.Concat({Logs(60),
-            "WITH RECURSIVE c(x) AS (SELECT 61 UNION ALL SELECT x + 1 FROM c WHERE x < 150) " &
-            "INSERT INTO DoorLog (LOGID, TERMINAL_ID, LOG_DAY, LOG_TIME, USER_ID, ACCESS_INDICATION, VERIFICATION_SOURCE, VERIFY, FUNCTION_KEY, SLAVE_TID, DOOR_NUMBER) " &
-            "SELECT x, CASE x % 2 WHEN 1 THEN '001' ELSE '002' END, date('2025-12-31', '-' || (x - 61) || ' days') || ' 00:00:00', '1899-12-30 23:00:00', 1001, 'IN', 'CARD', 'ok', 0, 1, 0 FROM c"}).ToArray())
+        Program.Restart(People.Concat({Logs(60)}).Concat(Enumerable.Range(61, 90).Select(
+            Function(x) Log(x, If(x Mod 2 = 1, "001", "002"), New Date(2025, 12, 31).AddDays(61 - x).ToString("yyyy-MM-dd"), "23:00:00", 1001))).ToArray())
         Dim f = OpenLogs()
         Dim walk = Function() As List(Of Integer)
                        Dim all As List(Of Integer) = Shown()

@@ -30,6 +30,16 @@ Public Class TerminalUserLogTests
                                                                                 End Sub)
     End Sub
 
+    ''' <summary>Downloads every user of the stand-in's terminal, or the one user id given.</summary>
+    Private Shared Sub Download(ByVal screen As Form, Optional ByVal id As String = Nothing)
+        TerminalJobTests.Dialog("down_user", Sub() TerminalJobTests.Tool(screen, 5), Sub(f)
+                                                                                         CheckAllTerminals(f)
+                                                                                         UI.Find(Of RadioButton)(f, If(id Is Nothing, "Radio1", "Radio2")).Checked = True
+                                                                                         If id IsNot Nothing Then UI.Find(Of TextBox)(f, "TextBox1").Text = id
+                                                                                         UI.Click(f, "Download")
+                                                                                     End Sub)
+    End Sub
+
     <Fact>
     Public Sub UploadUsersSkipsARegisteredUserWhoseOverwriteIsZero()
         Using t As New TerminalStandIn(1)
@@ -69,11 +79,7 @@ Public Class TerminalUserLogTests
             UserDialog(screen, 3, "Up_User", "Send", "11", "12")
             Program.Execute("DELETE FROM UserData WHERE USER_ID = 12")
             Program.Execute("DELETE FROM UserTerm")
-            TerminalJobTests.Dialog("down_user", Sub() TerminalJobTests.Tool(screen, 5), Sub(f)
-                                                                                             CheckAllTerminals(f)
-                                                                                             UI.Find(Of RadioButton)(f, "Radio1").Checked = True
-                                                                                             UI.Click(f, "Download")
-                                                                                         End Sub)
+            Download(screen)
             Assert.Equal("Ann12", Program.Scalar("SELECT FIRSTNAME FROM UserData WHERE USER_ID = 12"))
             Assert.Equal("E12", Program.Scalar("SELECT EMPLOYEE_ID FROM UserData WHERE USER_ID = 12"))
             Assert.Equal(2L, Program.Scalar("SELECT COUNT(*) FROM UserTerm WHERE TERMINAL_ID = '1'"))
@@ -82,14 +88,8 @@ Public Class TerminalUserLogTests
             ' One user: 13 is not on the terminal and stays as it is; 11 is, and the terminal's record replaces the changed one.
             Program.Execute(User(13, 1))
             Program.Execute("UPDATE UserData SET FIRSTNAME = 'Changed' WHERE USER_ID = 11")
-            For Each id As String In {"13", "11"}
-                TerminalJobTests.Dialog("down_user", Sub() TerminalJobTests.Tool(screen, 5), Sub(f)
-                                                                                                 CheckAllTerminals(f)
-                                                                                                 UI.Find(Of RadioButton)(f, "Radio2").Checked = True
-                                                                                                 UI.Find(Of TextBox)(f, "TextBox1").Text = id
-                                                                                                 UI.Click(f, "Download")
-                                                                                             End Sub)
-            Next
+            Download(screen, "13")
+            Download(screen, "11")
             Assert.Contains(MelbeRio.Parameter.ini("User_id") & MelbeRio.Parameter.ini("INITT") & "!", UI.Messages)
             Assert.Equal("Ann13", Program.Scalar("SELECT FIRSTNAME FROM UserData WHERE USER_ID = 13"))
             Assert.Equal("Ann11", Program.Scalar("SELECT FIRSTNAME FROM UserData WHERE USER_ID = 11"))
