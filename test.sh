@@ -14,7 +14,8 @@ for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
     # Xvfb) is run once more, and fails the whole run if it ends so again.
     for try in 1 2; do
         rm -f "$out/$name.xml"
-        (cd "$(dirname "$dll")" && timeout 1200 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$OLDPWD/$out/xunit.console.exe" "$name.dll" -noappdomain -parallel none -noshadow -xml "$OLDPWD/$out/$name.xml") || true
+        # no-gdb-backtrace: a native crash ends mono at once instead of hanging in its crash reporter.
+        (cd "$(dirname "$dll")" && MONO_DEBUG=no-gdb-backtrace timeout 1200 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$OLDPWD/$out/xunit.console.exe" "$name.dll" -noappdomain -parallel none -noshadow -xml "$OLDPWD/$out/$name.xml") || true
         [ -f "$out/$name.xml" ] && break
     done
     [ -f "$out/$name.xml" ] || { echo "$name: no results"; rc=1; }

@@ -33,6 +33,9 @@ Public Class DoorLog
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
+        ' Mono lays the page box out at its TextBox's preferred width, which is 0 there. This keeps
+        ' the designer's width of 100.
+        ToolStripTextBox1.TextBox.MinimumSize = New Size(100, 0)
 
         ' Must run before the texts below are set, because it creates ToolStrip items 0 to 7 in
         ' the order they are addressed there.
@@ -1021,7 +1024,7 @@ Public Class DoorLog
     ''' <summary>
     ''' Sets the pager buttons from page and pagemax. The first page disables back, the last page
     ''' disables forward, a single page disables everything including Goto, and a middle page
-    ''' enables all.
+    ''' enables all. The page box takes typing exactly when Goto is enabled.
     ''' </summary>
     Public Sub ModPage()
         Try
@@ -1052,6 +1055,7 @@ Public Class DoorLog
                 ToolStripButton5.Enabled = True
                 ToolStripButton3.Enabled = True
             End If
+            ToolStripTextBox1.ReadOnly = Not ToolStripButton3.Enabled
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try

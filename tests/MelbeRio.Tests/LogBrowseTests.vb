@@ -124,8 +124,14 @@ Public Class LogBrowseTests
 
     <Fact>
     Public Sub PagesAfterGotoTheLastPageAreFull()
-        Program.Restart(People.Concat({Logs(1000)}).ToArray())
+        ' Started with one page, the page box takes no typing; Get All after logs for two pages opens it.
+        Program.Restart(People)
         Dim f = OpenLogs()
+        Assert.True(UI.Get(Function() f.ToolStripTextBox1.ReadOnly))
+        Program.Execute(Logs(1000))
+        UI.Run(Sub() f.ToolStrip.Items(3).PerformClick())
+        Assert.False(UI.Get(Function() f.ToolStripTextBox1.ReadOnly))
+        Assert.Equal(100, UI.Get(Function() f.ToolStripTextBox1.Width))
         UI.Run(Sub()
                    f.ToolStripTextBox1.Text = "2"
                    f.ToolStripButton3.PerformClick()
