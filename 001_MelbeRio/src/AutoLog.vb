@@ -105,6 +105,7 @@ Public Class AutoLog
                 End If
             Next
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
 
 
         End Try
@@ -113,7 +114,7 @@ Public Class AutoLog
         Dim i As Integer = 0
         Dim j As Integer = 0
         Dim msgboxresults As Integer
-        Dim flag As Boolean = False
+        Dim flag As Boolean = True
         Dim Hash As New Hashtable
         ' Ticks are counted before asking, so with no tick the user is warned and nothing is
         ' deleted.
@@ -134,8 +135,8 @@ Public Class AutoLog
                     ' after each call so the next Add does not hit a duplicate key.
                     Hash.Add(DataGridView1.Columns("AutoID").Name.ToString, DataGridView1.Rows(i).Cells("AutoID").Value)
                     If RemoteDB.IsConnOK = False Then RemoteDB.Data_Connect()
-                    ' flag keeps only the result of the last row deleted.
-                    flag = RemoteDB.Data("Del", "AutoLog", Hash, Nothing)
+                    ' flag stays True only while every row so far has been deleted.
+                    flag = RemoteDB.Data("Del", "AutoLog", Hash, Nothing) And flag
                     j = j + 1
                     Hash.Clear()
                 End If
@@ -193,10 +194,12 @@ Public Class AutoLog
     End Sub
 
     ''' <summary>
-    ''' A click anywhere on a row flips the tick of the current row.
+    ''' A click on a row outside the tick box flips the tick of the current row; the grid ticks the
+    ''' box itself.
     ''' </summary>
     Private Sub DataGridView1_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseClick
 
+        If e.RowIndex < 0 OrElse e.ColumnIndex = 0 Then Exit Sub
         If (DataGridView1.Rows.Count <> 0) Then
             Dim index As Integer = DataGridView1.CurrentRow.Index
             If (DataGridView1.Rows(index).Cells(0).Value) Then
@@ -249,6 +252,7 @@ Public Class AutoLog
 
             Try
 
+                My.Computer.FileSystem.WriteAllText(sj, "", False, System.Text.Encoding.Default)
                 For i As Integer = 0 To Datatable.Rows.Count - 1
 
                     Dim row As DataRow = Datatable.Rows(i) 'Getting Each Row of Data Table 
@@ -264,8 +268,7 @@ Public Class AutoLog
                         
                     Next
                     Road = Data.ToString
-                    ' Every row is appended, so a file that already exists keeps its old text and
-                    ' the new lines follow it.
+                    ' Every row is appended to the file, which was emptied before the loop.
                     My.Computer.FileSystem.WriteAllText(sj, Road, True, System.Text.Encoding.Default)
                     Data = ""
                 Next
