@@ -152,6 +152,8 @@ Module CommonTool
                         StrArr(j) = CStr(TmpStr_(m))
                         j += 1
                     Next
+                    TmpStr_ = CStr(str(i))
+                    TmpStrName_ = Nothing
                 End If
             ElseIf IsFunction = True AndAlso CStr(str(i)) = ")" Then
                 TmpStr_ += CStr(str(i))
@@ -176,8 +178,8 @@ Module CommonTool
         Next
         '·ÀáÆèì휃ê°°
         If IsFunction = True Then
-            For k As Integer = 0 To TmpStrName_.Length - 1
-                StrArr(j) = CStr(TmpStrName_(k))
+            For k As Integer = 0 To TmpStr_.Length - 1
+                StrArr(j) = CStr(TmpStr_(k))
                 j += 1
             Next
             IsFunction = False
@@ -346,6 +348,7 @@ Module CommonTool
                 ' The Jet 4.0 OLE DB provider is only available to 32-bit processes.
                 Dim xcat As Object = CreateObject("ADOX.Catalog")
                 xcat.Create("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Road & "Log.mdb")
+                xcat.ActiveConnection.Close()
             End If
             Try
                 oOLEDBConn.ConnectionString = "Provider = Microsoft.Jet.OLEDB.4.0; Jet OLEDB:Database Password=YOUR_DB_PASSWORD ; Data Source = " & Road & "Log.mdb;"
@@ -438,6 +441,7 @@ Module CommonTool
                     oOLEDBComm.CommandText = tstr
                     oOLEDBComm.ExecuteNonQuery()
                 Catch ex As Exception
+                    oOLEDBConn.Close()
                     SaveTypeFile = False
                     Exit Function
                 End Try
@@ -715,6 +719,7 @@ Module CommonTool
                     Try
                         oOLEDBComm.ExecuteNonQuery()
                     Catch ex As Exception
+                        oOLEDBConn.Close()
                         SaveTypeFile = False
                         Exit Function
                     End Try
@@ -798,6 +803,7 @@ Module CommonTool
             If IO.File.Exists(Road & "Log.mdb") = False Then
                 Dim xcat As Object = CreateObject("ADOX.Catalog")
                 xcat.Create("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Road & "Log.mdb")
+                xcat.ActiveConnection.Close()
             End If
             Try
                 oOLEDBConn.ConnectionString = "Provider = Microsoft.Jet.OLEDB.4.0; Jet OLEDB:Database Password=YOUR_DB_PASSWORD ; Data Source = " & Road & "Log.mdb;"
@@ -878,6 +884,7 @@ Module CommonTool
                     oOLEDBComm.CommandText = tstr
                     oOLEDBComm.ExecuteNonQuery()
                 Catch ex As Exception
+                    oOLEDBConn.Close()
                     SaveTypeFile = False
                     Exit Function
                 End Try
@@ -1123,6 +1130,7 @@ Module CommonTool
                     Try
                         oOLEDBComm.ExecuteNonQuery()
                     Catch ex As Exception
+                        oOLEDBConn.Close()
                         SaveTypeFile = False
                         Exit Function
                     End Try
@@ -1408,6 +1416,7 @@ Module CommonTool
                     Exit While
                 End If
             End While
+            ioStreamReader.Close()
             ' The count includes items the caller already put in list, so a non-empty list returns
             ' True even for an empty file.
             bRet = If(list.Count > 0, True, False)
@@ -1428,6 +1437,7 @@ Module CommonTool
                     Exit While
                 End If
             End While
+            ioStreamReader.Close()
             ' As above, items already in the ListBox count toward the True result.
             bRet = If(LB.Items.Count > 0, True, False)
         End If
