@@ -142,15 +142,13 @@ Public Class Down_DoorLog
                             RecMess += ini.Item("Terminal") & " " & driver_id & ini.Item("INL") & vbCrLf
 
                         Else
-                            ' Clearing the terminal depends only on the check box, not on
-                            ' ErrorNum. It runs in both branches, including when some records
-                            ' failed to save.
+                            ' Clearing the terminal depends on the check box and on ErrorNum.
+                            ' It runs only when every record was saved.
                             If ErrorNum = 0 Then
                                 RecMess += ini.Item("Terminal") & " " & driver_id & ini.Item("Total") & " : " & (UBound(logs) + 1) & ini.Item("Log1") & vbCrLf
                                 If CheckBox1.Checked = True Then SCProtocol.DelAllHistorys(driver_id, ip, port, 1)
                             Else
                                 RecMess += ini.Item("Terminal") & " " & driver_id & ini.Item("SL") & " : " & SucNum & ini.Item("Log1") & " " & ini.Item("EL") & " : " & ErrorNum & ini.Item("Log1") & vbCrLf
-                                If CheckBox1.Checked = True Then SCProtocol.DelAllHistorys(driver_id, ip, port, 1)
                             End If
                         End If
                     End If
