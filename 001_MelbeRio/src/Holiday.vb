@@ -111,14 +111,14 @@ Public Class Holiday
                     If IsConnOK() = False Then Data_Connect()
                     ' The connection opened by the first checked row stays open for the rest of
                     ' the loop and is closed only after it.
-                    Status = Data("Del", "Holiday", HolidayDatas, Nothing)
+                    Status = Data("Del", "Holiday", HolidayDatas, Nothing) And (Sucessfully = 0 OrElse Status)
                     Sucessfully += 1
                     HolidayDatas.Clear()
                 End If
                 i += 1
             End While
             Data_Close()
-            ' Status keeps only the last Data result. Sucessfully counts checked rows sent, not
+            ' Status is true only when every Data call succeeded. Sucessfully counts checked rows sent, not
             ' confirmed deletions, and zero means nothing was checked.
             If Status Then
                 MsgBox(Parameter.ini.Item("LogDeleted") & "!")
