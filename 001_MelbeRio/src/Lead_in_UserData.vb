@@ -267,8 +267,7 @@ Public Class Lead_in_UserData
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' New Byte(383) sets the upper bound to 383, so each buffer holds 384 bytes. A zero-filled
-        ' buffer means "no finger template": FingerData1(0) = 0 is what the register_mode choice
-        ' below tests.
+        ' buffer means "no finger template". The register_mode choice below tests finger_num.
         Dim FingerData1 As Byte() = New Byte(383) {}
         Dim FingerData2 As Byte() = New Byte(383) {}
         Dim str1 As String
@@ -332,13 +331,16 @@ Public Class Lead_in_UserData
                         End If
 
                     ElseIf CheckBox15.Checked Then
-                        ' This branch does not test the cell for emptiness. A DBNull value cannot
-                        ' be assigned to Byte(), so it throws.
-                        FingerData1 = dr(Finger1.Text)
-                        finger_num = 1
+                        ' An empty or DBNull cell leaves the zeroed buffer and finger_num at 0.
+                        If dr(Finger1.Text).ToString <> "" Then
+                            FingerData1 = dr(Finger1.Text)
+                            finger_num = 1
+                        End If
                     ElseIf CheckBox16.Checked Then
-                        FingerData1 = dr(Finger2.Text)
-                        finger_num = 1
+                        If dr(Finger2.Text).ToString <> "" Then
+                            FingerData1 = dr(Finger2.Text)
+                            finger_num = 1
+                        End If
 
                     End If
 OVERS:
@@ -433,14 +435,14 @@ OVERS:
 
                     ' register_mode comes from what this row supplies: no finger and no password
                     ' gives 4, password only gives 2, finger only gives 1, both give 3. A finger
-                    ' counts as present when the first byte of FingerData1 is non-zero.
-                    If FingerData1(0) = 0 And Temppw = "" Then
+                    ' counts as present when finger_num is above zero.
+                    If finger_num = 0 And Temppw = "" Then
                         HT.Add("register_mode", 4)
 
-                    ElseIf FingerData1(0) = 0 And Temppw <> "" Then
+                    ElseIf finger_num = 0 And Temppw <> "" Then
                         HT.Add("register_mode", 2)
 
-                    ElseIf FingerData1(0) <> 0 And Temppw = "" Then
+                    ElseIf finger_num <> 0 And Temppw = "" Then
                         HT.Add("register_mode", 1)
 
                     Else
