@@ -126,8 +126,8 @@ Public Class Log_Start_End
                 Or MelbeRioContext.Current.CardManage.CardMode = CardMode.Hex Then
                 Me.TextBox1.Enabled = False
             Else
-                Me.txtCompanyId.Enabled = True
-                Me.txtIdentityId.Enabled = True
+                Me.txtCompanyId.Enabled = False
+                Me.txtIdentityId.Enabled = False
 
             End If
             dep1.Enabled = True
@@ -277,12 +277,12 @@ Public Class Log_Start_End
                 End If
 
                 ' BETWEEN includes both days. Testing DL.Log_Day drops users with no door log rows
-                ' despite the LEFT JOIN. The "/" in the pattern is replaced by the current
-                ' culture's date separator inside the # literal.
-                Log_SQL = Log_SQL + " DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy / MM / dd").ToString + "# and #" + Format(End_Date.Value.Date, "yyyy / MM / dd").ToString + "# "
+                ' despite the LEFT JOIN. The "/" in the pattern is quoted, so it stays a slash
+                ' inside the # literal.
+                Log_SQL = Log_SQL + " DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# and #" + Format(End_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# "
 
             Else
-                Log_SQL = Log_SQL + " where DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy / MM / dd").ToString + "# and #" + Format(End_Date.Value.Date, "yyyy / MM / dd").ToString + "# "
+                Log_SQL = Log_SQL + " where DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# and #" + Format(End_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# "
             End If
             If fkey_state.Checked = True Then
                 ' FUNCTION_KEY is compared with a bare number built by functionkey from the two
@@ -327,10 +327,10 @@ Public Class Log_Start_End
                             Log_SQL = Microsoft.VisualBasic.Left(Log_SQL, Log_SQL.Length - 3) + ")"
                         End If
 
-                        Log_SQL = Log_SQL + " and DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy / MM / dd").ToString + "# and #" + Format(End_Date.Value.Date, "yyyy / MM / dd").ToString + "# "
+                        Log_SQL = Log_SQL + " and DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# and #" + Format(End_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# "
 
                     Else
-                        Log_SQL = Log_SQL + "  and DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy / MM / dd").ToString + "# and #" + Format(End_Date.Value.Date, "yyyy / MM / dd").ToString + "# "
+                        Log_SQL = Log_SQL + "  and DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# and #" + Format(End_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# "
                     End If
 
                     If fkey_state.Checked = True Then
@@ -387,9 +387,9 @@ Public Class Log_Start_End
                         Log_SQL = Microsoft.VisualBasic.Left(Log_SQL, Log_SQL.Length - 3) + ")"
                     End If
 
-                    Log_SQL = Log_SQL + " and DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy / MM / dd").ToString + "# and #" + Format(End_Date.Value.Date, "yyyy / MM / dd").ToString + "# "
+                    Log_SQL = Log_SQL + " and DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# and #" + Format(End_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# "
                 Else
-                    Log_SQL = Log_SQL + "  and DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy / MM / dd").ToString + "# and #" + Format(End_Date.Value.Date, "yyyy / MM / dd").ToString + "# "
+                    Log_SQL = Log_SQL + "  and DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# and #" + Format(End_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# "
 
                 End If
                 If fkey_state.Checked = True Then
@@ -503,7 +503,7 @@ Public Class Log_Start_End
 
                         If tmp_day <> Format(dbt.Rows(i).Item("Log_Day"), "MM/dd/yyyy") Then
 
-                            If tmp_file <> Format(dbt.Rows(i).Item("Log_Time"), "HH:mm:ss") Then
+                            If tmp_file <> "" Then
                                 If strErr = tmp_file Then
 
                                     If File_Txt.Checked Then
@@ -560,7 +560,7 @@ Public Class Log_Start_End
                             ' Same user and same day as the open line, so this row is its last
                             ' swipe. It becomes the last-time column unless it equals the first
                             ' swipe.
-                            If tmp_file <> Format(dbt.Rows(i).Item("Log_Time"), "HH:mm:ss") Then
+                            If tmp_file <> "" Then
                                 If strErr = Format(dbt.Rows(i).Item("Log_Time"), "HH:mm:ss") Then
 
                                     If File_Txt.Checked Then
@@ -590,7 +590,7 @@ Public Class Log_Start_End
                         End If
                         Exit For
                     Else
-                        If tmp_file <> Format(dbt.Rows(i).Item("Log_Time"), "HH:mm:ss") Then
+                        If tmp_file <> "" Then
                             If strErr = tmp_file Then
 
                                 If File_Txt.Checked Then
@@ -664,7 +664,7 @@ Public Class Log_Start_End
                         ' swipe.
                         If tmp_day <> Format(dbt.Rows(i).Item("Log_Day"), "MM/dd/yyyy") Then
 
-                            If tmp_file <> Format(dbt.Rows(i).Item("Log_Time"), "HH:mm:ss") Then
+                            If tmp_file <> "" Then
                                 ' If the previous time equals the first swipe of the open line,
                                 ' that day had one distinct swipe. "--:--:--" is written as the
                                 ' last time instead of repeating the first.
@@ -727,7 +727,7 @@ Public Class Log_Start_End
                         ' This is a different user. The previous user's open line is closed unless
                         ' this is the first row, where nothing is open yet.
                         If i <> 0 Then
-                            If tmp_file <> Format(dbt.Rows(i).Item("Log_Time"), "HH:mm:ss") Then
+                            If tmp_file <> "" Then
                                 If strErr = tmp_file Then
 
                                     If File_Txt.Checked Then
@@ -907,7 +907,7 @@ Public Class Log_Start_End
 
                 Record_total = DateDiff(DateInterval.Day, Start_Date.Value, End_Date.Value)
 
-                ' Any error ends the export for the remaining users with no message. Finally
+                ' Any error ends the export for the remaining users and shows its message. Finally
                 ' closes the connection, and the form is re-enabled after the If.
                 Try
                     If All.Checked = True Then
@@ -977,6 +977,7 @@ Public Class Log_Start_End
                     MsgBox(ini("OFST") & TextBox2.Text, MsgBoxStyle.OkOnly)
 
                 Catch ex As Exception
+                    MsgBox(ex.Message, MsgBoxStyle.Critical)
                 Finally
                     oleConn.Close()
                 End Try
@@ -1049,6 +1050,7 @@ Public Class Log_Start_End
                     MsgBox(ini("OFST") & Filename, MsgBoxStyle.OkOnly)
 
                 Catch ex As Exception
+                    MsgBox(ex.Message, MsgBoxStyle.Critical)
                 Finally
                     oleConn.Close()
                 End Try
@@ -1116,8 +1118,8 @@ Public Class Log_Start_End
 
         ' The parentheses keep the BETWEEN as one term after the optional OR group. ORDER BY
         ' Log_Day, Log_Time is what makes the last matching row of a day its last swipe.
-        Log_SQL = Log_SQL + " and (DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy / MM / dd").ToString + "# and #" + _
-                Format(End_Date.Value.Date, "yyyy / MM / dd").ToString + "#) ORDER BY DL.Log_Day, DL.Log_Time"
+        Log_SQL = Log_SQL + " and (DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# and #" + _
+                Format(End_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "#) ORDER BY DL.Log_Day, DL.Log_Time"
 
         ' BF.mdb is a relative path, so it is found against the working directory. Fill opens and
         ' closes this connection itself.
@@ -1244,7 +1246,8 @@ Public Class Log_Start_End
                 My.Computer.FileSystem.WriteAllText(Filename, str, True, System.Text.Encoding.Default)
 
             Catch ex As Exception
-                tmpDay = DateAdd(DateInterval.Day, 1, tmpDay)
+                ' The day was already moved on in the Try block.
+                tmpOverTime = "00:00"
 
                 If DateDiff(DateInterval.Minute, tmpTime3, tmpTime1) > 0 Then
                     tmpLateTime = "00:00"
@@ -1270,10 +1273,10 @@ Public Class Log_Start_End
                 End If
 
                 If tmpLateTime = "00:00" And tmpLeaveEarlyTime = "00:00" And tmpOverTime = "00:00" And tmpWorkTime = "00:00" Then
-                    str = tmpDay & vbTab & Employeeid & vbTab & Username & vbTab & Userid & vbTab & tmpLateTime & vbTab & _
+                    str = DateAdd(DateInterval.Day, -1, tmpDay) & vbTab & Employeeid & vbTab & Username & vbTab & Userid & vbTab & tmpLateTime & vbTab & _
                             tmpLeaveEarlyTime & vbTab & tmpOverTime & vbTab & tmpWorkTime & vbTab & "*" & vbCrLf
                 Else
-                    str = tmpDay & vbTab & Employeeid & vbTab & Username & vbTab & Userid & vbTab & tmpLateTime & vbTab & _
+                    str = DateAdd(DateInterval.Day, -1, tmpDay) & vbTab & Employeeid & vbTab & Username & vbTab & Userid & vbTab & tmpLateTime & vbTab & _
                             tmpLeaveEarlyTime & vbTab & tmpOverTime & vbTab & tmpWorkTime & vbCrLf
                 End If
                 My.Computer.FileSystem.WriteAllText(Filename, str, True, System.Text.Encoding.Default)
