@@ -85,8 +85,8 @@ Public Class Pairs
     ''' The array length is kept; the next Add resizes both arrays to count+1.
     ''' </summary>
     Public Sub Clear()
-        Array.Clear(StrKey, 0, PairsCount)
-        Array.Clear(StrValue, 0, PairsCount)
+        If StrKey IsNot Nothing Then Array.Clear(StrKey, 0, PairsCount)
+        If StrValue IsNot Nothing Then Array.Clear(StrValue, 0, PairsCount)
         PairsCount = 0
     End Sub
 
