@@ -36,7 +36,7 @@ Module RDB
                     Case "SQL"
                         SqlConnections.ConnectionString = MakeConnectionString(ConnectionType.ToUpper)
                         SqlConnections.Open()
-                    Case "ACCESS"
+                    Case "ACCESS", "OLE"
                         OleConnections.ConnectionString = MakeConnectionString(ConnectionType.ToUpper)
                         OleConnections.Open()
                 End Select
@@ -55,7 +55,7 @@ Module RDB
                 Case "SQL"
                     SqlConnections.Close()
                     SqlConnections.Dispose()
-                Case "ACCESS"
+                Case "ACCESS", "OLE"
                     OleConnections.Close()
                     OleConnections.Dispose()
             End Select
@@ -88,10 +88,12 @@ Module RDB
             Select Case ConnectionType.ToUpper()
                 Case "SQL"
                     Dim Cmd As New SqlCommand(SqlCmd, SqlConnections)
-                    Rtn = Cmd.ExecuteScalar.ToString
+                    Dim Obj As Object = Cmd.ExecuteScalar
+                    If Obj IsNot Nothing Then Rtn = Obj.ToString
                 Case "ACCESS", "OLE"
                     Dim Cmd As New OleDbCommand(SqlCmd, OleConnections)
-                    Rtn = Cmd.ExecuteScalar.ToString
+                    Dim Obj As Object = Cmd.ExecuteScalar
+                    If Obj IsNot Nothing Then Rtn = Obj.ToString
             End Select
         Catch ex As Exception
             DbErrMsg = ex.Message
@@ -146,7 +148,7 @@ Module RDB
     End Function
 
     Public Function GetValueFromDataTable(ByRef DataTables As DataTable, ByVal Rows As Integer, ByVal Columns As Integer) As String
-        If Not ConnectOK OrElse Rows = 0 OrElse Columns = 0 Then Return Nothing
+        If Not ConnectOK OrElse Rows < 0 OrElse Columns < 0 Then Return Nothing
         Return DataTables.Rows(Rows).Item(Columns).ToString
     End Function
 
@@ -176,7 +178,7 @@ Module RDB
                 "; Initial Catalog=" & CommonTool.GetSystemInfo(SysInfo, "DB_NAME", "SystemInfo") & _
                 "; User ID=" & CommonTool.GetSystemInfo(SysInfo, "DB_UserID", "SystemInfo") & _
                 "; Password=" & CommonTool.GetSystemInfo(SysInfo, "DB_Password", "SystemInfo")
-            Case "ACCESS"
+            Case "ACCESS", "OLE"
                 sConn = "Provider=" & CommonTool.GetSystemInfo(SysInfo, "DB_Provider", "SystemInfo") & _
                 "; Data Source=" & CommonTool.GetSystemInfo(SysInfo, "DB_DataSource", "SystemInfo")
         End Select
