@@ -43,6 +43,7 @@ Module RemoteDB
             Using OleDataAdapters As New OleDbDataAdapter(strSQL, cn)
                 OleDataAdapters.fill(ds, TableName)
             End Using
+            Return True
         Catch ex As Exception
             retcode = -9
             errmsg = ex.Message
@@ -56,6 +57,7 @@ Module RemoteDB
             Using OleDataAdapters As New OleDbDataAdapter(strSQL, cn)
                 OleDataAdapters.Fill(dt, Table)
             End Using
+            Return True
         Catch ex As Exception
             retcode = -9
             errmsg = ex.Message
@@ -104,13 +106,15 @@ Module RemoteDB
         For Each tempDe In strStr
             DataEntry = tempDe
             Try
-                If DataEntry.Value.GetType().ToString() <> "System.String" Then
+                If TypeOf DataEntry.Value Is DateTime Then
+                    strSQL += "#" & CDate(DataEntry.Value).ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,"
+                ElseIf DataEntry.Value.GetType().ToString() <> "System.String" Then
                     strSQL += DataEntry.Value & ","
                 Else
                     strSQL += "'" & SqlText(DataEntry.Value) & "',"
                 End If
             Catch ex As Exception
-                strSQL += "Nothing ,"
+                strSQL += "NULL ,"
             End Try
         Next
         strSQL = Left(strSQL, Len(strSQL) - 1)
@@ -131,6 +135,7 @@ Module RemoteDB
         strSQL = "Delete From " & Table & " Where "
         For Each tempDe In strStr
             DataEntry = tempDe
+            If Not strSQL.EndsWith(" Where ") Then strSQL += " AND "
             If DataEntry.Value.GetType().ToString() <> "System.String" Then
                 strSQL += DataEntry.Key & " = " & DataEntry.Value
             Else
@@ -324,6 +329,7 @@ Module RemoteDB
         weConnection = New OleDbConnection()
         Try
             cat.Create(("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Name))
+            cat.ActiveConnection.Close()
             DBConnect.DataSource = Name
             DBConnect.Provider = "Microsoft.Jet.OLEDB.4.0"
             Using AccessConnect As New OleDbConnection(DBConnect.ConnectionString)
@@ -356,9 +362,10 @@ Module RemoteDB
         Catch ex As Exception
             Return False
         End Try
+        Dim WasConnected As Boolean = ConnOK
         If Not ConnOK Then Data_Connect()
         GetDataSet("USERDATA", User)
-        Data_Close()
+        If Not WasConnected Then Data_Close()
         ' 連接資料庫 
         Try
             weConnection.ConnectionString = "Provider = Microsoft.Jet.OLEDB.4.0; Data Source = " & Name & ";"
@@ -425,6 +432,8 @@ Module RemoteDB
                         cmdLiming.ExecuteNonQuery()
                         TotalCount += 1
                     Catch ex As Exception
+                        retcode = -9
+                        errmsg = ex.Message
                     End Try
                     f1 = New Byte(383) {}
                     f2 = New Byte(383) {}
