@@ -28,6 +28,7 @@ Public Class Restore
                 MsgBox(Parameter.ini("REIS") & "!")
             
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
 
             End Try
         Else
