@@ -226,8 +226,8 @@ Partial Module SCProtocol
         Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
         DisConnect(UDPSocket, True)
         '------------------------------------------------------
-        Calc3ByteToTime(RecvBuf(8), RecvBuf(9), RecvBuf(10), NowDate)
         If RetCode = 0 Then
+            Calc3ByteToTime(RecvBuf(8), RecvBuf(9), RecvBuf(10), NowDate)
             Return True
         Else
             Return False
