@@ -248,7 +248,7 @@ Partial Module SCProtocol
 
         '將封包傳送到SC，並取SC回傳的封包給Bytes_To_Read
         SendAndReceiveData(Client_Socket, Bytes_To_Write, Bytes_To_Read, RetCode, True)
-        If RetCode <> 0 Then Return False
+        If RetCode <> 0 Then DisConnect(Client_Socket, True) : Return False
 
         '取得RetCode後再計算要取得最新的長度
         len = CalcNByteToInt(Bytes_To_Read, 2, 5)
@@ -280,7 +280,7 @@ Partial Module SCProtocol
                         RetStr = CalcNByteToString(Bytes_To_Read, 9, len - 3, "big5")
                     Next
                 Case "ip"
-                    RetStr = Bytes_To_Read(9).ToString & ":" & Bytes_To_Read(10).ToString & ":" & Bytes_To_Read(11).ToString & ":" & Bytes_To_Read(12).ToString
+                    RetStr = Bytes_To_Read(9).ToString & "." & Bytes_To_Read(10).ToString & "." & Bytes_To_Read(11).ToString & "." & Bytes_To_Read(12).ToString
                 Case "time"
                     RetStr = Bytes_To_Read(9).ToString & ":" & Bytes_To_Read(10).ToString
             End Select
@@ -447,6 +447,7 @@ Partial Module SCProtocol
             '將封包傳送到SC，並取SC回傳的封包給Temp_Receive
             SendAndReceiveData(Client_Socket, Bytes_To_Write, Temp_Receive, RetCode, False)
             If RetCode = -4 Then
+                DisConnect(Client_Socket, True)
                 Return Nothing
             Else
                 For i = 8 To UBound(Bytes_To_Read) - 1
@@ -519,6 +520,9 @@ Partial Module SCProtocol
 
         If RetCode = 0 Then
             ReDim SlaveList(Bytes_To_Read(8) - 1)
+            For i As Integer = 0 To Bytes_To_Read(8) - 1
+                SlaveList(i) = Bytes_To_Read(9 + i).ToString
+            Next
 
             Return Bytes_To_Read(8)
         Else
