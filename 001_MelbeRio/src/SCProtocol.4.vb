@@ -534,7 +534,7 @@ Partial Module SCProtocol
 
         If IsConnected(scksend) = False Then
             If Connect(scksend, Ip, Port, RetCode) = False Then
-                Return 0
+                Return RetCode
             End If
         End If
 
