@@ -456,7 +456,10 @@ Partial Module SCProtocol
             ' is set just before the follow-up receive.
             Allbytes = Datalen - 10
             SendAndReceiveData(oSocket, SendData, body, RetCode, False)
-            If RetCode = -4 Then Return False
+            If RetCode = -4 Then
+                DisConnect(oSocket, True)
+                Return False
+            End If
             ' A body shorter than the announced remainder is rejected with -4, so the copy loop
             ' below never reads past its end.
             If body Is Nothing OrElse body.Length < Datalen - 10 Then
