@@ -210,7 +210,10 @@ Partial Module SCProtocol
         Send_data_Security(9 + x) = 3
         '//***** Send Byte Total( 10 +X)Bytes *****\\
         SendAndReceiveData(s_Client_Security, Send_data_Security, Recv_data_Security, RetCode, True)
-        If RetCode <> 0 Then Return False
+        If RetCode <> 0 Then
+            DisConnect(s_Client_Security, True)
+            Return False
+        End If
         ' Bytes 2 to 5 of the 10-byte header give the length of the whole reply frame, header
         ' included. The upper bound works out to 10 + 5865 + 2 = 5877.
         TranBytes = Calc4ByteToInt(Recv_data_Security(2), Recv_data_Security(3), Recv_data_Security(4), Recv_data_Security(5))
@@ -230,6 +233,7 @@ Partial Module SCProtocol
         Allbytes = TranBytes - 10
         SendAndReceiveData(s_Client_Security, Send_data_Security, Receive_Data, RetCode, False)
         If RetCode = -4 Then
+            DisConnect(s_Client_Security, True)
             Return False
         Else
             ' Copying stops one index short of the frame's end, so the end byte is not copied. It
@@ -384,7 +388,7 @@ Partial Module SCProtocol
         If RetCode = 0 Then Return True Else Return False
     End Function
     ''' <summary>
-    ''' This request opens its own socket and reads with a single Receive. Socket failures and the
+    ''' This request opens its own socket and reads until the reply frame or buffer is full. Socket failures and the
     ''' 3-second receive timeout surface as a SocketException, not through RetCode. UserDatas is
     ''' passed ByVal, but its elements are still the caller's, so the writes reach the caller; it
     ''' needs at least 20 entries.
@@ -429,10 +433,21 @@ Partial Module SCProtocol
         s_Client_Security.ReceiveTimeout = Timeout
         s_Client_Security.SendTimeout = Timeout2
         s_Client_Security.ReceiveBufferSize = dwBuffer
-        s_Client_Security.Connect(Ip, Port)
-        s_Client_Security.Send(Send_data_Security)
-        s_Client_Security.Receive(Recv_data_Security)
-        s_Client_Security.Close()
+        Try
+            s_Client_Security.Connect(Ip, Port)
+            s_Client_Security.Send(Send_data_Security)
+            Dim Got As Integer = s_Client_Security.Receive(Recv_data_Security)
+            Dim Want As Integer = Recv_data_Security.Length
+            Do While Got > 0 AndAlso Got < Want
+                If Got >= 6 Then Want = Math.Min(Recv_data_Security.Length, Calc4ByteToInt(Recv_data_Security(2), Recv_data_Security(3), Recv_data_Security(4), Recv_data_Security(5)))
+                If Got >= Want Then Exit Do
+                Dim n As Integer = s_Client_Security.Receive(Recv_data_Security, Got, Want - Got, System.Net.Sockets.SocketFlags.None)
+                If n = 0 Then Exit Do
+                Got += n
+            Loop
+        Finally
+            s_Client_Security.Close()
+        End Try
         RetCode = Recv_data_Security(7)
         If RetCode = 0 Then
             UserDatas(0) = Recv_data_Security(13)
