@@ -78,7 +78,7 @@ Partial Module SCProtocol
         Sock = New Net.Sockets.Socket(Net.Sockets.AddressFamily.InterNetwork, Net.Sockets.SocketType.Stream, Net.Sockets.ProtocolType.Tcp)
 
         ReDim SendBuff(9)
-        ReDim DataBuff(13)
+        ReDim DataBuff(27)
 
         If IsConnected(Sock) = False Then
             If Connect(Sock, Ip, Port, RetCode) = False Then
@@ -260,6 +260,7 @@ Partial Module SCProtocol
             Down_DoorLog.ProgressBar.Value = 0
             SendAndReceiveData(Sock, SendBuff, Data, RetCode, False)
             If RetCode = -4 Then
+                DisConnect(Sock, True)
                 Return False
             End If
             ' Rejects a payload shorter than announced, so the copy below cannot read past the end
@@ -336,13 +337,14 @@ Partial Module SCProtocol
         CalcIntToNByte(14 + x, SendBuff, 2, 5)
         SendBuff(6) = Tid
         SendBuff(7) = &H34
+        CalcIntToNByte(HistoryIdx, SendBuff, 8 + x, 11 + x)
 
         SendBuff(12 + x) = CheckSum(SendBuff, UBound(SendBuff))
         SendBuff(13 + x) = &H3
 
         SendAndReceiveData(Sock, SendBuff, RecvBuff, RetCode, True)
         DisConnect(Sock, True)
-        Return RecvBuff(7)
+        Return RecvBuff(7) = 0
     End Function
     Public Function DelAllHistorys(ByVal Tid As String, ByRef Ip As String, ByRef Port As Integer, ByRef RetCode As Integer) As Boolean
         Dim Sock As Net.Sockets.Socket
@@ -505,6 +507,7 @@ Partial Module SCProtocol
             End If
             SendAndReceiveData(Sock, SendBuff, Data, RetCode, False)
             If RetCode = -4 Then
+                DisConnect(Sock, True)
                 Return 0
             End If
             If Data Is Nothing OrElse Data.Length < Allbytes Then
