@@ -284,11 +284,13 @@ Partial Module SCProtocol
                 Loop Until num <= 0
             End If
         Catch ex As SocketException
-            ' Only reports the error; RetCode keeps whatever value it had before.
+            ' Reports the error, sets RetCode to -4 and marks byte 7 as failed, as below.
+            RetCode = -4
+            If Receivedata.Length > 7 Then Receivedata(7) = 20
             MsgBox(ex.ToString, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
         Catch ex As Exception
             RetCode = -4
-            Receivedata(7) = 20
+            If Receivedata.Length > 7 Then Receivedata(7) = 20
             MsgBox(ex.ToString)
             If Parameter.cmd <> "MainForm" Then MsgBox(Parameter.ini("Error_Conn"))
         End Try
@@ -323,11 +325,13 @@ Partial Module SCProtocol
                 MsgBox(Parameter.ini("Error_Conn"))
                 Exit Function
             Catch ex As Exception
-                CTSocket.Disconnect(True)
+                RetCode = -4
+                If IsConnected(CTSocket) Then CTSocket.Disconnect(True)
                 CTSocket.Close()
+                CTSocket = New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
             Finally
                 'If the socket is connected, clean the code result to success.
-                If IsConnected(CTSocket) Then RetCode = 0 Else RetCode = -4
+                If IsConnected(CTSocket) Then RetCode = 0
             End Try
             wait(1)
         Next
@@ -426,9 +430,9 @@ Partial Module SCProtocol
 
         If CBool(IsConnected(LSckA)) = False Then If CBool(Connect(LSckA, Ip, Port, RetCode)) = False Then Return False
 
-        ' A count of 0 returns True without sending the delete. GetAllUsersNumber also returns 0
-        ' on failure, with RetCode then holding that failure.
-        If GetAllUsersNumber(Tid, Ip, Port, RetCode) = 0 Then Return True
+        ' A count of 0 closes the socket and returns without sending the delete. GetAllUsersNumber
+        ' also returns 0 on failure, with RetCode then holding that failure, so False is returned.
+        If GetAllUsersNumber(Tid, Ip, Port, RetCode) = 0 Then DisConnect(LSckA, True) : Return RetCode = 0
 
         If Key_Switch Then
             x = 6
