@@ -117,7 +117,11 @@ Public Class SetFunctionkey
                 Call RemoteDB.Data_Connect()
             End If
             ' Show the stored key and number for reference; they are read-only in edit mode.
-            Set_Functionkey_key.SelectedItem = RemoteDB.GetOneDataSet("FKEYDATA", "FUNCKEY", "FKEY_IDX = " & Fkey_id.ToString)
+            ' An empty stored key, which GetOneDataSet returns as "0", is shown as "None", matching
+            ' how Add stores it.
+            Dim storedFkey As String = RemoteDB.GetOneDataSet("FKEYDATA", "FUNCKEY", "FKEY_IDX = " & Fkey_id.ToString)
+            If storedFkey = "0" Then storedFkey = "None"
+            Set_Functionkey_key.SelectedItem = storedFkey
             Set_Number.SelectedItem = RemoteDB.GetOneDataSet("FKEYDATA", "NUMBERKEY", "FKEY_IDX = " & Fkey_id.ToString)
             Call RemoteDB.Data_Close()
             Set_Functionkey_key.Enabled = False
