@@ -142,7 +142,7 @@ Partial Public Class Set_TimeZone
         Hol_1_start_m.KeyDown, Mon_1_start_m.KeyDown, Sun_1_start_m.KeyDown, Sat_1_start_m.KeyDown, Fri_1_start_m.KeyDown, Thur_1_start_m.KeyDown, Wed_1_start_m.KeyDown, Tues_1_start_m.KeyDown, _
         Hol_1_end_m.KeyDown, Mon_1_end_m.KeyDown, Sun_1_end_m.KeyDown, Sat_1_end_m.KeyDown, Fri_1_end_m.KeyDown, Thur_1_end_m.KeyDown, Wed_1_end_m.KeyDown, Tues_1_end_m.KeyDown, _
         Hol_2_start_m.KeyDown, Mon_2_start_m.KeyDown, Sun_2_start_m.KeyDown, Sat_2_start_m.KeyDown, Fri_2_start_m.KeyDown, Thur_2_start_m.KeyDown, Wed_2_start_m.KeyDown, Tues_2_start_m.KeyDown, _
-        Hol_2_end_m.KeyDown, Mon_2_end_m.KeyDown, Sat_2_end_m.KeyDown, Fri_2_end_m.KeyDown, Thur_2_end_m.KeyDown, Wed_2_end_m.KeyDown, Tues_2_end_m.KeyDown, _
+        Hol_2_end_m.KeyDown, Mon_2_end_m.KeyDown, Sun_2_end_m.KeyDown, Sat_2_end_m.KeyDown, Fri_2_end_m.KeyDown, Thur_2_end_m.KeyDown, Wed_2_end_m.KeyDown, Tues_2_end_m.KeyDown, _
         Hol_3_start_m.KeyDown, Mon_3_start_m.KeyDown, Sun_3_start_m.KeyDown, Sat_3_start_m.KeyDown, Fri_3_start_m.KeyDown, Thur_3_start_m.KeyDown, Wed_3_start_m.KeyDown, Tues_3_start_m.KeyDown, _
         Hol_3_end_m.KeyDown, Mon_3_end_m.KeyDown, Sun_3_end_m.KeyDown, Sat_3_end_m.KeyDown, Fri_3_end_m.KeyDown, Thur_3_end_m.KeyDown, Wed_3_end_m.KeyDown, Tues_3_end_m.KeyDown
 
