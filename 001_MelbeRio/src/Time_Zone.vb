@@ -153,53 +153,43 @@ Public Class Time_Zone
                 End If
             Next
 
-            ' The row count here is still the grid as it was when Delete was pressed, because the
-            ' grid is only refreshed in the Else branch. With exactly two rows, every TIMESET row
-            ' with TIME_ID above 2 is removed without checking which zones use it.
-            If DataGridView.Rows.Count = 2 Then
-                RemoteDB.Decide_Data("Delete from TIMESET where TIME_ID > 2")
-            Else
-                Dim AllData As New List(Of String)
+            Dim AllData As New List(Of String)
 
-                ' Loads the whole TIMESET table into the shared DataSet as the starting list of
-                ' candidates for removal.
-                RemoteDB.GetDataSet("Timeset", ds)
-                Using TimeSetReader As DataTableReader = ds.Tables("Timeset").CreateDataReader()
-                    While TimeSetReader.Read()
-                        AllData.Add(TimeSetReader("TIME_SET"))
-                    End While
-                End Using
+            ' Loads the whole TIMESET table into the shared DataSet as the starting list of
+            ' candidates for removal.
+            RemoteDB.GetDataSet("Timeset", ds)
+            Using TimeSetReader As DataTableReader = ds.Tables("Timeset").CreateDataReader()
+                While TimeSetReader.Read()
+                    AllData.Add(TimeSetReader("TIME_SET"))
+                End While
+            End Using
 
-                'Get All data of gridview refresh
-                GetAllTimeData()
+            'Get All data of gridview refresh
+            GetAllTimeData()
 
-                For CDataGridView As Integer = 0 To DataGridView.Rows.Count - 1
-                    ' The grid has 51 columns: the checkbox, ID, name, 24 slot texts and 24 raw
-                    ' slot IDs. So c + 3 runs from 3 to 50 and walks every slot column of each
-                    ' remaining zone.
-                    For c As Integer = 0 To DataGridView.Columns.Count - 4
-                        ' Each slot text still used by a zone is taken off the list once. Whatever
-                        ' remains after all rows is slot text that no remaining zone refers to.
-                        If AllData.Contains(DataGridView.Rows(CDataGridView).Cells(c + 3).Value) Then
-                            AllData.Remove(DataGridView.Rows(CDataGridView).Cells(c + 3).Value)
-                        End If
-                    Next
+            For CDataGridView As Integer = 0 To DataGridView.Rows.Count - 1
+                ' The grid has 51 columns: the checkbox, ID, name, 24 slot texts and 24 raw
+                ' slot IDs. So c + 3 runs from 3 to 50 and walks every slot column of each
+                ' remaining zone.
+                For c As Integer = 0 To DataGridView.Columns.Count - 4
+                    ' Each slot text still used by a zone is taken off the list once. Whatever
+                    ' remains after all rows is slot text that no remaining zone refers to.
+                    If AllData.Contains(DataGridView.Rows(CDataGridView).Cells(c + 3).Value) Then
+                        AllData.Remove(DataGridView.Rows(CDataGridView).Cells(c + 3).Value)
+                    End If
                 Next
+            Next
 
-                If Not RemoteDB.IsConnOK() Then
-                    RemoteDB.Data_Connect()
-                End If
-
-                ' Deletes by TIME_SET text rather than by ID, with quotes doubled so a slot text
-                ' containing ' stays inside the SQL literal.
-                For i2 As Integer = 0 To AllData.Count - 1
-                    ReDataS = "Delete from TIMESET where TIME_SET = " & "'" & Replace(AllData(i2), "'", "''") & "'"
-                    RemoteDB.Decide_Data(ReDataS)
-                Next
-               
-
+            If Not RemoteDB.IsConnOK() Then
+                RemoteDB.Data_Connect()
             End If
 
+            ' Deletes by TIME_SET text rather than by ID, with quotes doubled so a slot text
+            ' containing ' stays inside the SQL literal.
+            For i2 As Integer = 0 To AllData.Count - 1
+                ReDataS = "Delete from TIMESET where TIME_SET = " & "'" & Replace(AllData(i2), "'", "''") & "'"
+                RemoteDB.Decide_Data(ReDataS)
+            Next
 
             RemoteDB.Data_Close()
 
