@@ -40,13 +40,15 @@ Public Class Up_Department
 
                     Using DR As DataTableReader = DS.CreateDataReader
 
+                        signal = DR.HasRows
+
                         While DR.Read
                             Department_id = DR("Department_id")
                             Department_Name = DR("Department_Name")
 
-                            ' Departments are sent one at a time. signal keeps only the last one's
-                            ' result, which decides this terminal's line.
-                            signal = SCProtocol.SetDepartment(Ter_id, ip, port, 1, Department_id, Department_Name)
+                            ' Departments are sent one at a time. signal stays True only if every
+                            ' send succeeds, which decides this terminal's line.
+                            If Not SCProtocol.SetDepartment(Ter_id, ip, port, 1, Department_id, Department_Name) Then signal = False
 
                         End While
 
