@@ -35,12 +35,13 @@ Public Class Up_Functionkey
                     Call RemoteDB.ExecuteSQL(sql, tmpdataS, "FkeyData")
                     Call RemoteDB.Data_Close()
                     Using dr As DataTableReader = tmpdataS.CreateDataReader
+                        result = dr.HasRows
                         Do While dr.Read
                             fkey_idx = CInt(dr("FKEY_IDX"))
                             fkeyname = CStr(dr("FKEY_NAME"))
-                            ' result is overwritten on every send, so the report reflects only the
-                            ' last key. With no named rows it keeps its earlier value.
-                            result = SCProtocol.SetFKeyDefine(tid, ip, port, 1, fkeyname, fkey_idx)
+                            ' result stays true only if every key is sent. With no named rows it
+                            ' is false.
+                            result = SCProtocol.SetFKeyDefine(tid, ip, port, 1, fkeyname, fkey_idx) AndAlso result
                         Loop
                     End Using
                     If result Then
