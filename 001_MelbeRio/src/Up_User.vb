@@ -70,11 +70,13 @@ Public Class Up_User
 
                         DataStr(19) = GetOneDataSet("TerminalInfo", "Tmpsize", "Terminal_Id='" & ids.Replace("'", "''") & "'")
                         ExecuteSQL(sql, myds, "UserData")
+                        Dim found As Boolean = False
                         Using reader As DataTableReader = myds.CreateDataReader
                             With reader
                                 Do While .Read
                                     ' An overwrite of 0 means a user already on the terminal is
                                     ' skipped, not replaced.
+                                    found = True
                                     DataStr(0) = .Item("overwrite")
 
                                     DataStr(1) = .Item("Designation_id")
@@ -140,6 +142,10 @@ Public Class Up_User
                                 Loop
                             End With
                         End Using
+                        If Not found Then
+                            tmp = tmp + User(j) & ","
+                            GoTo NXTN
+                        End If
 
 
                         If DataStr(0) = 0 Then
