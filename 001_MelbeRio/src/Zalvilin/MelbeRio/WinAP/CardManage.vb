@@ -80,7 +80,7 @@ Namespace Zalvilin.MelbeRio.WinAP
                         msg = ini.Item("PleaseEnterCard")
                     ElseIf cardno.Length > 10 Then
                         msg = ini.Item("Max10Card")
-                    ElseIf cardno.ToLower().PadLeft(10, "0"c) > "4294967295" Then
+                    ElseIf Not cardno.All(Function(c) c >= "0"c AndAlso c <= "9"c) OrElse cardno.ToLower().PadLeft(10, "0"c) > "4294967295" Then
                         msg = ini.Item("CardLimited_10")
                     End If
                 Case CardMode.Hex
@@ -88,7 +88,7 @@ Namespace Zalvilin.MelbeRio.WinAP
                         msg = ini.Item("PleaseEnterCard")
                     ElseIf cardno.Length > 8 Then
                         msg = ini.Item("Max8Card")
-                    ElseIf cardno.ToLower().PadLeft(8, "0"c) > "ffffffff" Then
+                    ElseIf Not cardno.All(Function(c) Uri.IsHexDigit(c)) OrElse cardno.ToLower().PadLeft(8, "0"c) > "ffffffff" Then
                         msg = ini.Item("CardLimited_8")
                     End If
                 ' Both parts are required, and each must fit 16 bits (0 to 65535).
@@ -101,9 +101,9 @@ Namespace Zalvilin.MelbeRio.WinAP
                         msg = ini.Item("Max5Card_Company")
                     ElseIf identity.Length > 5 Then
                         msg = ini.Item("Max5Card_Id")
-                    ElseIf cardno.ToLower().PadLeft(5, "0"c) > "65535" Then
+                    ElseIf Not cardno.All(Function(c) c >= "0"c AndAlso c <= "9"c) OrElse cardno.ToLower().PadLeft(5, "0"c) > "65535" Then
                         msg = ini.Item("CardLimited_Company")
-                    ElseIf identity.ToLower().PadLeft(5, "0"c) > "65535" Then
+                    ElseIf Not identity.All(Function(c) c >= "0"c AndAlso c <= "9"c) OrElse identity.ToLower().PadLeft(5, "0"c) > "65535" Then
                         msg = ini.Item("CardLimited_Id")
                     End If
             End Select
@@ -133,8 +133,13 @@ Namespace Zalvilin.MelbeRio.WinAP
                         dr("re_user_id") = tb.Rows(i)(colName)
                         dr(colName) = Me.getFormatCardNo(tb.Rows(i)(colName).ToString().Trim)
                     Else
-                        ' All other columns get the trimmed text of the source value.
-                        dr(colName) = tb.Rows(i)(colName).ToString().Trim
+                        ' All other columns get the trimmed text of the source value; a null in a
+                        ' non-string column stays null.
+                        If IsDBNull(tb.Rows(i)(colName)) AndAlso dt.Columns(colName).DataType IsNot GetType(String) Then
+                            dr(colName) = DBNull.Value
+                        Else
+                            dr(colName) = tb.Rows(i)(colName).ToString().Trim
+                        End If
                     End If
                 Next
                 dt.Rows.Add(dr)
