@@ -112,8 +112,8 @@ Public Class UtilityTests
     End Sub
 
     <Fact>
-    Public Sub Check_IsValidIP_ThrowsOnAnAddressWithTextAttached()
-        Assert.Throws(Of FormatException)(Function() Check.Instance.IsValidIP("127.0.0.1x"))
+    Public Sub Check_IsValidIP_RefusesAnAddressWithTextAttached()
+        Assert.False(Check.Instance.IsValidIP("127.0.0.1x"))
     End Sub
 
 End Class

@@ -48,7 +48,8 @@ Public Class Check
             End If
 
             If IsTrue Then
-                If (Int32.Parse(parts(0)) < 256) AndAlso (((Int32.Parse(parts(1)) < 256) And (Int32.Parse(parts(2)) < 256)) And (Int32.Parse(parts(3)) < 256)) Then
+                Dim p0, p1, p2, p3 As Integer
+                If Int32.TryParse(parts(0), p0) AndAlso Int32.TryParse(parts(1), p1) AndAlso Int32.TryParse(parts(2), p2) AndAlso Int32.TryParse(parts(3), p3) AndAlso p0 < 256 AndAlso p1 < 256 AndAlso p2 < 256 AndAlso p3 < 256 Then
                     Return True
                 Else
                     Return False
