@@ -280,6 +280,14 @@ Public Class SqlDbObject
 
             Return AffectRows
         Catch ex As Exception
+            Try
+                If Transaction AndAlso Not _batch AndAlso _tran IsNot Nothing Then
+                    _tran.Rollback()
+                    _tran = Nothing
+                End If
+            Catch ex2 As Exception
+
+            End Try
             Throw New Exception(ex.ToString)
         End Try
 
