@@ -42,11 +42,13 @@ Public Class BizBasePage
     Protected Overrides Sub OnPreInit(ByVal e As EventArgs)
         ' Every derived page restores its scroll position after a postback.
         Me.Page.MaintainScrollPositionOnPostBack = True
+        MyBase.OnPreInit(e)
     End Sub
     Protected Overrides Sub OnLoad(ByVal e As EventArgs)
         MyBase.OnLoad(e)
     End Sub
     Private Function StrFormat(ByRef str As String) As String
+        str = str.Replace("\", "\\")
         ' Double quotes become two single quotes so the text cannot end the script string literal.
         str = str.Replace("""", "''")
         ' NewLine is replaced before lone LF and CR, so CRLF yields one "\n" escape rather than
