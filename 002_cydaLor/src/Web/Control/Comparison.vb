@@ -203,11 +203,11 @@ Public Class Comparison
         Dim k As Integer = 0
         For i As Integer = 0 To sourcelist.Items.Count - 1
             If sourcelist.Items(i).Selected Then
-                If Not IsInThere(purposelist, sourcelist.Items(i).Value) Then
-                    Dim s As String = sourcelist.Items(i).Value
-                    ' Only the part before the first ";" is kept as the value, so "12;ab" is
-                    ' inserted with value "12" and its original text.
-                    If Not s.IndexOf(";") = -1 Then s = s.Substring(0, s.IndexOf(";"))
+                Dim s As String = sourcelist.Items(i).Value
+                ' Only the part before the first ";" is kept as the value, so "12;ab" is
+                ' inserted with value "12" and its original text.
+                If Not s.IndexOf(";") = -1 Then s = s.Substring(0, s.IndexOf(";"))
+                If Not IsInThere(purposelist, s) Then
                     purposelist.Items.Insert(0, New System.Web.UI.WebControls.ListItem(sourcelist.Items(i).Text, s))
                     k += 1
                 End If
