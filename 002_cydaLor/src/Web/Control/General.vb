@@ -240,7 +240,7 @@ Namespace Web.Control
         ''' One shared instance, so DefaultStyle and HeaderImgPath set through Instance apply to
         ''' every page that uses it.
         ''' </summary>
-        Private Shared _instance As GridViewFormat = Nothing
+        Private Shared _instance As GridViewFormat = New GridViewFormat()
 
         Public Shared ReadOnly Property Instance() As GridViewFormat
             Get
