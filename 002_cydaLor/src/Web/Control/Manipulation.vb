@@ -42,7 +42,7 @@ Public Class Manipulation
                 Dim PropObj As Object = GetPropertyValue(ctrl, PropertyName)
                 ' Uses Object.Equals, so the types must match. Integer 1 does not equal String
                 ' "1".
-                If PropObj.Equals(PropertyValue) Then
+                If PropObj IsNot Nothing AndAlso PropObj.Equals(PropertyValue) Then
                     Return ctrl
                 End If
             Else
