@@ -621,8 +621,8 @@ Public Class DoorLog
 
             ' Access date literals are wrapped in #. BETWEEN includes both the start and the end
             ' day.
-            Query = Query + " DL.LOG_DAY BETWEEN #" + Format(Start_Day.Value, "d") + "# and #" + Format(End_Day.Value, "d") + "#"
-            serch_SQL = serch_SQL + " DL.LOG_DAY BETWEEN #" + Format(Start_Day.Value, "d") + "# and #" + Format(End_Day.Value, "d") + "#"
+            Query = Query + " DL.LOG_DAY BETWEEN #" + Format(Start_Day.Value, "yyyy '/' MM '/' dd") + "# and #" + Format(End_Day.Value, "yyyy '/' MM '/' dd") + "#"
+            serch_SQL = serch_SQL + " DL.LOG_DAY BETWEEN #" + Format(Start_Day.Value, "yyyy '/' MM '/' dd") + "# and #" + Format(End_Day.Value, "yyyy '/' MM '/' dd") + "#"
         End If
 
         If checknum <= 0 AndAlso card_num = "" AndAlso Department.SelectedValue = 0 AndAlso Designation.SelectedValue = 0 AndAlso Function_key.Text = "" AndAlso Door_number.Text = "" AndAlso CheckBox1.Checked = False Then
