@@ -52,9 +52,16 @@ Public Class BaseList
         Next
     End Sub
 
+    Private Sub DataGridView_CellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView.CellContentClick
+        ' The grid ticks a clicked tick box itself. Ending the edit keeps the tick at once, so a
+        ' toolbar button, which takes no focus, reads it.
+        If e.ColumnIndex = 0 Then DataGridView.EndEdit()
+    End Sub
+
     Private Sub DataGridView_CellMouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView.CellMouseClick
-        ' With no rows there is no current row to toggle.
-        If DataGridView.Rows.Count = 0 Then
+        ' With no rows or a click on a column header there is no row to toggle; a click on the
+        ' tick box itself is ticked by the grid.
+        If DataGridView.Rows.Count = 0 OrElse e.RowIndex < 0 OrElse e.ColumnIndex = 0 Then
             Exit Sub
         End If
 

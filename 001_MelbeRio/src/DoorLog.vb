@@ -1128,10 +1128,17 @@ Public Class DoorLog
 
     End Sub
 
+    Private Sub dgv_CellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgv.CellContentClick
+        ' The grid ticks a clicked tick box itself. Ending the edit keeps the tick at once, so a
+        ' toolbar button, which takes no focus, reads it.
+        If e.ColumnIndex = 0 Then dgv.EndEdit()
+    End Sub
+
     Private Sub dgv_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgv.CellMouseClick
-        ' Rows.Count is checked first because an empty grid has no CurrentRow.
-        If dgv.Rows.Count = 0 Then Return
-        ' A click anywhere in a row toggles that row's tick, not only a click on the tick cell.
+        ' Rows.Count is checked first because an empty grid has no CurrentRow. A header click has
+        ' no row, and a click on the tick box itself is ticked by the grid.
+        If dgv.Rows.Count = 0 OrElse e.RowIndex < 0 OrElse e.ColumnIndex = 0 Then Return
+        ' A click anywhere else in a row toggles that row's tick.
         Dim i As Integer = dgv.CurrentRow.Index
         If dgv.Rows(i).Cells(0).Value = True Then
             dgv.Rows(i).Cells(0).Value = False
