@@ -171,7 +171,7 @@ Public Class AutoBak
                         RemoteDB.Data_Connect()
                     End If
 
-                    Success = RemoteDB.Data("Del", "AutoBakRule", HashData)
+                    Success = RemoteDB.Data("Del", "AutoBakRule", HashData) And (Delcounter = 0 OrElse Success)
 
                     Delcounter = Delcounter + 1
                     HashData.Clear()

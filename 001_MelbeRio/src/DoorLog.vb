@@ -686,9 +686,9 @@ Public Class DoorLog
                         ' only its own key.
                         ht.Add(dgv.Columns("LOGID").Name.ToString, dgv.Rows(count).Cells("LOGID").Value)
                         If Not RemoteDB.IsConnOK() Then RemoteDB.Data_Connect()
-                        ' bl keeps the result of the last delete only. The message below reflects
-                        ' that call together with total.
-                        bl = RemoteDB.Data("Del", "DoorLog", ht, Nothing)
+                        ' bl stays True only while every delete so far has succeeded. The message
+                        ' below reflects it together with total.
+                        bl = RemoteDB.Data("Del", "DoorLog", ht, Nothing) And (total = 0 OrElse bl)
                         total = total + 1
                         ht.Clear()
                     End If

@@ -151,9 +151,9 @@ Public Class Group
                             Data_Connect()
                         End If
 
-                        ' Reault is overwritten for every checked row, so the message after the
-                        ' loop reflects only the last group handled.
-                        Reault = Data("Del", "Groupt", hash, Nothing)
+                        ' Reault stays True only while every group so far has been deleted, and
+                        ' decides the message after the loop.
+                        Reault = Data("Del", "Groupt", hash, Nothing) And (j = 0 OrElse Reault)
 
                         s = "Delete from FLOOR where Gid = '" & DataGridView.Rows(i).Cells("Gid").Value.ToString & "'"
                         Decide_Data(s)

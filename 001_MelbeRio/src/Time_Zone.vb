@@ -137,9 +137,9 @@ Public Class Time_Zone
                     If DataGridView.Rows(DataGridViewCount).Cells("timezone_id").Value <> 0 AndAlso DataGridView.Rows(DataGridViewCount).Cells("timezone_id").Value <> 1 Then
                         'Action here
                         Collen.Add(DataGridView.Columns("TIMEZONE_ID").Name.ToString(), DataGridView.Rows(DataGridViewCount).Cells("Timezone_id").Value)
-                        ' This is overwritten on every row, so the final message reflects only the
-                        ' last delete call.
-                        SuccessDel = RemoteDB.Data("Del", "Timezone", Collen, Nothing)
+                        ' This stays True only while every delete so far has succeeded, and decides
+                        ' the final message.
+                        SuccessDel = RemoteDB.Data("Del", "Timezone", Collen, Nothing) And (i = 0 OrElse SuccessDel)
                         i += 1
                         ' Collen is cleared so that each call carries only one Timezone_id key;
                         ' Hashtable.Add would throw on the same key a second time.

@@ -132,7 +132,7 @@ Public Class UserData
                 If DataGridView.Rows(Row).Cells(0).Value = True Then
                     htSelect.Add(DataGridView.Columns(1).Name.ToString, DataGridView.Rows(Row).Cells("re_user_id").Value)
                     If RemoteDB.IsConnOK = False Then RemoteDB.Data_Connect()
-                    BL1 = RemoteDB.Data("Del", "UserData", htSelect, Nothing)
+                    BL1 = RemoteDB.Data("Del", "UserData", htSelect, Nothing) And (Index_Count = 0 OrElse BL1)
 
                     Command = "Delete from userterm where user_id = " & DataGridView.Rows(Row).Cells("re_user_id").Value
                     RemoteDB.Decide_Data(Command)
