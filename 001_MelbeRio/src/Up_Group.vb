@@ -37,6 +37,7 @@ Public Class Up_Group
                     Data_Close()
 
                     DelAllGroup(Ter, ip, pr, 1)
+                    TelStatus = True
                     i = 0
                     gr = 0
                     ' Batch layout, e.g. 60 rows: j = 59 \ 25 = 2 full batches, k = 59 Mod 25 = 9,
@@ -64,7 +65,7 @@ Public Class Up_Group
                             ' Slot 24 is the 25th row, so a full buffer is sent here and filling
                             ' restarts at slot 0.
                             If i = 24 Then
-                                AddGroup(Ter, ip, pr, 1, arrData, arrName)
+                                TelStatus = AddGroup(Ter, ip, pr, 1, arrData, arrName) AndAlso TelStatus
                                 i = 0
                                 gr += 1
                                 ' After the j-th full batch, the buffer shrinks to the k + 1 rows
@@ -80,9 +81,9 @@ Public Class Up_Group
                     End Using
 
 
-                    ' Sends the last buffer. Only this call's result decides the success or
-                    ' failure line for the terminal.
-                    TelStatus = AddGroup(Ter, ip, pr, 1, arrData, arrName)
+                    ' Sends the last buffer. The terminal's line is a success only when this call
+                    ' and every full-batch call above succeeded.
+                    TelStatus = AddGroup(Ter, ip, pr, 1, arrData, arrName) AndAlso TelStatus
                     If TelStatus Then
                         msg.Append(Parameter.ini.Item("DIT") & ":" & Ter & Parameter.ini.Item("ADIS") + Environment.NewLine)
                     Else

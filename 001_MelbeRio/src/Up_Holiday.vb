@@ -34,6 +34,7 @@ Public Class Up_Holiday
                     ' All holidays on the terminal are cleared first, so it ends up holding only
                     ' what is sent below.
                     Call SCProtocol.DelAllHolidays(TerminalID, IP, num, 1)
+                    bRes = True
                     countn = 0
                     times = 0
                     ' Both values come from the last row index. With 61 rows, zh = 2 and yu = 10:
@@ -63,7 +64,7 @@ Public Class Up_Holiday
                                 ' Filling slot 24 means the arrays hold 25 entries, one full
                                 ' batch.
                                 If countn = 24 Then
-                                    Call SCProtocol.SetHolidaySets(TerminalID, IP, num, 1, idL, monL, dayL, nameL)
+                                    bRes = SCProtocol.SetHolidaySets(TerminalID, IP, num, 1, idL, monL, dayL, nameL) AndAlso bRes
                                     countn = 0 : times += 1
                                     ' After the last full batch, the arrays are recreated with yu
                                     ' + 1 slots for the remainder.
@@ -79,9 +80,9 @@ Public Class Up_Holiday
                             End If
                         Loop
                     End Using
-                    ' Only this last send decides the reported result; the full-batch sends above
-                    ' are not checked.
-                    bRes = SCProtocol.SetHolidaySets(TerminalID, IP, num, 1, idL, monL, dayL, nameL)
+                    ' The reported result is True only when this last send and every full-batch send
+                    ' above succeeded.
+                    bRes = SCProtocol.SetHolidaySets(TerminalID, IP, num, 1, idL, monL, dayL, nameL) AndAlso bRes
                     If bRes Then
                         message.Append(Parameter.ini("DIT") & ":" & TerminalID & Parameter.ini("ADIS") + System.Environment.NewLine)
                     Else

@@ -54,6 +54,7 @@ Public Class Up_Timezone
                     ' The terminal's time sets are cleared first, so afterwards it holds only what
                     ' this upload sends.
                     SCProtocol.DelAllTimeSets(terID, terIP, terPort, 1)
+                    success = True
                     j = 0
                     groups = 0
                     ' The "- 3" leaves out the two skipped rows and turns the row count into an
@@ -86,7 +87,7 @@ Public Class Up_Timezone
                                 ' matrix shrinks to the remainder, which the call after the loop
                                 ' sends.
                                 If j = 99 Then
-                                    SCProtocol.SetTimeSets(terID, terIP, terPort, 1, tmatrix)
+                                    success = SCProtocol.SetTimeSets(terID, terIP, terPort, 1, tmatrix) AndAlso success
                                     j = 0
                                     groups = groups + 1
                                     If groups = nums Then
@@ -99,9 +100,9 @@ Public Class Up_Timezone
                             End If
                         Loop
                     End Using
-                    ' success is overwritten by the time-zone upload below, so the reported
-                    ' outcome comes from that call only.
-                    success = SCProtocol.SetTimeSets(terID, terIP, terPort, 1, tmatrix)
+                    ' success stays True only while every batch, here and in the time-zone upload
+                    ' below, is sent.
+                    success = SCProtocol.SetTimeSets(terID, terIP, terPort, 1, tmatrix) AndAlso success
 
                     If Not RemoteDB.IsConnOK Then
                         RemoteDB.Data_Connect()
@@ -161,7 +162,7 @@ Public Class Up_Timezone
                                 tmatrix(j, 23) = tzReader.Item("hol2") - 1
                                 tmatrix(j, 24) = tzReader.Item("hol3") - 1
                                 If j = 14 Then
-                                    SCProtocol.SetTimeZones(terID, terIP, terPort, 1, tmatrix, tname)
+                                    success = SCProtocol.SetTimeZones(terID, terIP, terPort, 1, tmatrix, tname) AndAlso success
                                     j = 0
                                     groups = groups + 1
                                     If groups = nums Then
@@ -174,7 +175,7 @@ Public Class Up_Timezone
                         Loop
                     End Using
 
-                    success = SCProtocol.SetTimeZones(terID, terIP, terPort, 1, tmatrix, tname)
+                    success = SCProtocol.SetTimeZones(terID, terIP, terPort, 1, tmatrix, tname) AndAlso success
 
                     If success Then
                         resultstr.Append(ini.Item("DIT") & ":" & terID & _
