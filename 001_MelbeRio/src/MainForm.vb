@@ -588,7 +588,8 @@ Public Class MainForm
                                     RemoteDB.Data_Close()
                                     For Each tmpstr In strs
                                         ' GetNewLog returns False only when a terminal answers but
-                                        ' fails to hand over its logs. An unreachable terminal
+                                        ' fails to hand over its logs or one of them can't be
+                                        ' stored. An unreachable terminal
                                         ' returns True and is not reported here. Its Auto_Del call
                                         ' below does nothing, because DelAllLog checks
                                         ' reachability again.
@@ -933,8 +934,8 @@ Public Class MainForm
 
     ''' <summary>
     ''' Downloads new logs from one terminal and stores those not yet in DoorLog. Returns False only
-    ''' when the terminal answers but the log request fails. An unreachable terminal, or one with no
-    ''' logs, returns True.
+    ''' when the terminal answers but the log request fails or a new log can't be stored. An
+    ''' unreachable terminal, or one with no logs, returns True.
     ''' </summary>
     Private Function GetNewLog(ByVal Tid As String) As Boolean
         Dim host As String = ""
@@ -947,6 +948,7 @@ Public Class MainForm
         Dim lastlogday As String
         Dim port As Integer
         Dim bFlag, bFlag1 As Boolean
+        Dim allSaved As Boolean = True
         Dim sName As String
         Dim sDpt As String
         Dim sInOutM As String
@@ -1027,8 +1029,8 @@ Public Class MainForm
                     End If
                     bFlag1 = RemoteDB.Data("Add", "DoorLog", ht, Nothing)
                     ' Only successful inserts are counted. Skipped duplicates and failed inserts
-                    ' are not.
-                    If bFlag1 Then iTotal = iTotal + 1
+                    ' are not; a failed insert makes the function return False.
+                    If bFlag1 Then iTotal = iTotal + 1 Else allSaved = False
                     ' The summary is built only when the last log row is a new one. If that row is
                     ' a duplicate, lastlogday stays empty and no summary line is written, even
                     ' when earlier rows were added. The separators are full-width spaces.
@@ -1051,7 +1053,7 @@ Public Class MainForm
         End If
         ProgressBar.Visible = False
         StatusLabel1.Visible = False
-        Return True
+        Return allSaved
     End Function
 
     Private Sub Main_Privilege_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Main_Privilege.Click
