@@ -12,10 +12,10 @@ Partial Module SCProtocol
         Dim SendData As Byte()
         Dim RecvData As Byte()
 
-        ' A failed connect returns 0 without sending anything.
+        ' A failed connect returns its error code without sending anything.
         If Not IsConnected(oSocket) Then
             If (Not Connect(oSocket, Ip, Port, RetCode)) Then
-                Return 0
+                Return RetCode
             End If
         End If
 
@@ -76,7 +76,7 @@ Partial Module SCProtocol
 
         If Not IsConnected(oSocket) Then
             If (Not Connect(oSocket, Ip, Port, RetCode)) Then
-                Return 0
+                Return RetCode
             End If
         End If
 
@@ -269,7 +269,7 @@ Partial Module SCProtocol
 
         DisConnect(oSocket, True)
 
-        Return RecvData(7)
+        Return RecvData(7) = 0
     End Function
 
     '(10.81)
@@ -284,7 +284,7 @@ Partial Module SCProtocol
 
         If Not IsConnected(oSocket) Then
             If (Not Connect(oSocket, Ip, Port, RetCode)) Then
-                Return 0
+                Return RetCode
             End If
         End If
 
@@ -338,7 +338,7 @@ Partial Module SCProtocol
 
         If Not IsConnected(oSocket) Then
             If (Not Connect(oSocket, Ip, Port, RetCode)) Then
-                Return 0
+                Return RetCode
             End If
         End If
 
@@ -485,7 +485,7 @@ Partial Module SCProtocol
 
         DisConnect(oSocket, True)
 
-        Return RecvData(7)
+        Return RecvData(7) = 0
     End Function
 
     '(10.84)
@@ -598,7 +598,7 @@ Partial Module SCProtocol
         End If
 
         DisConnect(oSocket, True)
-        Return RecvData(7)
+        Return RecvData(7) = 0
     End Function
 
     '(10.86)
@@ -613,7 +613,7 @@ Partial Module SCProtocol
 
         If Not IsConnected(oSocket) Then
             If (Not Connect(oSocket, Ip, Port, RetCode)) Then
-                Return 0
+                Return RetCode
             End If
         End If
 
@@ -708,7 +708,7 @@ Partial Module SCProtocol
 
         DisConnect(oSocket, True)
 
-        Return RecvData(7)
+        Return RecvData(7) = 0
     End Function
 
 End Module

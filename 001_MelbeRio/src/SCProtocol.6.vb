@@ -51,9 +51,9 @@ Partial Module SCProtocol
         DisConnect(s_Client_Security, True)
         ' The result follows reply byte 7, not RetCode.
         If Recv_data_Security(7) = 0 Then
-            Return False
-        Else
             Return True
+        Else
+            Return False
         End If
     End Function
     ''' <summary>
@@ -66,7 +66,7 @@ Partial Module SCProtocol
         Dim Send_data_Security(13) As Byte
         Dim Recv_data_Security(10) As Byte
         If Not IsConnected(s_Client_Security) Then
-            If Not Connect(s_Client_Security, Ip, Port, RetCode) Then Return 0
+            If Not Connect(s_Client_Security, Ip, Port, RetCode) Then Return RetCode
         End If
         If Key_Switch Then
             x = 6
@@ -101,7 +101,7 @@ Partial Module SCProtocol
         Dim Send_data_Security(9) As Byte
         Dim Recv_data_Security(14) As Byte
         If Not IsConnected(s_Client_Security) Then
-            If Not Connect(s_Client_Security, Ip, Port, RetCode) Then Return 0
+            If Not Connect(s_Client_Security, Ip, Port, RetCode) Then Return RetCode
         End If
         If Key_Switch Then
             x = 6
@@ -171,9 +171,9 @@ Partial Module SCProtocol
         End If
         DisConnect(s_Client_Security, True)
         If Recv_data_Security(7) = 0 Then
-            Return False
-        Else
             Return True
+        Else
+            Return False
         End If
     End Function
     Function GetHolidaySets(ByVal Tid As String, ByRef Ip As String, ByRef Port As Integer, ByRef RetCode As Integer, ByRef HolidayIdx() As Integer, ByRef HolidayMon() As Integer, ByRef HolidayDay() As Integer, ByRef HolidayComm() As String) As Boolean

@@ -233,7 +233,7 @@ Partial Module SCProtocol
             ' These are the body bytes still expected after the 10-byte header already read.
             Allbytes = DataLength - 10
             SendAndReceiveData(CTSocket, SendBuffer, SecondReceiveBuffer, RetCode, False)
-            If RetCode = -4 Then Return False
+            If RetCode = -4 Then DisConnect(CTSocket, True) : Return False
             ' A body shorter than the header announced is rejected before the copy indexes into
             ' it.
             If SecondReceiveBuffer Is Nothing OrElse SecondReceiveBuffer.Length < DataLength - 10 Then
@@ -443,7 +443,7 @@ Partial Module SCProtocol
 
             Allbytes = DataLength - 10
             SendAndReceiveData(CTSocket, SendBuffer, SecondReceiveBuffer, RetCode, False)
-            If RetCode = -4 Then Return False
+            If RetCode = -4 Then DisConnect(CTSocket, True) : Return False
             ' A body shorter than the header announced is rejected before the copy.
             If SecondReceiveBuffer Is Nothing OrElse SecondReceiveBuffer.Length < DataLength - 10 Then
                 DisConnect(CTSocket, True)

@@ -126,7 +126,7 @@ Partial Module SCProtocol
 
         End If
         DisConnect(Sock, True)
-        Return DataBuff(7)
+        Return DataBuff(7) = 0
     End Function
 
     ''' <summary>
@@ -190,7 +190,7 @@ Partial Module SCProtocol
         End If
         DisConnect(Sock, True)
 
-        Return RecvBuff(7)
+        Return RecvBuff(7) = 0
 
     End Function
     ''' <summary>
