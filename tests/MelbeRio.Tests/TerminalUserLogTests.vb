@@ -56,6 +56,36 @@ Public Class TerminalUserLogTests
     End Sub
 
     <Fact>
+    Public Sub UploadUsersLeavesOutAUserDeletedAfterTheListWasLoaded()
+        Using t As New TerminalStandIn(1)
+            Program.Restart(t.Row(), User(11, 1), User(12, 1))
+            Dim screen As Form = Menu("Main_UserData_Click", "UserData")
+            Program.Execute("DELETE FROM UserData WHERE USER_ID = 12")
+            UserDialog(screen, 3, "Up_User", "Send", "11", "12")
+            Assert.Contains("users 1: 11 ""Ann11""", t.Show())
+            Assert.Equal(0L, Program.Scalar("SELECT COUNT(*) FROM UserTerm WHERE USER_ID = 12"))
+            Assert.Contains(MelbeRio.Parameter.ini("User_id") & "12", TerminalJobTests.Result())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AskingATerminalThatNeverAnswersWhetherAUserIsRegisteredFails()
+        Program.Restart()
+        ' It takes the connection and never replies.
+        Dim silent As New Net.Sockets.TcpListener(Net.IPAddress.Parse("127.0.0.253"), 0)
+        silent.Start()
+        Try
+            Dim ip As String = "127.0.0.253"
+            Dim port As Integer = CType(silent.LocalEndpoint, Net.IPEndPoint).Port
+            Dim code As Integer = 1
+            Assert.False(UI.Get(Function() MelbeRio.SCProtocol.IsUserRegistered("1", ip, port, "12", code)))
+            Assert.Equal(-4, code)
+        Finally
+            silent.Stop()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DeleteUsersFromTerminalLeavesAUserItDoesNotHold()
         Using t As New TerminalStandIn(1)
             Program.Restart(t.Row(), User(11, 1), User(12, 1))
@@ -119,6 +149,24 @@ Public Class TerminalUserLogTests
                                                                                               UI.Click(f, "Del_Log")
                                                                                           End Sub)
             Assert.Contains("access log 0 records", t.Show())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DownloadWithEraseKeepsTheTerminalsLogsWhenOneFailsToSave()
+        Using t As New TerminalStandIn(1)
+            Program.Restart(t.Row(), User(11, 1), "CREATE TRIGGER nodoor2 BEFORE INSERT ON DoorLog WHEN NEW.DOOR_NUMBER = 2 BEGIN SELECT RAISE(ABORT, 'refused'); END")
+            t.Swipe(11)
+            t.Swipe(11, 2)
+            Dim screen As Form = Menu("Main_HistoryLog_Click", "DoorLog")
+            TerminalJobTests.Dialog("Down_DoorLog", Sub() TerminalJobTests.Tool(screen, 1), Sub(f)
+                                                                                               CheckAllTerminals(f)
+                                                                                               UI.Find(Of RadioButton)(f, "Down_All").Checked = True
+                                                                                               UI.Find(Of CheckBox)(f, "CheckBox1").Checked = True
+                                                                                               UI.Click(f, "Download")
+                                                                                           End Sub)
+            Assert.Equal(1L, Program.Scalar("SELECT COUNT(*) FROM DoorLog"))
+            Assert.Contains("access log 2 records", t.Show())
         End Using
     End Sub
 

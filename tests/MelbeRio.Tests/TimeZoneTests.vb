@@ -71,4 +71,19 @@ Public Class TimeZoneTests
         Assert.Equal(2L, Program.Scalar("SELECT COUNT(*) FROM Timezone"))
         Assert.Equal({"Time set is error!" & vbCrLf & "Time set is 00:00 ~ 23:59 !", MelbeRio.Parameter.ini("TNNIE") & "!"}, UI.Messages)
     End Sub
+
+    <Fact>
+    Public Sub DeletingAZoneFromTwoFoundRowsKeepsTheTimeSetsOtherZonesUse()
+        Program.Restart("INSERT INTO Timeset (TIME_ID, TIME_SET) VALUES (3, '08:00~17:00'), (4, '18:00~22:00')",
+                        "UPDATE Timezone SET MON1 = 3 WHERE TIMEZONE_ID = 1",
+                        "INSERT INTO Timezone SELECT 2, 'LATE', 4, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1")
+        Dim f As Form = Screens.Open("Main_Timezone", "Time_Zone")
+        UI.Run(Sub() UI.Find(Of TextBox)(f, "Time_name").Text = "L")
+        UI.Run(Sub() UI.Click(f, "Query"))
+        Assert.Equal({"ALWAYS", "LATE"}, Screens.Column(f, "timezone_name"))
+        Screens.Pick(f, "timezone_id", "2", True)
+        Screens.Tool(f, 1)
+        ' Zone 1 still uses time set 3; only 4 goes.
+        Assert.Equal("1,2,3", Program.Scalar("SELECT GROUP_CONCAT(TIME_ID, ',') FROM (SELECT TIME_ID FROM Timeset ORDER BY TIME_ID)"))
+    End Sub
 End Class
