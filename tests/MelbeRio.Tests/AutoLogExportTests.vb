@@ -5,13 +5,14 @@ Public Class AutoLogExportTests
 
     ''' <summary>
     ''' System Setup → Auto Backup Setup → View Log → Export Log, saved as "autolog" in the file dialog:
-    ''' the program adds ".txt" and writes each run as its time, a tab and its message.
+    ''' the program adds ".txt" and writes each run as its time, a tab and its message,
+    ''' in place of what the file held.
     ''' </summary>
     <Fact>
     Public Sub ExportsTheRunsToATextFileNamedInTheSaveDialog()
         Program.Restart("INSERT INTO AutoLog ([Time], Message) VALUES ('2026-03-01 02:00:00', 'first'), ('2026-03-02 02:00:00', 'second')")
         Dim path As String = IO.Path.Combine(Program.Folder, "autolog")
-        IO.File.Delete(path & ".txt")
+        IO.File.WriteAllText(path & ".txt", "old run" & vbCrLf)
         UI.Run(Sub() MelbeRio.My.MyProject.Forms.MainForm.Main_AutoBackupSetup.PerformClick())
         Dim rules = UI.Get(Function() MelbeRio.My.MyProject.Forms.AutoBak)
         UI.OnForm("AutoLog", Sub(x) LogSeed.Later(x, Sub()

@@ -39,6 +39,16 @@ Public Class LogImportTests
         Assert.Equal(MelbeRio.Parameter.ini("LLFTIS"), UI.Messages.Last())
     End Sub
 
+    ''' <summary>Access code 3 has no name, so the row is stored with no access indication.</summary>
+    <Fact>
+    Public Sub ARowWithAnUnnamedAccessCodeIsStored()
+        Program.Restart(People)
+        Import("1,1001,2026/03/01,08:00:00,3,2,1,0,001,0")
+        Assert.Equal(MelbeRio.Parameter.ini("LLFTIS"), UI.Messages.Last())
+        Assert.Equal(1, Count("DoorLog"))
+        Assert.IsType(Of DBNull)(Program.Scalar("SELECT ACCESS_INDICATION FROM DoorLog"))
+    End Sub
+
     <Fact>
     Public Sub AMissingFileIsReported()
         Program.Restart(People)

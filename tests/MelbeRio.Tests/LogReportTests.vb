@@ -38,6 +38,20 @@ Public Class LogReportTests
         Assert.Matches("^3,0*1002,88,Ray,Bob,Stores,03/02/2026,07:50:00,--:--:--$", lines(3))
     End Sub
 
+    ''' <summary>Ann's first swipe on 2 March has the time of her last on 1 March; the 1 March line still gets its last time.</summary>
+    <Fact>
+    Public Sub DailyLinesWhenANewDayStartsAtThePreviousLastTime()
+        Program.Restart(People.Concat({
+            Log(1, "001", "2026-03-01", "09:15:00", 1001),
+            Log(2, "001", "2026-03-01", "17:40:00", 1001),
+            Log(3, "001", "2026-03-02", "17:40:00", 1001),
+            Log(4, "001", "2026-03-02", "18:00:00", 1001)}).ToArray())
+        Dim lines = Report("Button1", ".txt", Sub(d) d.All.Checked = True)
+        Assert.Equal(3, lines.Length)
+        Assert.Matches("^1,0*1001,77,Lee,Ann,Sales,03/01/2026,09:15:00,17:40:00$", lines(1))
+        Assert.Matches("^2,0*1001,77,Lee,Ann,Sales,03/02/2026,17:40:00,18:00:00$", lines(2))
+    End Sub
+
     <Fact>
     Public Sub DailyReportOfOneCardOrADepartmentWithTerminalsAndKeyToExcel()
         Program.Restart(Swipes)

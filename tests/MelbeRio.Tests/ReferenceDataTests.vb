@@ -36,6 +36,19 @@ Friend Module Screens
                End Sub)
     End Sub
 
+    ''' <summary>Clicks the tick box of the grid row whose column holds this value, as the mouse does (down, up, click).</summary>
+    Public Sub ClickTick(ByVal f As Form, ByVal name As String, ByVal value As String, Optional ByVal grid As String = "DataGridView")
+        UI.Run(Sub()
+                   Dim g As DataGridView = UI.Find(Of DataGridView)(f, grid)
+                   Dim row As Integer = g.Rows.Cast(Of DataGridViewRow)().First(Function(r) Convert.ToString(r.Cells(name).Value) = value).Index
+                   Dim box As Drawing.Rectangle = g.GetCellDisplayRectangle(0, row, False)
+                   Dim e As New MouseEventArgs(MouseButtons.Left, 1, box.X + box.Width \ 2, box.Y + box.Height \ 2, 0)
+                   For Each handler As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+                       GetType(DataGridView).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {e})
+                   Next
+               End Sub)
+    End Sub
+
     ''' <summary>Runs a step of a dialog after the form handler returns, so that the message boxes it shows are answered.</summary>
     Public Sub Settle()
         ' UI's poll forgets a closed dialog only on a tick while it is hidden; a default instance
@@ -97,6 +110,18 @@ Public Class DepartmentTests
         Assert.Equal(0L, Program.Scalar("SELECT COUNT(*) FROM Department WHERE DEPARTMENT_ID = 2"))
         Assert.Equal(0L, Program.Scalar("SELECT DEPARTMENT_ID FROM UserData WHERE USER_ID = 7"))
         Assert.Equal({MelbeRio.Parameter.ini("ADIS") & "!", MelbeRio.Parameter.ini("MDIS") & "!", MelbeRio.Parameter.ini("AYSTDD"), MelbeRio.Parameter.ini("LogDeleted") & "!"}, UI.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRemovesTheDepartmentsWhoseTickBoxesWereClicked()
+        Program.Restart("INSERT INTO Department VALUES (1, 'Sales'), (2, 'Labs'), (3, 'Ops')")
+        Dim f As Form = Screens.Open("Main_Department", "Department")
+        Screens.ClickTick(f, "department_name", "Sales")
+        Screens.ClickTick(f, "department_name", "Ops")
+        UI.Answer(DialogResult.OK)
+        Screens.Tool(f, 1)
+        Assert.Equal(MelbeRio.Parameter.ini("LogDeleted") & "!", UI.Messages.Last())
+        Assert.Equal("Labs", Program.Scalar("SELECT group_concat(DEPARTMENT_NAME) FROM Department WHERE DEPARTMENT_ID > 0"))
     End Sub
 End Class
 

@@ -176,6 +176,8 @@ Public Class UserDataTests
     Public Sub CardSearchFollowsTheCardMode()
         Dim f As MelbeRio.UserData = OpenUserData("UPDATE SETTING SET [value] = 1 WHERE [key] = 'CardMode'")
         Assert.Equal({"255"}, Search(f, Sub() UI.Find(Of TextBox)(f, "User_Id").Text = "ff"))
+        Search(f, Sub() UI.Find(Of TextBox)(f, "User_Id").Text = "zz")
+        Assert.Equal(MelbeRio.Parameter.ini("CardLimited_8"), UI.Messages.Last())
         f = OpenUserData("UPDATE SETTING SET [value] = 2 WHERE [key] = 'CardMode'")
         Assert.Equal({"65546"}, Search(f, Sub()
                                               UI.Find(Of TextBox)(f, "txtCompanyId").Text = "1"
@@ -304,5 +306,29 @@ Public Class UserDataTests
         Assert.Equal(MelbeRio.Parameter.ini("LIUIS") & "!" & vbCrLf & MelbeRio.Parameter.ini("Total") & ": 2" & MelbeRio.Parameter.ini("Log1"), UI.Messages.Last())
         Assert.Equal("Dee 1234 2 4 00:00", Program.Scalar("SELECT FIRSTNAME || ' ' || USER_PW || ' ' || REGISTER_MODE || ' ' || WORK_MODE || ' ' || WORK_START FROM UserData WHERE USER_ID = 77"))
         Assert.Equal(4L, Program.Scalar("SELECT REGISTER_MODE FROM UserData WHERE USER_ID = 78"))
+    End Sub
+
+    ''' <summary>
+    ''' An empty finger cell leaves that row without a finger: with Finger1 alone mapped it stopped
+    ''' the import, with both mapped an empty Finger1 beside a filled Finger2 gave register mode 4.
+    ''' </summary>
+    <Fact>
+    Public Sub LeadInTakesRowsWithAnEmptyFingerCell()
+        OpenUserData()
+        Dim file As String = IO.Path.Combine(temp, "fingers.mdb")
+        Using con As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & file)
+            con.Open()
+            Dim cmd As Mono.Data.Sqlite.SqliteCommand = con.CreateCommand()
+            cmd.CommandText = "CREATE TABLE Staff (Card INTEGER, F1 BLOB, F2 BLOB); INSERT INTO Staff VALUES (77, NULL, X'0102'), (78, X'0506', NULL)"
+            cmd.ExecuteNonQuery()
+        End Using
+        Dim users As String = "SELECT group_concat(USER_ID || ':' || REGISTER_MODE || ':' || FINGER_NUM, ' ') FROM (SELECT * FROM UserData WHERE USER_ID IN (77, 78) ORDER BY USER_ID)"
+        LeadIn(file, "Staff", New Dictionary(Of String, String) From {{"User_ID", "Card"}, {"Finger1", "F1"}})
+        Assert.Equal("77:4:0 78:1:1", Convert.ToString(Program.Scalar(users)))
+        Program.Execute("DELETE FROM UserData WHERE USER_ID IN (77, 78)")
+        ' The dialog is the same default instance: UI's poll must see it closed before it opens again.
+        Threading.Thread.Sleep(300)
+        LeadIn(file, "Staff", New Dictionary(Of String, String) From {{"User_ID", "Card"}, {"Finger1", "F1"}, {"Finger2", "F2"}})
+        Assert.Equal("77:1:1 78:1:1", Convert.ToString(Program.Scalar(users)))
     End Sub
 End Class
