@@ -52,13 +52,13 @@ Public Class ConfSave
     End Sub
     Private Sub initialform()
         ComboBox_Style()              '下拉式
-        Dim NW As Integer
-        NW = ReadType()
-        Dim YG As String
-        Dim Ga() As String            '數字
-        Dim RW As String              'field
+        Dim readResult As Integer
+        readResult = ReadType()
+        Dim entry As String
+        Dim parts() As String            '數字
+        Dim fieldLabel As String              'field
         TextBox1.Text = ""
-        If NW = 1 Then '讀取成功
+        If readResult = 1 Then '讀取成功
             If SaveStyle = "Txt" Then
                 Radio1.Checked = True                              '存檔格式
             ElseIf SaveStyle = "Exc" Then
@@ -81,7 +81,7 @@ Public Class ConfSave
             Year.SelectedItem = "4"                                 '年份
         End If
         If UBound(StrData) > 0 Then                                '【內容》》》[StrData]
-            ReDim Ga(2)                                            '
+            ReDim parts(2)                                            '
             ' An empty last slot is dropped before the preview is rebuilt.
             If StrData(UBound(StrData)) = Nothing Then
                 ReDim Preserve StrData(UBound(StrData) - 1)
@@ -91,24 +91,24 @@ Public Class ConfSave
             End If
             For i As Integer = 0 To UBound(StrData)                    '判斷數量                                                                 
                 If StrData(i) <> Nothing Then
-                    YG = StrData(i)
+                    entry = StrData(i)
                     ' A first entry with no comma is text placed before any field, so it goes
                     ' straight into the preview.
-                    If i = 0 AndAlso YG.IndexOf(",") < 0 Then
-                        TextBox1.Text += YG
+                    If i = 0 AndAlso entry.IndexOf(",") < 0 Then
+                        TextBox1.Text += entry
                         Continue For
                     End If
-                    ' An entry such as "YEAR,2,-" splits into Ga = "YEAR", "2", "-". Mid is
+                    ' An entry such as "YEAR,2,-" splits into parts = "YEAR", "2", "-". Mid is
                     ' 1-based, so IndexOf + 2 starts just past the comma.
-                    Ga(0) = Mid(YG, 1, YG.IndexOf(","))                 'Symbol
-                    YG = Mid(YG, (YG.IndexOf(",") + 2))                 '
-                    Ga(1) = Mid(YG, 1, YG.IndexOf(","))                 'Field
-                    YG = Mid(YG, (YG.IndexOf(",") + 2))
-                    Ga(2) = YG                                          'Num
-                    RW = get_field(Ga(0))
-                    get_num(Ga(1), RW)
-                    ListBox.Items.Remove(RemoteDB.GetOneDataSet("Table", Parameter.Language, ("[Table] = 'DoorLog' and Fiel = '" & Ga(0).Replace("'", "''") & "'")))
-                    TextBox1.Text += Ga(2)
+                    parts(0) = Mid(entry, 1, entry.IndexOf(","))                 'Field
+                    entry = Mid(entry, (entry.IndexOf(",") + 2))                 '
+                    parts(1) = Mid(entry, 1, entry.IndexOf(","))                 'Num
+                    entry = Mid(entry, (entry.IndexOf(",") + 2))
+                    parts(2) = entry                                          'Symbol
+                    fieldLabel = get_field(parts(0))
+                    get_num(parts(1), fieldLabel)
+                    ListBox.Items.Remove(RemoteDB.GetOneDataSet("Table", Parameter.Language, ("[Table] = 'DoorLog' and Fiel = '" & parts(0).Replace("'", "''") & "'")))
+                    TextBox1.Text += parts(2)
                 End If
             Next
             RemoteDB.Data_Close()
