@@ -6,15 +6,15 @@ Public Class Up_Holiday
         Dim dsUser As DataSet
         Dim resData As resultfm
         Dim countn As Integer
-        Dim zh As Integer
-        Dim yu As Integer
+        Dim fullBatches As Integer
+        Dim lastIndex As Integer
         Dim times As Integer
         Dim nameL() As String
         Dim idL() As Integer
         Dim monL() As Integer
         Dim dayL() As Integer
         Dim IP As String
-        Dim num As Integer
+        Dim port As Integer
         Dim bRes As Boolean = False
         dsUser = New DataSet
         Dim TerminalID As String = ""
@@ -25,23 +25,23 @@ Public Class Up_Holiday
                 ' Selecting the item is how SelectedValue is read for this row.
                 Sub_TerminalID.SelectedIndex = i
                 TerminalID = Sub_TerminalID.SelectedValue.ToString
-                GetTerInfo(TerminalID, IP, num)
-                If IsIPExist(IP, num) Then
+                GetTerInfo(TerminalID, IP, port)
+                If IsIPExist(IP, port) Then
                     If Not IsConnOK() Then : Data_Connect() : End If
                     ' The holiday table is read again for each checked terminal.
                     GetDataSet("Holiday", dsUser)
                     Data_Close()
                     ' All holidays on the terminal are cleared first, so it ends up holding only
                     ' what is sent below.
-                    Call SCProtocol.DelAllHolidays(TerminalID, IP, num, 1)
+                    Call SCProtocol.DelAllHolidays(TerminalID, IP, port, 1)
                     bRes = True
                     countn = 0
                     times = 0
-                    ' Both values come from the last row index. With 61 rows, zh = 2 and yu = 10:
-                    ' two batches of 25 go out inside the loop, and the remaining 11 (indices 0 to
-                    ' 10) are sent after it.
-                    zh = (dsUser.Tables("Holiday").Rows.Count - 1) \ 25
-                    yu = (dsUser.Tables("Holiday").Rows.Count - 1) Mod 25
+                    ' Both values come from the last row index. With 61 rows, fullBatches = 2 and
+                    ' lastIndex = 10: two batches of 25 go out inside the loop, and the remaining 11
+                    ' (indices 0 to 10) are sent after it.
+                    fullBatches = (dsUser.Tables("Holiday").Rows.Count - 1) \ 25
+                    lastIndex = (dsUser.Tables("Holiday").Rows.Count - 1) Mod 25
                     If dsUser.Tables("Holiday").Rows.Count - 1 >= 25 Then
                         ReDim nameL(24)
                         ReDim monL(24)
@@ -64,15 +64,15 @@ Public Class Up_Holiday
                                 ' Filling slot 24 means the arrays hold 25 entries, one full
                                 ' batch.
                                 If countn = 24 Then
-                                    bRes = SCProtocol.SetHolidaySets(TerminalID, IP, num, 1, idL, monL, dayL, nameL) AndAlso bRes
+                                    bRes = SCProtocol.SetHolidaySets(TerminalID, IP, port, 1, idL, monL, dayL, nameL) AndAlso bRes
                                     countn = 0 : times += 1
-                                    ' After the last full batch, the arrays are recreated with yu
-                                    ' + 1 slots for the remainder.
-                                    If times = zh Then
-                                        ReDim nameL(yu)
-                                        ReDim monL(yu)
-                                        ReDim dayL(yu)
-                                        ReDim idL(yu)
+                                    ' After the last full batch, the arrays are recreated with
+                                    ' lastIndex + 1 slots for the remainder.
+                                    If times = fullBatches Then
+                                        ReDim nameL(lastIndex)
+                                        ReDim monL(lastIndex)
+                                        ReDim dayL(lastIndex)
+                                        ReDim idL(lastIndex)
                                     End If
                                 Else
                                     countn += 1
@@ -82,7 +82,7 @@ Public Class Up_Holiday
                     End Using
                     ' The reported result is True only when this last send and every full-batch send
                     ' above succeeded.
-                    bRes = SCProtocol.SetHolidaySets(TerminalID, IP, num, 1, idL, monL, dayL, nameL) AndAlso bRes
+                    bRes = SCProtocol.SetHolidaySets(TerminalID, IP, port, 1, idL, monL, dayL, nameL) AndAlso bRes
                     If bRes Then
                         message.Append(Parameter.ini("DIT") & ":" & TerminalID & Parameter.ini("ADIS") + System.Environment.NewLine)
                     Else
