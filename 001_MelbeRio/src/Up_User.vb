@@ -29,7 +29,7 @@ Public Class Up_User
         Dim IP As String = ""
         Dim DataStr() As Integer = New Integer(19) {}
         Dim demo_str() As String = New String(2) {}
-        Dim tmpstr As Integer
+        Dim port As Integer
         Dim fm As resultfm
         Dim mysb As New StringBuilder
 
@@ -48,13 +48,13 @@ Public Class Up_User
                 ' The item is selected only so SelectedValue yields that checked terminal's id.
                 Sub_TerminalID.SelectedIndex = i
                 ids = Sub_TerminalID.SelectedValue.ToString
-                GetTerInfo(ids, IP, tmpstr)
+                GetTerInfo(ids, IP, port)
                 Dim j As Integer
                 ' The progress bar restarts for each checked terminal and counts users.
                 ProgressBarX1.Maximum = UBound(User) + 1
                 ProgressBarX1.Value = 0
                 tmp = ""
-                If IsIPExist(IP, tmpstr) = True Then
+                If IsIPExist(IP, port) = True Then
                     For j = 0 To UBound(User)
                         ' The loop runs on the UI thread; this lets the bar and label repaint
                         ' between users.
@@ -149,7 +149,7 @@ Public Class Up_User
 
 
                         If DataStr(0) = 0 Then
-                            If IsUserRegistered(ids, IP, tmpstr, User(j), 1) = True Then
+                            If IsUserRegistered(ids, IP, port, User(j), 1) = True Then
                                 mysb.Append(Parameter.ini("User_id") & User(j) & Parameter.ini("IE") + Environment.NewLine)
                                 ' Skipping here leaves the user out of the failure list; it is
                                 ' reported as already present.
@@ -182,7 +182,7 @@ Public Class Up_User
                             End If
                         End If
 
-                        If SetUserDatas(ids, IP, tmpstr, 1, User(j), DataStr, demo_str, Language, Fp) = True Then
+                        If SetUserDatas(ids, IP, port, 1, User(j), DataStr, demo_str, Language, Fp) = True Then
 
                             ' Only successful uploads are recorded, with the terminal id's quotes
                             ' doubled.
