@@ -198,18 +198,18 @@ Public Class SetPrivilege
         Dim str As String
         Dim Arrstr() As String
         Dim k As Integer
-        Dim X As String
-        Dim Y As String
-        Dim X1 As String
+        Dim menuCode As String
+        Dim itemCode As String
+        Dim subItemCode As String
         str = data(2)
         Arrstr = str.Split(",")
         For k = 0 To UBound(Arrstr)
-            X = Arrstr(k)
-            X = Strings.Left(X, 2)
-            Select Case X
+            menuCode = Arrstr(k)
+            menuCode = Strings.Left(menuCode, 2)
+            Select Case menuCode
                 Case "01"
-                    Y = Mid(Arrstr(k), 3, 2)
-                    Select Case Y
+                    itemCode = Mid(Arrstr(k), 3, 2)
+                    Select Case itemCode
                         Case "01"
                             TreeView1.Nodes("01").Nodes("01").Checked = True
                         Case "02"
@@ -225,8 +225,8 @@ Public Class SetPrivilege
                         Case "07"
                             TreeView1.Nodes("01").Nodes("07").Checked = True
                         Case "08"
-                            X1 = Mid(Arrstr(k), 5, 2)
-                            Select Case X1
+                            subItemCode = Mid(Arrstr(k), 5, 2)
+                            Select Case subItemCode
                                 Case "01"
                                     TreeView1.Nodes("01").Nodes("08").Nodes("01").Checked = True
                                 Case "02"
@@ -250,8 +250,8 @@ Public Class SetPrivilege
                             TreeView1.Nodes("01").Nodes("08").Nodes("02").Checked = True
                     End Select
                 Case "02"
-                    Y = Mid(Arrstr(k), 3, 2)
-                    Select Case Y
+                    itemCode = Mid(Arrstr(k), 3, 2)
+                    Select Case itemCode
                         Case "01"
                             TreeView1.Nodes("02").Nodes("01").Checked = True
                         Case "02"
@@ -271,8 +271,8 @@ Public Class SetPrivilege
                             TreeView1.Nodes("02").Nodes("05").Checked = True
                     End Select
                 Case "03"
-                    Y = Mid(Arrstr(k), 3, 2)
-                    Select Case Y
+                    itemCode = Mid(Arrstr(k), 3, 2)
+                    Select Case itemCode
                         Case "01"
                             TreeView1.Nodes("03").Nodes("01").Checked = True
                         Case "02"
@@ -292,11 +292,11 @@ Public Class SetPrivilege
                             TreeView1.Nodes("03").Nodes("05").Checked = True
                     End Select
                 Case "04"
-                    Y = Mid(Arrstr(k), 3, 2)
-                    Select Case Y
+                    itemCode = Mid(Arrstr(k), 3, 2)
+                    Select Case itemCode
                         Case "01"
-                            X1 = Mid(Arrstr(k), 5, 2)
-                            Select Case X1
+                            subItemCode = Mid(Arrstr(k), 5, 2)
+                            Select Case subItemCode
                                 Case "01"
                                     TreeView1.Nodes("04").Nodes("01").Nodes("01").Checked = True
                                 Case "02"
@@ -316,8 +316,8 @@ Public Class SetPrivilege
                                     TreeView1.Nodes("04").Nodes("01").Nodes("05").Checked = True
                             End Select
                         Case "02"
-                            X1 = Mid(Arrstr(k), 5, 2)
-                            Select Case X1
+                            subItemCode = Mid(Arrstr(k), 5, 2)
+                            Select Case subItemCode
                                 Case "01"
                                     TreeView1.Nodes("04").Nodes("02").Nodes("01").Checked = True
                                 Case "02"
@@ -337,8 +337,8 @@ Public Class SetPrivilege
                                     TreeView1.Nodes("04").Nodes("02").Nodes("05").Checked = True
                             End Select
                         Case "03"
-                            X1 = Mid(Arrstr(k), 5, 2)
-                            Select Case X1
+                            subItemCode = Mid(Arrstr(k), 5, 2)
+                            Select Case subItemCode
                                 Case "01"
                                     TreeView1.Nodes("04").Nodes("03").Nodes("01").Checked = True
                                 Case "02"
@@ -349,8 +349,8 @@ Public Class SetPrivilege
                                     TreeView1.Nodes("04").Nodes("03").Nodes("02").Checked = True
                             End Select
                         Case "04"
-                            X1 = Mid(Arrstr(k), 5, 2)
-                            Select Case X1
+                            subItemCode = Mid(Arrstr(k), 5, 2)
+                            Select Case subItemCode
                                 Case "01"
                                     TreeView1.Nodes("04").Nodes("04").Nodes("01").Checked = True
                                 Case "02"
@@ -370,8 +370,8 @@ Public Class SetPrivilege
                                     TreeView1.Nodes("04").Nodes("04").Nodes("05").Checked = True
                             End Select
                         Case "05"
-                            X1 = Mid(Arrstr(k), 5, 2)
-                            Select Case X1
+                            subItemCode = Mid(Arrstr(k), 5, 2)
+                            Select Case subItemCode
                                 Case "01"
                                     TreeView1.Nodes("04").Nodes("05").Nodes("01").Checked = True
                                 Case "02"
@@ -391,8 +391,8 @@ Public Class SetPrivilege
                                     TreeView1.Nodes("04").Nodes("05").Nodes("05").Checked = True
                             End Select
                         Case "06"
-                            X1 = Mid(Arrstr(k), 5, 2)
-                            Select Case X1
+                            subItemCode = Mid(Arrstr(k), 5, 2)
+                            Select Case subItemCode
                                 Case "01"
                                     TreeView1.Nodes("04").Nodes("06").Nodes("01").Checked = True
                                 Case "02"
@@ -412,8 +412,8 @@ Public Class SetPrivilege
                                     TreeView1.Nodes("04").Nodes("06").Nodes("05").Checked = True
                             End Select
                         Case "07"
-                            X1 = Mid(Arrstr(k), 5, 2)
-                            Select Case X1
+                            subItemCode = Mid(Arrstr(k), 5, 2)
+                            Select Case subItemCode
                                 Case "01"
                                     TreeView1.Nodes("04").Nodes("07").Nodes("01").Checked = True
                                 Case "02"
@@ -475,13 +475,13 @@ Public Class SetPrivilege
                             TreeView1.Nodes("04").Nodes("07").Nodes("05").Checked = True
                     End Select
                 Case "05"
-                    Y = Mid(Arrstr(k), 3, 2)
-                    Select Case Y
+                    itemCode = Mid(Arrstr(k), 3, 2)
+                    Select Case itemCode
                         Case "01"
                             TreeView1.Nodes("05").Nodes("01").Checked = True
                         Case "02"
-                            X1 = Mid(Arrstr(k), 5, 2)
-                            Select Case X1
+                            subItemCode = Mid(Arrstr(k), 5, 2)
+                            Select Case subItemCode
                                 Case "01"
                                     TreeView1.Nodes("05").Nodes("02").Nodes("01").Checked = True
                                 Case "02"
