@@ -1203,20 +1203,20 @@ Module CommonTool
     Sub GetTerInfo(ByRef Tid As String, ByRef IP As String, ByRef Port As Integer)
 
         ' Single quotes in Tid are doubled so the id stays inside the SQL string literal.
-        Dim XT_ As New DataSet
+        Dim terminalDs As New DataSet
         '²©ñéèì휃
         Dim consql As String = "Select Terminal_Id,Terminal_Ip,Connection_Port,Key_Switch,Conn_Key from TerminalInfo where Terminal_id = '" & Replace(Tid, "'", "''") & "'"
 
         If RemoteDB.IsConnOK() = False Then RemoteDB.Data_Connect()
-        RemoteDB.ExecuteSQL(consql, XT_, "TerminalInfo")
-        Dim RowIdx As Boolean
+        RemoteDB.ExecuteSQL(consql, terminalDs, "TerminalInfo")
+        Dim hasMoreResults As Boolean
 
-        Using DReader As DataTableReader = XT_.CreateDataReader
-            RowIdx = True
+        Using DReader As DataTableReader = terminalDs.CreateDataReader
+            hasMoreResults = True
 
             ' NextResult steps through every table in the DataSet. The ByRef outputs and Parameter
             ' values end up holding the last row read.
-            While RowIdx
+            While hasMoreResults
                 While DReader.Read
 
                     Tid = DReader(0).ToString                       '²©ñéÇπÓ§öò
@@ -1226,7 +1226,7 @@ Module CommonTool
                     Parameter.Key_Switch = CBool(DReader("Key_Switch"))
                     Parameter.Conn_Key = DReader("Conn_Key").ToString
                 End While
-                RowIdx = DReader.NextResult
+                hasMoreResults = DReader.NextResult
             End While
         End Using
         ' The connection is closed even if it was already open before this call.
