@@ -429,7 +429,7 @@ Public Class SetUSerData
             End If
         End If
 
-        Dim FG As Int32
+        Dim fingerCount As Int32
         Dim Sql_command As String
         Dim ok_cancel As Int32 = -1
         Dim hs_1 As New Hashtable
@@ -496,13 +496,13 @@ Public Class SetUSerData
 
         If fg1(0) = 0 And fg2(0) = 0 Then
             hs_1.Add("finger_num", 0)
-            FG = 0
+            fingerCount = 0
         ElseIf fg1(0) <> 0 And fg2(0) <> 0 Then
             hs_1.Add("finger_num", 2)
-            FG = 2
+            fingerCount = 2
         Else
             hs_1.Add("finger_num", 1)
-            FG = 1
+            fingerCount = 1
             If fg2(0) <> 0 Then
                 fg1 = fg2
                 ReDim fg2(383)
@@ -530,7 +530,7 @@ Public Class SetUSerData
             '-----------------Add------------------------
             hs_1.Add("Regdate", DateTime.Today.ToString)
             hs_1.Add("Reguser", RegUser)
-            Add_UserData(hs_1, FG)
+            Add_UserData(hs_1, fingerCount)
             ReDim fg1(383)
             ReDim fg2(383)
             '--------------------------------------------
@@ -539,7 +539,7 @@ Public Class SetUSerData
 
             '----------------Mod----------------------------
             hs_1.Add("user_id", CLng(User_Id.Text))
-            Mod_UserData(hs_1, FG)
+            Mod_UserData(hs_1, fingerCount)
             '-----------------------------------------------
 
         End If
@@ -547,7 +547,7 @@ Public Class SetUSerData
     End Sub
 
     '-------------------ADD-------------------
-    Private Sub Add_UserData(ByVal strStr As Hashtable, ByVal FG As Int32)
+    Private Sub Add_UserData(ByVal strStr As Hashtable, ByVal fingerCount As Int32)
 
         Dim resback As Boolean
 
@@ -555,7 +555,7 @@ Public Class SetUSerData
             RemoteDB.Data_Connect()
         End If
 
-        resback = RemoteDB.Add_User(strStr, fg1, fg2, FG)
+        resback = RemoteDB.Add_User(strStr, fg1, fg2, fingerCount)
         RemoteDB.Data_Close()
 
 
@@ -570,14 +570,14 @@ Public Class SetUSerData
 
     '-------------------Mod-------------------
 
-    Private Sub Mod_UserData(ByVal strStr As Hashtable, ByVal FG As Int32)
+    Private Sub Mod_UserData(ByVal strStr As Hashtable, ByVal fingerCount As Int32)
 
         Dim resback As Boolean
 
         If Not RemoteDB.IsConnOK() Then
             RemoteDB.Data_Connect()
         End If
-        resback = RemoteDB.Mod_User(strStr, fg1, fg2, FG)
+        resback = RemoteDB.Mod_User(strStr, fg1, fg2, fingerCount)
         RemoteDB.Data_Close()
 
         If resback Then
