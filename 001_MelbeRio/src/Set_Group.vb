@@ -209,40 +209,40 @@ Public Class SetGroup
     End Sub
     ' add new function for add data in group_1
     Private Sub Add_Group(ByVal id As Integer, ByVal Timezone As Integer, ByVal Name As String, ByVal Tid As Integer)
-        Dim tmpdoor As Integer = 0
-        Dim teddoor2 As Integer = 0
+        Dim door1Mask As Integer = 0
+        Dim door2Bit As Integer = 0
         Dim level_data As New Hashtable
 
         If CheckBox0.Checked = True Then
             ' DOOR_1 is a bit mask with main door as the high bit, e.g. main door, door 1 and door
             ' 7 give 128 + 64 + 1 = 193.
-            tmpdoor = tmpdoor + 128
+            door1Mask = door1Mask + 128
         End If
         If CheckBox1.Checked = True Then
-            tmpdoor = tmpdoor + 64
+            door1Mask = door1Mask + 64
         End If
         If CheckBox2.Checked = True Then
-            tmpdoor = tmpdoor + 32
+            door1Mask = door1Mask + 32
         End If
         If CheckBox3.Checked = True Then
-            tmpdoor = tmpdoor + 16
+            door1Mask = door1Mask + 16
         End If
         If CheckBox4.Checked = True Then
-            tmpdoor = tmpdoor + 8
+            door1Mask = door1Mask + 8
         End If
         If CheckBox5.Checked = True Then
-            tmpdoor = tmpdoor + 4
+            door1Mask = door1Mask + 4
         End If
         If CheckBox6.Checked = True Then
-            tmpdoor = tmpdoor + 2
+            door1Mask = door1Mask + 2
         End If
         If CheckBox7.Checked = True Then
-            tmpdoor = tmpdoor + 1
+            door1Mask = door1Mask + 1
         End If
 
         ' Door 8 does not fit in DOOR_1 and goes to DOOR_2 as 0 or 1.
         If CheckBox8.Checked = True Then
-            teddoor2 = 1
+            door2Bit = 1
         End If
 
 
@@ -250,9 +250,9 @@ Public Class SetGroup
         level_data.Add("Tid", Tid.ToString)
         level_data.Add("Gid", id)
         level_data.Add("Timezone", Timezone)
-        level_data.Add("DOOR_1", tmpdoor)
+        level_data.Add("DOOR_1", door1Mask)
 
-        level_data.Add("DOOR_2", teddoor2)
+        level_data.Add("DOOR_2", door2Bit)
         If RemoteDB.IsConnOK = False Then
             RemoteDB.Data_Connect()
         End If

@@ -37,13 +37,13 @@ Namespace Zalvilin.MelbeRio.WinAP
         ''' <summary>
         ''' Decimal and Format34 apply until the database is read.
         ''' </summary>
-        Private _cardno As CardMode = CardMode.Decimal
+        Private _currentCardMode As CardMode = CardMode.Decimal
         Public Property CardMode() As CardMode
             Get
-                Return _cardno
+                Return _currentCardMode
             End Get
             Set(ByVal value As CardMode)
-                _cardno = value
+                _currentCardMode = value
             End Set
         End Property
 
