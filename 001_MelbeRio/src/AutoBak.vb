@@ -151,14 +151,14 @@ Public Class AutoBak
 
     Private Sub Del_AutoBak_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Del_AutoBak.Click
         Dim Counter, Delcounter As Integer
-        Dim Msgstr As Integer
+        Dim answer As Integer
         Dim HashData As New Hashtable
         Dim Success As Boolean
         Counter = 0
         Delcounter = 0
 
-        Msgstr = MsgBox(ini!AYSTDD, MsgBoxStyle.OkCancel)
-        If Msgstr = vbOK Then
+        answer = MsgBox(ini!AYSTDD, MsgBoxStyle.OkCancel)
+        If answer = vbOK Then
             Do While Counter < DataGridView.Rows.Count
                 ' Column 0 is the checkbox; an untouched cell holds Nothing, which counts as
                 ' False.

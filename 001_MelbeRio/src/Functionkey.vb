@@ -111,12 +111,12 @@ Partial Public Class Functionkey
     Private Sub Del_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim i As Integer = 0
         Dim HowMs As Integer = 0
-        Dim ChackFile As Integer
+        Dim answer As Integer
         Dim Del As Boolean = False
 
         Dim RwdelData As New Hashtable
-        ChackFile = MsgBox(ini("AYSTDD"), MsgBoxStyle.OkCancel)
-        If ChackFile = vbOK Then
+        answer = MsgBox(ini("AYSTDD"), MsgBoxStyle.OkCancel)
+        If answer = vbOK Then
             For i = 0 To DataGridView.Rows.Count - 1
                 ' Cells(0) is the check box column that DataGridView_Type inserts at index 0.
                 If DataGridView.Rows(i).Cells(0).Value Then
