@@ -844,23 +844,23 @@ Public Class Log_Start_End
         ' The form stays disabled for the whole export, so every exit after this must set it back.
         Me.Enabled = False
 
-        Dim tg As Boolean = False
+        Dim cardEmpty As Boolean = False
 
         '檢查設備CARD_MODE 為十進位或者十六進位. 並輸入欄位為空白的話
         If MelbeRioContext.Current.CardManage.CardMode = CardMode.Decimal Or _
             MelbeRioContext.Current.CardManage.CardMode = CardMode.Hex Then
             If TextBox1.Text = "" Then
-                tg = True
+                cardEmpty = True
             End If
         Else
             ' In company and identity mode, the empty test here needs both fields empty.
             If txtCompanyId.Text = "" And txtIdentityId.Text = "" Then
-                tg = True
+                cardEmpty = True
             End If
         End If
 
         '檢查條件
-        If TextBox2.Text = "" Or (tg = True And One.Checked = True) Or (dep1.SelectedIndex = -1 And dep.Checked = True) Then
+        If TextBox2.Text = "" Or (cardEmpty = True And One.Checked = True) Or (dep1.SelectedIndex = -1 And dep.Checked = True) Then
             MsgBox(ini("ERR") & "!!", MsgBoxStyle.Critical)
         ElseIf (End_Date.Value < Start_Date.Value) Then
             '時間比對, 若起始日期大於結束日期的話, 則給予提示
@@ -1074,7 +1074,7 @@ Public Class Log_Start_End
 
         ' Writes one attendance line per day from Start_Date to End_Date for one user: late, leave
         ' early, overtime and working time, as hh:mm.
-        Dim oleComm As System.Data.OleDb.OleDbDataAdapter
+        Dim logAdapter As System.Data.OleDb.OleDbDataAdapter
         ' Only this user's swipes are selected, narrowed below by terminal, function key and date.
         ' Because the WHERE tests DL columns, a user with no swipes in the range gets no rows.
         Dim Log_SQL As String = "SELECT US.User_id, US.Employee_id, US.Firstname, US.Lastname, DP.Department_Name, DL.Log_Day, DL.Log_Time" & _
@@ -1082,7 +1082,7 @@ Public Class Log_Start_End
                                 " LEFT JOIN Department AS DP ON US.Department_id=DP.Department_ID" & _
                                 " WHERE US.User_id=" + Userid
         Dim oleConn1 As System.Data.OleDb.OleDbConnection
-        Dim VS As DataSet
+        Dim dayLogs As DataSet
         Dim total, dayIdx, i As Integer
         Dim termCount As Integer = 0
         Dim tmpDay As Date
@@ -1124,8 +1124,8 @@ Public Class Log_Start_End
         ' BF.mdb is a relative path, so it is found against the working directory. Fill opens and
         ' closes this connection itself.
         oleConn1 = New System.Data.OleDb.OleDbConnection("Provider = Microsoft.Jet.OLEDB.4.0; Jet OLEDB:Database Password=YOUR_DB_PASSWORD ; Data Source = BF.mdb;")
-        oleComm = New System.Data.OleDb.OleDbDataAdapter(Log_SQL, oleConn1)
-        VS = New DataSet
+        logAdapter = New System.Data.OleDb.OleDbDataAdapter(Log_SQL, oleConn1)
+        dayLogs = New DataSet
 
         tmpOverTime = ""
 
@@ -1145,11 +1145,11 @@ Public Class Log_Start_End
             Filename &= ".xls"
         End If
 
-        VS.Clear()
+        dayLogs.Clear()
         ' All matching rows are loaded once. The day loop after this runs total + 1 times, both
         ' ends included. For example, Start on the 1st and End on the 3rd give total 2 and three
         ' lines.
-        oleComm.Fill(VS, "DoorLogDay")
+        logAdapter.Fill(dayLogs, "DoorLogDay")
 
         '計算日期天數
         total = DateDiff(DateInterval.Day, Start_Date.Value.Date, End_Date.Value.Date)
@@ -1173,23 +1173,23 @@ Public Class Log_Start_End
             started = False
 
             '刷卡記錄迴圈
-            For i = 0 To VS.Tables("DoorLogDay").Rows.Count - 1
+            For i = 0 To dayLogs.Tables("DoorLogDay").Rows.Count - 1
                 '當天第一筆記錄
-                If DateDiff(DateInterval.Day, CDate(VS.Tables("DoorLogDay").Rows(i)("Log_Day")), tmpDay) = 0 And Not started Then
+                If DateDiff(DateInterval.Day, CDate(dayLogs.Tables("DoorLogDay").Rows(i)("Log_Day")), tmpDay) = 0 And Not started Then
                     ' The first row of the day sets the first swipe, with seconds dropped by
                     ' "HH:mm", and the shift start from WORK_START on the same date. started keeps
                     ' later rows from replacing them.
-                    tmpTime1 = CDate(CStr(tmpDay) & " " & Format(VS.Tables("DoorLogDay").Rows(i)("Log_Time"), "HH:mm"))
-                    tmpTime3 = CDate(CStr(tmpDay) + " " + VS.Tables("DoorLogDay").Rows(i)("WORK_START"))
+                    tmpTime1 = CDate(CStr(tmpDay) & " " & Format(dayLogs.Tables("DoorLogDay").Rows(i)("Log_Time"), "HH:mm"))
+                    tmpTime3 = CDate(CStr(tmpDay) + " " + dayLogs.Tables("DoorLogDay").Rows(i)("WORK_START"))
                     started = True
                 End If
 
                 '當天最後一筆記錄
-                If DateDiff(DateInterval.Day, CDate(VS.Tables("DoorLogDay").Rows(i)("Log_Day")), tmpDay) = 0 Then
+                If DateDiff(DateInterval.Day, CDate(dayLogs.Tables("DoorLogDay").Rows(i)("Log_Day")), tmpDay) = 0 Then
                     ' Every row of the day overwrites these, so after the scan they hold the last
                     ' swipe and WORK_END.
-                    tmpTime2 = CDate(CStr(tmpDay) & " " & Format(VS.Tables("DoorLogDay").Rows(i)("Log_Time"), "HH:mm"))
-                    tmpTime4 = CDate(CStr(tmpDay) + " " + VS.Tables("DoorLogDay").Rows(i)("WORK_END"))
+                    tmpTime2 = CDate(CStr(tmpDay) & " " & Format(dayLogs.Tables("DoorLogDay").Rows(i)("Log_Time"), "HH:mm"))
+                    tmpTime4 = CDate(CStr(tmpDay) + " " + dayLogs.Tables("DoorLogDay").Rows(i)("WORK_END"))
                 End If
             Next i
 
