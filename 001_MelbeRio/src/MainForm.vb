@@ -1238,10 +1238,10 @@ Public Class MainForm
         Dim dsTmp1 As New DataSet, i As Integer, j As Integer
         Dim filePathName As String = "e:\test.xml"
         Dim ht As New Hashtable()
-        Dim DgIn1 As Byte()
-        Dim UgIn1 As Byte()
-        DgIn1 = New Byte(383) {}
-        UgIn1 = New Byte(383) {}
+        Dim finger1Bytes As Byte()
+        Dim finger2Bytes As Byte()
+        finger1Bytes = New Byte(383) {}
+        finger2Bytes = New Byte(383) {}
         Using readStream As New IO.FileStream(filePathName, IO.FileMode.Open)
             Try
                 dsTmp1.ReadXml(readStream, XmlReadMode.ReadSchema)
@@ -1259,14 +1259,14 @@ Public Class MainForm
                     For j = 0 To drr.FieldCount - 1
                         Select Case dsTmp1.Tables(i).TableName
                             Case "UserData"
-                                DgIn1 = New Byte(383) {}
-                                UgIn1 = New Byte(383) {}
+                                finger1Bytes = New Byte(383) {}
+                                finger2Bytes = New Byte(383) {}
                         End Select
                         Select Case drr.GetName(j)
                             Case "FINGER1"
-                                If drr.Item(j).ToString <> Nothing Then DgIn1 = CType(drr.Item(j), Byte())
+                                If drr.Item(j).ToString <> Nothing Then finger1Bytes = CType(drr.Item(j), Byte())
                             Case "FINGER2"
-                                If drr.Item(j).ToString <> Nothing Then UgIn1 = CType(drr.Item(j), Byte())
+                                If drr.Item(j).ToString <> Nothing Then finger2Bytes = CType(drr.Item(j), Byte())
                             Case Else
                                 Select Case drr.GetFieldType(j).ToString
                                     Case "System.DateTime"
@@ -1284,7 +1284,7 @@ Public Class MainForm
 
                     Select Case dsTmp1.Tables(i).TableName
                         Case "UserData"
-                            Call RemoteDB.Add_User(ht, DgIn1, UgIn1, Fingercount)
+                            Call RemoteDB.Add_User(ht, finger1Bytes, finger2Bytes, Fingercount)
                         Case Else
                             RemoteDB.Data("Add", dsTmp1.Tables(i).TableName, ht, Nothing)
                     End Select
