@@ -104,7 +104,7 @@ Public Class BaseList
     ''' Shows each terminal as "number-name" with the number padded to three digits, e.g. 7 and
     ''' "Gate" give "007-Gate".
     ''' </summary>
-    Private Sub Sub_TerminalID_Format(ByVal sender As Object, ByVal e As System.Windows.Forms.ListControlConvertEventArgs) Handles Base_TerminalID.Format
+    Private Sub Base_TerminalID_Format(ByVal sender As Object, ByVal e As System.Windows.Forms.ListControlConvertEventArgs) Handles Base_TerminalID.Format
         Dim dv As DataRowView = e.ListItem
         ' Items that are not a DataRowView keep their default text.
         If dv Is Nothing Then Exit Sub

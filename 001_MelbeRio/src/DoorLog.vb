@@ -1148,7 +1148,7 @@ Public Class DoorLog
         dgv.CurrentRow.Selected = True
     End Sub
 
-    Private Sub DataGridView1_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv.CurrentCellDirtyStateChanged
+    Private Sub dgv_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv.CurrentCellDirtyStateChanged
         ' Commits the checkbox edit at once, so Cells(0).Value shows the new tick before the cell
         ' is left.
         If dgv.IsCurrentCellDirty Then

@@ -1088,7 +1088,7 @@ Public Class MainForm
         Group.Show()
     End Sub
 
-    Private Sub Main_Map_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Main_Shift.Click
+    Private Sub Main_Shift_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Main_Shift.Click
         If IO.File.Exists("ShiftArrangement.exe") = True Then
             Shell("ShiftArrangement.exe", vbNormalFocus)
         Else
@@ -1124,7 +1124,7 @@ Public Class MainForm
         End If
     End Sub
 
-    Private Sub LeadinToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Main_Leadin.Click
+    Private Sub Main_Leadin_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Main_Leadin.Click
         Lead_in_UserData.ShowDialog()
     End Sub
 

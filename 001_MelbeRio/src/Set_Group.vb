@@ -403,7 +403,7 @@ Public Class SetGroup
     ''' <summary>
     ''' Enter in the Timezone combo submits the form.
     ''' </summary>
-    Private Sub Group_name_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Timezone.KeyDown
+    Private Sub Timezone_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Timezone.KeyDown
         If e.KeyCode = Keys.Enter Then
             Call Checkdatavalidity()
         End If

@@ -46,7 +46,7 @@ Public Class SetPrivilege
             Next
         End If
     End Sub
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim Success As Boolean
         Dim sql As String = ""
         Dim st As String

@@ -1,13 +1,13 @@
 Public Class resultfm
     Public Message As String = String.Empty
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles msg_btn.Click
+    Private Sub msg_btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles msg_btn.Click
         Me.Visible = False
         msg_txt.Text = ""
         Message = ""
  
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub resultfm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         msg_txt.Text = Message
         Me.Text = Parameter.ini("Confirm")
         msg_btn.Text = Parameter.ini("Close")
