@@ -26,9 +26,9 @@ Partial Module SCProtocol
             End If
         End If
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ' Grows the frame by the 6 key bytes at positions 8 to 13. Every later field shifts by
-            ' x, and ReDim Preserve leaves the added bytes zero until they are set.
+            ' KeyOffset, and ReDim Preserve leaves the added bytes zero until they are set.
             ReDim Preserve SendBuf(15)
             ' Conn_Key must hold at least 12 hex digits, read as six pairs. For example,
             ' "0102030405FF" gives bytes 1, 2, 3, 4, 5 and 255. A shorter string makes Substring
@@ -40,7 +40,7 @@ Partial Module SCProtocol
             SendBuf(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendBuf(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         ' Bytes 0 and 1 and the final byte are the same in every frame in this module. Byte 7 is
@@ -49,14 +49,14 @@ Partial Module SCProtocol
         SendBuf(1) = 2
         ' The value written into bytes 2 to 5 is the whole frame length and must equal SendBuf's
         ' size: 10 bytes without the key (8 header bytes, checksum, final byte) and 16 with it.
-        CalcIntToNByte(10 + x, SendBuf, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendBuf, 2, 5)
         ' Tid must convert to a whole number from 0 to 255, or CByte throws.
         SendBuf(6) = CByte(Tid)
         SendBuf(7) = 5
         ' CheckSum is given the index of the last byte while the checksum slot and the final byte
         ' still hold zero, so the final 3 must be written only after this line.
-        SendBuf(8 + x) = CheckSum(SendBuf, UBound(SendBuf))
-        SendBuf(9 + x) = 3
+        SendBuf(8 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
+        SendBuf(9 + KeyOffset) = 3
         Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
         DisConnect(UDPSocket, True)
         '------------------------------------------------------
@@ -91,7 +91,7 @@ Partial Module SCProtocol
             End If
         End If
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuf(15)
             SendBuf(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendBuf(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -100,16 +100,16 @@ Partial Module SCProtocol
             SendBuf(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendBuf(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendBuf(0) = 6
         SendBuf(1) = 2
-        CalcIntToNByte(10 + x, SendBuf, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendBuf, 2, 5)
         SendBuf(6) = CByte(Tid)
         SendBuf(7) = 16
-        SendBuf(8 + x) = CheckSum(SendBuf, UBound(SendBuf))
-        SendBuf(9 + x) = 3
+        SendBuf(8 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
+        SendBuf(9 + KeyOffset) = 3
         Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
         DisConnect(UDPSocket, True)
         '------------------------------------------------------
@@ -149,7 +149,7 @@ Partial Module SCProtocol
             End If
         End If
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuf(19)
             SendBuf(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendBuf(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -158,21 +158,21 @@ Partial Module SCProtocol
             SendBuf(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendBuf(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendBuf(0) = 6
         SendBuf(1) = 2
         ' Length 14 is 8 header bytes, 3 date bytes, 1 weekday byte, the checksum and the final
         ' byte. With the key it is 20.
-        CalcIntToNByte(14 + x, SendBuf, 2, 5)
+        CalcIntToNByte(14 + KeyOffset, SendBuf, 2, 5)
         SendBuf(6) = CByte(Tid)
         SendBuf(7) = 17
-        CalcDateTo3Byte(NowDate, SendBuf(8 + x), SendBuf(9 + x), SendBuf(10 + x))
+        CalcDateTo3Byte(NowDate, SendBuf(8 + KeyOffset), SendBuf(9 + KeyOffset), SendBuf(10 + KeyOffset))
         ' DayOfWeek is sent as 0 for Sunday through 6 for Saturday.
-        SendBuf(11 + x) = CByte(NowDate.DayOfWeek)
-        SendBuf(12 + x) = CheckSum(SendBuf, UBound(SendBuf))
-        SendBuf(13 + x) = 3
+        SendBuf(11 + KeyOffset) = CByte(NowDate.DayOfWeek)
+        SendBuf(12 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
+        SendBuf(13 + KeyOffset) = 3
         Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
         DisConnect(UDPSocket, True)
         '------------------------------------------------------
@@ -204,7 +204,7 @@ Partial Module SCProtocol
             End If
         End If
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuf(15)
             SendBuf(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendBuf(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -213,16 +213,16 @@ Partial Module SCProtocol
             SendBuf(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendBuf(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendBuf(0) = 6
         SendBuf(1) = 2
-        CalcIntToNByte(10 + x, SendBuf, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendBuf, 2, 5)
         SendBuf(6) = CByte(Tid)
         SendBuf(7) = 18
-        SendBuf(8 + x) = CheckSum(SendBuf, UBound(SendBuf))
-        SendBuf(9 + x) = 3
+        SendBuf(8 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
+        SendBuf(9 + KeyOffset) = 3
         Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
         DisConnect(UDPSocket, True)
         '------------------------------------------------------
@@ -255,7 +255,7 @@ Partial Module SCProtocol
             End If
         End If
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuf(18)
             SendBuf(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendBuf(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -264,18 +264,18 @@ Partial Module SCProtocol
             SendBuf(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendBuf(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
         SendBuf(0) = 6
         SendBuf(1) = 2
         ' Length 13 is 8 header bytes, 3 time bytes, the checksum and the final byte. With the key
         ' it is 19.
-        CalcIntToNByte(13 + x, SendBuf, 2, 5)
+        CalcIntToNByte(13 + KeyOffset, SendBuf, 2, 5)
         SendBuf(6) = CByte(Tid)
         SendBuf(7) = 19
-        CalcTimeTo3Byte(NowDate, SendBuf(8 + x), SendBuf(9 + x), SendBuf(10 + x))
-        SendBuf(11 + x) = CheckSum(SendBuf, UBound(SendBuf))
-        SendBuf(12 + x) = 3
+        CalcTimeTo3Byte(NowDate, SendBuf(8 + KeyOffset), SendBuf(9 + KeyOffset), SendBuf(10 + KeyOffset))
+        SendBuf(11 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
+        SendBuf(12 + KeyOffset) = 3
         Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
         DisConnect(UDPSocket, True)
         '------------------------------------------------------
@@ -356,7 +356,7 @@ Partial Module SCProtocol
             End If
         End If
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuf(16)
             SendBuf(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendBuf(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -365,19 +365,19 @@ Partial Module SCProtocol
             SendBuf(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendBuf(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
         SendBuf(0) = 6
         SendBuf(1) = 2
         ' Length 11 is 8 header bytes, 1 ID byte, the checksum and the final byte. With the key it
         ' is 17.
-        CalcIntToNByte(11 + x, SendBuf, 2, 5)
+        CalcIntToNByte(11 + KeyOffset, SendBuf, 2, 5)
         SendBuf(6) = CByte(Tid)
         SendBuf(7) = 39
         ' NewId must be from 0 to 255, or CByte throws.
-        SendBuf(8 + x) = CByte(NewId)
-        SendBuf(9 + x) = CheckSum(SendBuf, UBound(SendBuf))
-        SendBuf(10 + x) = 3
+        SendBuf(8 + KeyOffset) = CByte(NewId)
+        SendBuf(9 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
+        SendBuf(10 + KeyOffset) = 3
         Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
         DisConnect(UDPSocket, True)
         '------------------------------------------------------
@@ -408,7 +408,7 @@ Partial Module SCProtocol
             End If
         End If
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuf(15)
             SendBuf(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendBuf(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -417,15 +417,15 @@ Partial Module SCProtocol
             SendBuf(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendBuf(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
         SendBuf(0) = 6
         SendBuf(1) = 2
-        CalcIntToNByte(10 + x, SendBuf, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendBuf, 2, 5)
         SendBuf(6) = CByte(Tid)
         SendBuf(7) = 40
-        SendBuf(8 + x) = CheckSum(SendBuf, UBound(SendBuf))
-        SendBuf(9 + x) = 3
+        SendBuf(8 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
+        SendBuf(9 + KeyOffset) = 3
         Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
         DisConnect(UDPSocket, True)
         '------------------------------------------------------
@@ -457,7 +457,7 @@ Partial Module SCProtocol
             End If
         End If
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuf(31)
             SendBuf(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendBuf(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -466,22 +466,22 @@ Partial Module SCProtocol
             SendBuf(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendBuf(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
         SendBuf(0) = 6
         SendBuf(1) = 2
         ' Length 26 is 8 header bytes, the key index, 15 label bytes, the checksum and the final
         ' byte. With the key it is 32.
-        CalcIntToNByte(26 + x, SendBuf, 2, 5)
+        CalcIntToNByte(26 + KeyOffset, SendBuf, 2, 5)
         SendBuf(6) = CByte(Tid)
         SendBuf(7) = 41
         ' FKIndex selects one of 20 keys, 0 to 19. CByte throws for values outside 0 to 255.
-        SendBuf(8 + x) = CByte(FKIndex)
-        ' The label fills the 15 bytes from 9+x to 23+x in Big5, where a Chinese character takes
-        ' two bytes. The checksum therefore sits at 24+x.
-        CalcStringToNByte(FunKeyName, SendBuf, 9 + x, 23 + x, "big5")
-        SendBuf(24 + x) = CheckSum(SendBuf, UBound(SendBuf))
-        SendBuf(25 + x) = 3
+        SendBuf(8 + KeyOffset) = CByte(FKIndex)
+        ' The label fills the 15 bytes from 9+KeyOffset to 23+KeyOffset in Big5, where a Chinese character takes
+        ' two bytes. The checksum therefore sits at 24+KeyOffset.
+        CalcStringToNByte(FunKeyName, SendBuf, 9 + KeyOffset, 23 + KeyOffset, "big5")
+        SendBuf(24 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
+        SendBuf(25 + KeyOffset) = 3
         Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
         DisConnect(UDPSocket, True)
         '------------------------------------------------------
@@ -513,7 +513,7 @@ Partial Module SCProtocol
             End If
         End If
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuf(16)
             SendBuf(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendBuf(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -522,18 +522,18 @@ Partial Module SCProtocol
             SendBuf(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendBuf(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
         SendBuf(0) = 6
         SendBuf(1) = 2
         ' Length 11 follows the same layout as SetTerminalId, with the function-key index in place
         ' of the ID.
-        CalcIntToNByte(11 + x, SendBuf, 2, 5)
+        CalcIntToNByte(11 + KeyOffset, SendBuf, 2, 5)
         SendBuf(6) = CByte(Tid)
         SendBuf(7) = 42
-        SendBuf(8 + x) = CByte(FKIndex)
-        SendBuf(9 + x) = CheckSum(SendBuf, UBound(SendBuf))
-        SendBuf(10 + x) = 3
+        SendBuf(8 + KeyOffset) = CByte(FKIndex)
+        SendBuf(9 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
+        SendBuf(10 + KeyOffset) = 3
         Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
         DisConnect(UDPSocket, True)
         '------------------------------------------------------
@@ -566,7 +566,7 @@ Partial Module SCProtocol
             End If
         End If
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuf(15)
             SendBuf(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendBuf(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -575,15 +575,15 @@ Partial Module SCProtocol
             SendBuf(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendBuf(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
         SendBuf(0) = 6
         SendBuf(1) = 2
-        CalcIntToNByte(10 + x, SendBuf, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendBuf, 2, 5)
         SendBuf(6) = CByte(Tid)
         SendBuf(7) = 46
-        SendBuf(8 + x) = CheckSum(SendBuf, UBound(SendBuf))
-        SendBuf(9 + x) = 3
+        SendBuf(8 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
+        SendBuf(9 + KeyOffset) = 3
         Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
         DisConnect(UDPSocket, True)
         '------------------------------------------------------
@@ -616,7 +616,7 @@ Partial Module SCProtocol
             End If
         End If
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuf(21)
             SendBuf(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendBuf(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -625,20 +625,20 @@ Partial Module SCProtocol
             SendBuf(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendBuf(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
         SendBuf(0) = 6
         SendBuf(1) = 2
         ' Length 16 is 8 header bytes, 6 password bytes, the checksum and the final byte. With the
         ' key it is 22.
-        CalcIntToNByte(16 + x, SendBuf, 2, 5)
+        CalcIntToNByte(16 + KeyOffset, SendBuf, 2, 5)
         SendBuf(6) = CByte(Tid)
         SendBuf(7) = 43
-        ' NewTpw is packed into the six bytes from 8+x to 13+x, and the parameter notes limit it
+        ' NewTpw is packed into the six bytes from 8+KeyOffset to 13+KeyOffset, and the parameter notes limit it
         ' to 6 characters.
-        CalcTpwTo6Byte(NewTpw, SendBuf(8 + x), SendBuf(9 + x), SendBuf(10 + x), SendBuf(11 + x), SendBuf(12 + x), SendBuf(13 + x))
-        SendBuf(14 + x) = CheckSum(SendBuf, UBound(SendBuf))
-        SendBuf(15 + x) = 3
+        CalcTpwTo6Byte(NewTpw, SendBuf(8 + KeyOffset), SendBuf(9 + KeyOffset), SendBuf(10 + KeyOffset), SendBuf(11 + KeyOffset), SendBuf(12 + KeyOffset), SendBuf(13 + KeyOffset))
+        SendBuf(14 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
+        SendBuf(15 + KeyOffset) = 3
         Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
         DisConnect(UDPSocket, True)
         '------------------------------------------------------
@@ -669,7 +669,7 @@ Partial Module SCProtocol
             End If
         End If
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuf(15)
             SendBuf(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendBuf(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -678,15 +678,15 @@ Partial Module SCProtocol
             SendBuf(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendBuf(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
         SendBuf(0) = 6
         SendBuf(1) = 2
-        CalcIntToNByte(10 + x, SendBuf, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendBuf, 2, 5)
         SendBuf(6) = CByte(Tid)
         SendBuf(7) = 36
-        SendBuf(8 + x) = CheckSum(SendBuf, UBound(SendBuf))
-        SendBuf(9 + x) = 3
+        SendBuf(8 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
+        SendBuf(9 + KeyOffset) = 3
         Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
         DisConnect(UDPSocket, True)
         '------------------------------------------------------

@@ -25,7 +25,7 @@ Partial Module SCProtocol
         End If
 
         If Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve Bytes_To_Write(16)
             Bytes_To_Write(8) = CByte("&H" & Conn_Key.Substring(0, 2))
             Bytes_To_Write(9) = CByte("&H" & Conn_Key.Substring(2, 2))
@@ -34,18 +34,18 @@ Partial Module SCProtocol
             Bytes_To_Write(12) = CByte("&H" & Conn_Key.Substring(8, 2))
             Bytes_To_Write(13) = CByte("&H" & Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         Bytes_To_Write(0) = &H6 '設定第1個byte
         Bytes_To_Write(1) = &H2  '設定第2個byte是Case
-        CalcIntToNByte(11 + x, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
+        CalcIntToNByte(11 + KeyOffset, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
         Bytes_To_Write(6) = CByte(Tid) '設定第6個byte是Tid
         Bytes_To_Write(7) = &H25 '設定第7個byte是Function Code
-        Bytes_To_Write(8 + x) = CByte(NewSLevel) '設定第8個byte是作何種設定
+        Bytes_To_Write(8 + KeyOffset) = CByte(NewSLevel) '設定第8個byte是作何種設定
 
-        Bytes_To_Write(9 + x) = CByte(CheckSum(Bytes_To_Write, UBound(Bytes_To_Write))) '按照手冊說明計算第9和第10個bytes
-        Bytes_To_Write(10 + x) = &H3 '設定最後一個byte
+        Bytes_To_Write(9 + KeyOffset) = CByte(CheckSum(Bytes_To_Write, UBound(Bytes_To_Write))) '按照手冊說明計算第9和第10個bytes
+        Bytes_To_Write(10 + KeyOffset) = &H3 '設定最後一個byte
 
         '將封包傳送到SC，並取SC回傳的封包給PacketToSC
         SendAndReceiveData(Client_Socket, Bytes_To_Write, PacketToSC, RetCode, True)
@@ -77,7 +77,7 @@ Partial Module SCProtocol
         End If
 
         If Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve Bytes_To_Write(16)
             Bytes_To_Write(8) = CByte("&H" & Conn_Key.Substring(0, 2))
             Bytes_To_Write(9) = CByte("&H" & Conn_Key.Substring(2, 2))
@@ -86,18 +86,18 @@ Partial Module SCProtocol
             Bytes_To_Write(12) = CByte("&H" & Conn_Key.Substring(8, 2))
             Bytes_To_Write(13) = CByte("&H" & Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         Bytes_To_Write(0) = &H6 '設定第1個byte
         Bytes_To_Write(1) = &H2  '設定第2個byte是Case
-        CalcIntToNByte(11 + x, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
+        CalcIntToNByte(11 + KeyOffset, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
         Bytes_To_Write(6) = CByte(Tid) '設定第6個byte是Tid
         Bytes_To_Write(7) = &H2C '設定第7個byte是Function Code
-        Bytes_To_Write(8 + x) = CByte(Stat)  '設定第8個byte是作何種設定
+        Bytes_To_Write(8 + KeyOffset) = CByte(Stat)  '設定第8個byte是作何種設定
 
-        Bytes_To_Write(9 + x) = CByte(CheckSum(Bytes_To_Write, UBound(Bytes_To_Write))) '按照手冊說明計算第9和第10個bytes
-        Bytes_To_Write(10 + x) = &H3 '設定最後一個byte
+        Bytes_To_Write(9 + KeyOffset) = CByte(CheckSum(Bytes_To_Write, UBound(Bytes_To_Write))) '按照手冊說明計算第9和第10個bytes
+        Bytes_To_Write(10 + KeyOffset) = &H3 '設定最後一個byte
 
         '將封包傳送到SC，並取SC回傳的封包給PacketToSC
         SendAndReceiveData(Client_Socket, Bytes_To_Write, PacketToSC, RetCode, True)
@@ -136,7 +136,7 @@ Partial Module SCProtocol
         End If
 
         If Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             Bytes_To_Write(8) = CByte("&H" & Conn_Key.Substring(0, 2))
             Bytes_To_Write(9) = CByte("&H" & Conn_Key.Substring(2, 2))
             Bytes_To_Write(10) = CByte("&H" & Conn_Key.Substring(4, 2))
@@ -144,50 +144,50 @@ Partial Module SCProtocol
             Bytes_To_Write(12) = CByte("&H" & Conn_Key.Substring(8, 2))
             Bytes_To_Write(13) = CByte("&H" & Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         Bytes_To_Write(0) = &H6 '設定第1個byte
         Bytes_To_Write(1) = &H2 '設定第2個byte是Case
         Bytes_To_Write(6) = CByte(Tid) '設定第6個byte是Tid
         Bytes_To_Write(7) = &H26 '設定第7個byte是Function Code
-        Bytes_To_Write(8 + x) = CByte(SysPara) '設定第8個byte是哪一個系統參數
+        Bytes_To_Write(8 + KeyOffset) = CByte(SysPara) '設定第8個byte是哪一個系統參數
 
         '再依據系統參數，處理其餘的bytes
         Select Case SysPara
             Case 0, 1  '0是Server,1是GPRS Access Point Name
-                ReDim Preserve Bytes_To_Write(24 + x + 1)
-                CalcIntToNByte(26 + x, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
-                CalcStringToNByte(Data, Bytes_To_Write, 9 + x, 23 + x, "big5")
+                ReDim Preserve Bytes_To_Write(24 + KeyOffset + 1)
+                CalcIntToNByte(26 + KeyOffset, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
+                CalcStringToNByte(Data, Bytes_To_Write, 9 + KeyOffset, 23 + KeyOffset, "big5")
             Case 5
-                ReDim Preserve Bytes_To_Write(73 + x + 1)
-                CalcIntToNByte(75 + x, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
-                CalcStringToNByte(Data, Bytes_To_Write, 9 + x, 72 + x, "big5")
+                ReDim Preserve Bytes_To_Write(73 + KeyOffset + 1)
+                CalcIntToNByte(75 + KeyOffset, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
+                CalcStringToNByte(Data, Bytes_To_Write, 9 + KeyOffset, 72 + KeyOffset, "big5")
             Case 25
-                ReDim Preserve Bytes_To_Write(11 + x + 1)
-                CalcIntToNByte(13 + x, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
-                CalcIntToNByte(CLng(Data), Bytes_To_Write, 9 + x, 10 + x)
+                ReDim Preserve Bytes_To_Write(11 + KeyOffset + 1)
+                CalcIntToNByte(13 + KeyOffset, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
+                CalcIntToNByte(CLng(Data), Bytes_To_Write, 9 + KeyOffset, 10 + KeyOffset)
             Case 11
-                ReDim Preserve Bytes_To_Write(11 + x + 1)
-                CalcIntToNByte(13 + x, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
-                Bytes_To_Write(9 + x) = CByte(Data.Substring(0, 2))
-                Bytes_To_Write(10 + x) = CByte(Data.Substring(2, 2))
+                ReDim Preserve Bytes_To_Write(11 + KeyOffset + 1)
+                CalcIntToNByte(13 + KeyOffset, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
+                Bytes_To_Write(9 + KeyOffset) = CByte(Data.Substring(0, 2))
+                Bytes_To_Write(10 + KeyOffset) = CByte(Data.Substring(2, 2))
             Case 14
-                ReDim Preserve Bytes_To_Write(13 + x + 1)
-                CalcIntToNByte(15 + x, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
-                CalcIntToNByte(CLng(Data), Bytes_To_Write, 9 + x, 12 + x)
+                ReDim Preserve Bytes_To_Write(13 + KeyOffset + 1)
+                CalcIntToNByte(15 + KeyOffset, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
+                CalcIntToNByte(CLng(Data), Bytes_To_Write, 9 + KeyOffset, 12 + KeyOffset)
             Case 20, 21, 22, 23
-                ReDim Preserve Bytes_To_Write(13 + x + 1)
+                ReDim Preserve Bytes_To_Write(13 + KeyOffset + 1)
                 Temp = Data.Split(".")
-                CalcIntToNByte(15 + x, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度 
-                Bytes_To_Write(9 + x) = CByte(Temp(0))
-                Bytes_To_Write(10 + x) = CByte(Temp(1))
-                Bytes_To_Write(11 + x) = CByte(Temp(2))
-                Bytes_To_Write(12 + x) = CByte(Temp(3))
+                CalcIntToNByte(15 + KeyOffset, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度 
+                Bytes_To_Write(9 + KeyOffset) = CByte(Temp(0))
+                Bytes_To_Write(10 + KeyOffset) = CByte(Temp(1))
+                Bytes_To_Write(11 + KeyOffset) = CByte(Temp(2))
+                Bytes_To_Write(12 + KeyOffset) = CByte(Temp(3))
             Case Else
-                ReDim Preserve Bytes_To_Write(10 + x + 1)
-                CalcIntToNByte(12 + x, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
-                Bytes_To_Write(9 + x) = CByte(Data)
+                ReDim Preserve Bytes_To_Write(10 + KeyOffset + 1)
+                CalcIntToNByte(12 + KeyOffset, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
+                Bytes_To_Write(9 + KeyOffset) = CByte(Data)
         End Select
 
         Bytes_To_Write(UBound(Bytes_To_Write) - 1) = CByte(CheckSum(Bytes_To_Write, UBound(Bytes_To_Write))) '按照手冊說明計算最後第二個byte
@@ -225,7 +225,7 @@ Partial Module SCProtocol
         End If
 
         If Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve Bytes_To_Write(16)
             Bytes_To_Write(8) = CByte("&H" & Conn_Key.Substring(0, 2))
             Bytes_To_Write(9) = CByte("&H" & Conn_Key.Substring(2, 2))
@@ -234,17 +234,17 @@ Partial Module SCProtocol
             Bytes_To_Write(12) = CByte("&H" & Conn_Key.Substring(8, 2))
             Bytes_To_Write(13) = CByte("&H" & Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         Bytes_To_Write(0) = &H6 '設定第1個byte
         Bytes_To_Write(1) = &H2  '設定第2個byte是Case
-        CalcIntToNByte(11 + x, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
+        CalcIntToNByte(11 + KeyOffset, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
         Bytes_To_Write(6) = CByte(Tid) '設定第6個byte是Tid
         Bytes_To_Write(7) = &H2D '設定第7個byte是Function Code
-        Bytes_To_Write(8 + x) = CByte(SysPara) '設定第8個byte是哪一個系統參數
-        Bytes_To_Write(9 + x) = CByte(CheckSum(Bytes_To_Write, UBound(Bytes_To_Write))) '按照手冊說明，計算第9和第10個bytes
-        Bytes_To_Write(10 + x) = &H3 '設定最後一個byte
+        Bytes_To_Write(8 + KeyOffset) = CByte(SysPara) '設定第8個byte是哪一個系統參數
+        Bytes_To_Write(9 + KeyOffset) = CByte(CheckSum(Bytes_To_Write, UBound(Bytes_To_Write))) '按照手冊說明，計算第9和第10個bytes
+        Bytes_To_Write(10 + KeyOffset) = &H3 '設定最後一個byte
 
         '將封包傳送到SC，並取SC回傳的封包給Bytes_To_Read
         SendAndReceiveData(Client_Socket, Bytes_To_Write, Bytes_To_Read, RetCode, True)
@@ -308,7 +308,7 @@ Partial Module SCProtocol
         End If
 
         If Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve Bytes_To_Write(21)
             Bytes_To_Write(8) = CByte("&H" & Conn_Key.Substring(0, 2))
             Bytes_To_Write(9) = CByte("&H" & Conn_Key.Substring(2, 2))
@@ -317,18 +317,18 @@ Partial Module SCProtocol
             Bytes_To_Write(12) = CByte("&H" & Conn_Key.Substring(8, 2))
             Bytes_To_Write(13) = CByte("&H" & Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         Bytes_To_Write(0) = &H6 '設定第1個byte
         Bytes_To_Write(1) = &H2 '設定第2個byte是Case
-        CalcIntToNByte(16 + x, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
+        CalcIntToNByte(16 + KeyOffset, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
         Bytes_To_Write(6) = CByte(Tid) '設定第6個byte是Tid
         Bytes_To_Write(7) = &H2B '設定第7個byte是Function Code
-        CalcTpwTo6Byte(NewTpw, Bytes_To_Write(8 + x), Bytes_To_Write(9 + x), Bytes_To_Write(10 + x), Bytes_To_Write(11 + x), Bytes_To_Write(12 + x), Bytes_To_Write(13 + x)) '設定密碼
+        CalcTpwTo6Byte(NewTpw, Bytes_To_Write(8 + KeyOffset), Bytes_To_Write(9 + KeyOffset), Bytes_To_Write(10 + KeyOffset), Bytes_To_Write(11 + KeyOffset), Bytes_To_Write(12 + KeyOffset), Bytes_To_Write(13 + KeyOffset)) '設定密碼
 
-        Bytes_To_Write(14 + x) = CByte(CheckSum(Bytes_To_Write, UBound(Bytes_To_Write))) '按照手冊說明，計算檢查碼
-        Bytes_To_Write(15 + x) = &H3 '設定最後一個byte
+        Bytes_To_Write(14 + KeyOffset) = CByte(CheckSum(Bytes_To_Write, UBound(Bytes_To_Write))) '按照手冊說明，計算檢查碼
+        Bytes_To_Write(15 + KeyOffset) = &H3 '設定最後一個byte
 
         '將封包傳送到SC，並取SC回傳的封包給PacketToSC
         SendAndReceiveData(Client_Socket, Bytes_To_Write, PacketToSC, RetCode, True)
@@ -361,7 +361,7 @@ Partial Module SCProtocol
         End If
 
         If Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve Bytes_To_Write(15)
             Bytes_To_Write(8) = CByte("&H" & Conn_Key.Substring(0, 2))
             Bytes_To_Write(9) = CByte("&H" & Conn_Key.Substring(2, 2))
@@ -370,16 +370,16 @@ Partial Module SCProtocol
             Bytes_To_Write(12) = CByte("&H" & Conn_Key.Substring(8, 2))
             Bytes_To_Write(13) = CByte("&H" & Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         Bytes_To_Write(0) = &H6 '設定第1個byte
         Bytes_To_Write(1) = &H2 '設定第2個byte是Case
-        CalcIntToNByte(10 + x, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
+        CalcIntToNByte(10 + KeyOffset, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
         Bytes_To_Write(6) = CByte(Tid) '設定第6個byte是Tid
         Bytes_To_Write(7) = &H18 '設定第7個byte是Function Code
-        Bytes_To_Write(8 + x) = CByte(CheckSum(Bytes_To_Write, UBound(Bytes_To_Write))) '按照手冊說明，計算第8個byte
-        Bytes_To_Write(9 + x) = &H3 '設定最後一個byte
+        Bytes_To_Write(8 + KeyOffset) = CByte(CheckSum(Bytes_To_Write, UBound(Bytes_To_Write))) '按照手冊說明，計算第8個byte
+        Bytes_To_Write(9 + KeyOffset) = &H3 '設定最後一個byte
 
         '將封包傳送到SC，並取SC回傳的封包給PacketToSC
         SendAndReceiveData(Client_Socket, Bytes_To_Write, PacketToSC, RetCode, True)
@@ -414,7 +414,7 @@ Partial Module SCProtocol
         End If
 
         If Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve Bytes_To_Write(15)
             Bytes_To_Write(8) = CByte("&H" & Conn_Key.Substring(0, 2))
             Bytes_To_Write(9) = CByte("&H" & Conn_Key.Substring(2, 2))
@@ -423,16 +423,16 @@ Partial Module SCProtocol
             Bytes_To_Write(12) = CByte("&H" & Conn_Key.Substring(8, 2))
             Bytes_To_Write(13) = CByte("&H" & Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         Bytes_To_Write(0) = &H6 '設定第1個byte
         Bytes_To_Write(1) = &H2 '設定第2個byte是Case
-        CalcIntToNByte(10 + x, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
+        CalcIntToNByte(10 + KeyOffset, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
         Bytes_To_Write(6) = CByte(Tid) '設定第6個byte是Tid
         Bytes_To_Write(7) = &H40 '設定第7個byte是Function Code
-        Bytes_To_Write(8 + x) = CByte(CheckSum(Bytes_To_Write, UBound(Bytes_To_Write))) '按照手冊說明，計算第8個byte
-        Bytes_To_Write(9 + x) = &H3 '設定最後一個byte
+        Bytes_To_Write(8 + KeyOffset) = CByte(CheckSum(Bytes_To_Write, UBound(Bytes_To_Write))) '按照手冊說明，計算第8個byte
+        Bytes_To_Write(9 + KeyOffset) = &H3 '設定最後一個byte
 
         '將封包傳送到SC，並取SC回傳的封包給Bytes_To_Read
         SendAndReceiveData(Client_Socket, Bytes_To_Write, Bytes_To_Read, RetCode, True)
@@ -492,7 +492,7 @@ Partial Module SCProtocol
         End If
 
         If Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve Bytes_To_Write(15)
             Bytes_To_Write(8) = CByte("&H" & Conn_Key.Substring(0, 2))
             Bytes_To_Write(9) = CByte("&H" & Conn_Key.Substring(2, 2))
@@ -501,16 +501,16 @@ Partial Module SCProtocol
             Bytes_To_Write(12) = CByte("&H" & Conn_Key.Substring(8, 2))
             Bytes_To_Write(13) = CByte("&H" & Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         Bytes_To_Write(0) = &H6 '設定第1個byte
         Bytes_To_Write(1) = &H2 '設定第2個byte是Case
-        CalcIntToNByte(10 + x, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
+        CalcIntToNByte(10 + KeyOffset, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
         Bytes_To_Write(6) = CByte(Tid) '設定第6個byte是Tid
         Bytes_To_Write(7) = &H64 '設定第7個byte是Function Code
-        Bytes_To_Write(8 + x) = CByte(CheckSum(Bytes_To_Write, UBound(Bytes_To_Write))) '按照手冊說明，計算第8個byte
-        Bytes_To_Write(9 + x) = &H3 '設定最後一個byte
+        Bytes_To_Write(8 + KeyOffset) = CByte(CheckSum(Bytes_To_Write, UBound(Bytes_To_Write))) '按照手冊說明，計算第8個byte
+        Bytes_To_Write(9 + KeyOffset) = &H3 '設定最後一個byte
 
         '將封包傳送到SC，並取SC回傳的封包給Bytes_To_Read
         SendAndReceiveData(Client_Socket, Bytes_To_Write, Bytes_To_Read, RetCode, True)
@@ -549,7 +549,7 @@ Partial Module SCProtocol
         End If
 
         If Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve Bytes_To_Write(15)
             Bytes_To_Write(8) = CByte("&H" & Conn_Key.Substring(0, 2))
             Bytes_To_Write(9) = CByte("&H" & Conn_Key.Substring(2, 2))
@@ -558,16 +558,16 @@ Partial Module SCProtocol
             Bytes_To_Write(12) = CByte("&H" & Conn_Key.Substring(8, 2))
             Bytes_To_Write(13) = CByte("&H" & Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         Bytes_To_Write(0) = &H6 '設定第1個byte
         Bytes_To_Write(1) = &H2 '設定第2個byte是Case
-        CalcIntToNByte(10 + x, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
+        CalcIntToNByte(10 + KeyOffset, Bytes_To_Write, 2, 5) '設定第3~5個bytes是該封包的長度
         Bytes_To_Write(6) = CByte(Tid) '設定第6個byte是Tid
         Bytes_To_Write(7) = &H61 '設定第7個byte是Function Code
-        Bytes_To_Write(8 + x) = CByte(CheckSum(Bytes_To_Write, UBound(Bytes_To_Write))) '按照手冊說明，計算第8個byte
-        Bytes_To_Write(9 + x) = &H3 '設定最後一個byte
+        Bytes_To_Write(8 + KeyOffset) = CByte(CheckSum(Bytes_To_Write, UBound(Bytes_To_Write))) '按照手冊說明，計算第8個byte
+        Bytes_To_Write(9 + KeyOffset) = &H3 '設定最後一個byte
 
         '將封包傳送到SC，並取SC回傳的封包給Bytes_To_Read
         SendAndReceiveData(Client_Socket, Bytes_To_Write, Bytes_To_Read, RetCode, True)

@@ -16,7 +16,7 @@ Partial Module SCProtocol
         End If
 
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ' Grows the frame from 11 to 17 bytes. Preserve keeps the bytes already there and the
             ' new tail starts at zero, so the payload byte moves from 8 to 14.
             ReDim Preserve bufSend(16)
@@ -31,14 +31,14 @@ Partial Module SCProtocol
             bufSend(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             bufSend(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         bufSend(0) = &H6
         bufSend(1) = &H2
         ' Bytes 2 to 5 hold the total frame length from the first byte to the end byte. That is 11
         ' without a key and 17 with one, the same as the array size.
-        CalcIntToNByte(11 + x, bufSend, 2, 5)
+        CalcIntToNByte(11 + KeyOffset, bufSend, 2, 5)
         ' Tid must be a numeric string from 0 to 255, or CByte throws.
         bufSend(6) = CByte(Tid)
         ' The command codes follow one pattern. The high nibble A means set, B delete one, C
@@ -46,17 +46,17 @@ Partial Module SCProtocol
         bufSend(7) = &HD6
         ' Only row 0 is used. On entry TimeSet(0, 0) is the index to read, and on success it is
         ' overwritten with the index from the reply.
-        bufSend(8 + x) = CByte(TimeSet(0, 0))
+        bufSend(8 + KeyOffset) = CByte(TimeSet(0, 0))
         ' CheckSum runs while the checksum and end slots still hold zero. Keep it ahead of the end
         ' byte.
-        bufSend(9 + x) = CheckSum(bufSend, UBound(bufSend))
-        bufSend(10 + x) = &H3
+        bufSend(9 + KeyOffset) = CheckSum(bufSend, UBound(bufSend))
+        bufSend(10 + KeyOffset) = &H3
         SendAndReceiveData(scksend, bufSend, bufRecv, RetCode, True)
 
         ' The reply is already in bufRecv, so the socket can be closed before the reply is read.
         DisConnect(scksend, True)
         If RetCode = 0 Then
-            ' The reply fields are read at fixed offsets 9 to 13 whatever x is. bufRecv holds 16
+            ' The reply fields are read at fixed offsets 9 to 13 whatever KeyOffset is. bufRecv holds 16
             ' bytes.
             TimeSet(0, 0) = bufRecv(9)
             TimeSet(0, 1) = bufRecv(10)
@@ -86,8 +86,8 @@ Partial Module SCProtocol
         End If
 
         If Parameter.Key_Switch = True Then
-            x = 6
-            ReDim Preserve bufSend(10 + 5 * TimeSets.GetLength(0) + x)
+            KeyOffset = 6
+            ReDim Preserve bufSend(10 + 5 * TimeSets.GetLength(0) + KeyOffset)
 
             bufSend(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             bufSend(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -96,31 +96,31 @@ Partial Module SCProtocol
             bufSend(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             bufSend(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         bufSend(0) = &H6
         bufSend(1) = &H2
-        CalcIntToNByte(10 + 5 * TimeSets.GetLength(0) + 1 + x, bufSend, 2, 5)
+        CalcIntToNByte(10 + 5 * TimeSets.GetLength(0) + 1 + KeyOffset, bufSend, 2, 5)
         bufSend(6) = CByte(Tid)
         bufSend(7) = &HA6
         ' The row count is sent as one byte, so there can be at most 255 rows. Every field must
         ' also be from 0 to 255, or CByte throws.
-        bufSend(8 + x) = CByte(TimeSets.GetLength(0))
+        bufSend(8 + KeyOffset) = CByte(TimeSets.GetLength(0))
 
         For i = 0 To TimeSets.GetLength(0) - 1
-            bufSend(9 + x + 5 * i) = CByte(TimeSets(i, 0))
-            bufSend(10 + x + 5 * i) = CByte(TimeSets(i, 1))
-            bufSend(11 + x + 5 * i) = CByte(TimeSets(i, 2))
-            bufSend(12 + x + 5 * i) = CByte(TimeSets(i, 3))
-            bufSend(13 + x + 5 * i) = CByte(TimeSets(i, 4))
+            bufSend(9 + KeyOffset + 5 * i) = CByte(TimeSets(i, 0))
+            bufSend(10 + KeyOffset + 5 * i) = CByte(TimeSets(i, 1))
+            bufSend(11 + KeyOffset + 5 * i) = CByte(TimeSets(i, 2))
+            bufSend(12 + KeyOffset + 5 * i) = CByte(TimeSets(i, 3))
+            bufSend(13 + KeyOffset + 5 * i) = CByte(TimeSets(i, 4))
         Next
 
         ' TimeSets.Length counts every element, so (5 * Length) \ 5 equals five times the row
         ' count only when TimeSets has exactly five columns. With 2 rows of 5 and no key, the
         ' checksum goes to 19, just after the last row.
-        bufSend(9 + x + (5 * TimeSets.Length) \ 5) = CheckSum(bufSend, UBound(bufSend))
-        bufSend(10 + x + (5 * TimeSets.Length) \ 5) = &H3
+        bufSend(9 + KeyOffset + (5 * TimeSets.Length) \ 5) = CheckSum(bufSend, UBound(bufSend))
+        bufSend(10 + KeyOffset + (5 * TimeSets.Length) \ 5) = &H3
         SendAndReceiveData(scksend, bufSend, bufRecv, RetCode, True)
 
         DisConnect(scksend, True)
@@ -143,7 +143,7 @@ Partial Module SCProtocol
         End If
 
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve bufSend(16)
 
             bufSend(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
@@ -153,17 +153,17 @@ Partial Module SCProtocol
             bufSend(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             bufSend(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         bufSend(0) = &H6
         bufSend(1) = &H2
-        CalcIntToNByte(11 + x, bufSend, 2, 5)
+        CalcIntToNByte(11 + KeyOffset, bufSend, 2, 5)
         bufSend(6) = CByte(Tid)
         bufSend(7) = &HB6
-        bufSend(8 + x) = CByte(TSIndex)
-        bufSend(9 + x) = CheckSum(bufSend, UBound(bufSend))
-        bufSend(10 + x) = &H3
+        bufSend(8 + KeyOffset) = CByte(TSIndex)
+        bufSend(9 + KeyOffset) = CheckSum(bufSend, UBound(bufSend))
+        bufSend(10 + KeyOffset) = &H3
         SendAndReceiveData(scksend, bufSend, bufRecv, RetCode, True)
 
         DisConnect(scksend, True)
@@ -183,7 +183,7 @@ Partial Module SCProtocol
         End If
 
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve bufSend(15)
 
             bufSend(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
@@ -193,18 +193,18 @@ Partial Module SCProtocol
             bufSend(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             bufSend(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         bufSend(0) = &H6
         bufSend(1) = &H2
         ' There is no payload: only the header, the optional key, the checksum and the end byte.
         ' That makes 10 bytes, or 16 with a key.
-        CalcIntToNByte(10 + x, bufSend, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, bufSend, 2, 5)
         bufSend(6) = CByte(Tid)
         bufSend(7) = &HC6
-        bufSend(8 + x) = CheckSum(bufSend, UBound(bufSend))
-        bufSend(9 + x) = &H3
+        bufSend(8 + KeyOffset) = CheckSum(bufSend, UBound(bufSend))
+        bufSend(9 + KeyOffset) = &H3
         SendAndReceiveData(scksend, bufSend, bufRecv, RetCode, True)
 
         DisConnect(scksend, True)
@@ -230,7 +230,7 @@ Partial Module SCProtocol
         End If
 
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve bufSend(16)
 
             bufSend(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
@@ -240,17 +240,17 @@ Partial Module SCProtocol
             bufSend(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             bufSend(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         bufSend(0) = &H6
         bufSend(1) = &H2
-        CalcIntToNByte(11 + x, bufSend, 2, 5)
+        CalcIntToNByte(11 + KeyOffset, bufSend, 2, 5)
         bufSend(6) = CByte(Tid)
         bufSend(7) = &HD7
-        bufSend(8 + x) = CByte(TimeZone(0, 0))
-        bufSend(9 + x) = CheckSum(bufSend, UBound(bufSend))
-        bufSend(10 + x) = &H3
+        bufSend(8 + KeyOffset) = CByte(TimeZone(0, 0))
+        bufSend(9 + KeyOffset) = CheckSum(bufSend, UBound(bufSend))
+        bufSend(10 + KeyOffset) = &H3
         SendAndReceiveData(scksend, bufSend, bufRecv, RetCode, True)
 
         DisConnect(scksend, True)
@@ -308,8 +308,8 @@ Partial Module SCProtocol
         End If
 
         If Parameter.Key_Switch = True Then
-            x = 6
-            ReDim Preserve bufSend(10 + 40 * TimeZones.GetLength(0) + x)
+            KeyOffset = 6
+            ReDim Preserve bufSend(10 + 40 * TimeZones.GetLength(0) + KeyOffset)
 
             bufSend(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             bufSend(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -318,52 +318,52 @@ Partial Module SCProtocol
             bufSend(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             bufSend(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         bufSend(0) = &H6
         bufSend(1) = &H2
-        CalcIntToNByte(10 + 40 * TimeZones.GetLength(0) + 1 + x, bufSend, 2, 5)
+        CalcIntToNByte(10 + 40 * TimeZones.GetLength(0) + 1 + KeyOffset, bufSend, 2, 5)
         bufSend(6) = CByte(Tid)
         bufSend(7) = &HA7
-        bufSend(8 + x) = CByte(TimeZones.GetLength(0))
+        bufSend(8 + KeyOffset) = CByte(TimeZones.GetLength(0))
 
         For i = 0 To TimeZones.GetLength(0) - 1
 
-            bufSend(9 + x + 40 * i) = CByte(TimeZones(i, 0))
+            bufSend(9 + KeyOffset + 40 * i) = CByte(TimeZones(i, 0))
 
-            ' The name bounds include x, so the name field shifts with the key like the other
+            ' The name bounds include KeyOffset, so the name field shifts with the key like the other
             ' payload bytes.
-            CalcStringToNByte(TZNames(i), bufSend, 10 + x + 40 * i, 24 + x + 40 * i, "big5")
+            CalcStringToNByte(TZNames(i), bufSend, 10 + KeyOffset + 40 * i, 24 + KeyOffset + 40 * i, "big5")
 
-            bufSend(25 + x + 40 * i) = CByte(TimeZones(i, 1))
-            bufSend(26 + x + 40 * i) = CByte(TimeZones(i, 2))
-            bufSend(27 + x + 40 * i) = CByte(TimeZones(i, 3))
-            bufSend(28 + x + 40 * i) = CByte(TimeZones(i, 4))
-            bufSend(29 + x + 40 * i) = CByte(TimeZones(i, 5))
-            bufSend(30 + x + 40 * i) = CByte(TimeZones(i, 6))
-            bufSend(31 + x + 40 * i) = CByte(TimeZones(i, 7))
-            bufSend(32 + x + 40 * i) = CByte(TimeZones(i, 8))
-            bufSend(33 + x + 40 * i) = CByte(TimeZones(i, 9))
-            bufSend(34 + x + 40 * i) = CByte(TimeZones(i, 10))
-            bufSend(35 + x + 40 * i) = CByte(TimeZones(i, 11))
-            bufSend(36 + x + 40 * i) = CByte(TimeZones(i, 12))
-            bufSend(37 + x + 40 * i) = CByte(TimeZones(i, 13))
-            bufSend(38 + x + 40 * i) = CByte(TimeZones(i, 14))
-            bufSend(39 + x + 40 * i) = CByte(TimeZones(i, 15))
-            bufSend(40 + x + 40 * i) = CByte(TimeZones(i, 16))
-            bufSend(41 + x + 40 * i) = CByte(TimeZones(i, 17))
-            bufSend(42 + x + 40 * i) = CByte(TimeZones(i, 18))
-            bufSend(43 + x + 40 * i) = CByte(TimeZones(i, 19))
-            bufSend(44 + x + 40 * i) = CByte(TimeZones(i, 20))
-            bufSend(45 + x + 40 * i) = CByte(TimeZones(i, 21))
-            bufSend(46 + x + 40 * i) = CByte(TimeZones(i, 22))
-            bufSend(47 + x + 40 * i) = CByte(TimeZones(i, 23))
-            bufSend(48 + x + 40 * i) = CByte(TimeZones(i, 24))
+            bufSend(25 + KeyOffset + 40 * i) = CByte(TimeZones(i, 1))
+            bufSend(26 + KeyOffset + 40 * i) = CByte(TimeZones(i, 2))
+            bufSend(27 + KeyOffset + 40 * i) = CByte(TimeZones(i, 3))
+            bufSend(28 + KeyOffset + 40 * i) = CByte(TimeZones(i, 4))
+            bufSend(29 + KeyOffset + 40 * i) = CByte(TimeZones(i, 5))
+            bufSend(30 + KeyOffset + 40 * i) = CByte(TimeZones(i, 6))
+            bufSend(31 + KeyOffset + 40 * i) = CByte(TimeZones(i, 7))
+            bufSend(32 + KeyOffset + 40 * i) = CByte(TimeZones(i, 8))
+            bufSend(33 + KeyOffset + 40 * i) = CByte(TimeZones(i, 9))
+            bufSend(34 + KeyOffset + 40 * i) = CByte(TimeZones(i, 10))
+            bufSend(35 + KeyOffset + 40 * i) = CByte(TimeZones(i, 11))
+            bufSend(36 + KeyOffset + 40 * i) = CByte(TimeZones(i, 12))
+            bufSend(37 + KeyOffset + 40 * i) = CByte(TimeZones(i, 13))
+            bufSend(38 + KeyOffset + 40 * i) = CByte(TimeZones(i, 14))
+            bufSend(39 + KeyOffset + 40 * i) = CByte(TimeZones(i, 15))
+            bufSend(40 + KeyOffset + 40 * i) = CByte(TimeZones(i, 16))
+            bufSend(41 + KeyOffset + 40 * i) = CByte(TimeZones(i, 17))
+            bufSend(42 + KeyOffset + 40 * i) = CByte(TimeZones(i, 18))
+            bufSend(43 + KeyOffset + 40 * i) = CByte(TimeZones(i, 19))
+            bufSend(44 + KeyOffset + 40 * i) = CByte(TimeZones(i, 20))
+            bufSend(45 + KeyOffset + 40 * i) = CByte(TimeZones(i, 21))
+            bufSend(46 + KeyOffset + 40 * i) = CByte(TimeZones(i, 22))
+            bufSend(47 + KeyOffset + 40 * i) = CByte(TimeZones(i, 23))
+            bufSend(48 + KeyOffset + 40 * i) = CByte(TimeZones(i, 24))
         Next
 
-        bufSend(9 + x + 40 * TimeZones.GetLength(0)) = CheckSum(bufSend, UBound(bufSend))
-        bufSend(10 + x + 40 * TimeZones.GetLength(0)) = &H3
+        bufSend(9 + KeyOffset + 40 * TimeZones.GetLength(0)) = CheckSum(bufSend, UBound(bufSend))
+        bufSend(10 + KeyOffset + 40 * TimeZones.GetLength(0)) = &H3
         SendAndReceiveData(scksend, bufSend, bufRecv, RetCode, True)
 
         DisConnect(scksend, True)
@@ -386,7 +386,7 @@ Partial Module SCProtocol
         End If
 
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve bufSend(16)
 
             bufSend(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
@@ -396,17 +396,17 @@ Partial Module SCProtocol
             bufSend(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             bufSend(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         bufSend(0) = &H6
         bufSend(1) = &H2
-        CalcIntToNByte(11 + x, bufSend, 2, 5)
+        CalcIntToNByte(11 + KeyOffset, bufSend, 2, 5)
         bufSend(6) = CByte(Tid)
         bufSend(7) = &HB7
-        bufSend(8 + x) = CByte(TZIndex)
-        bufSend(9 + x) = CheckSum(bufSend, UBound(bufSend))
-        bufSend(10 + x) = &H3
+        bufSend(8 + KeyOffset) = CByte(TZIndex)
+        bufSend(9 + KeyOffset) = CheckSum(bufSend, UBound(bufSend))
+        bufSend(10 + KeyOffset) = &H3
         SendAndReceiveData(scksend, bufSend, bufRecv, RetCode, True)
 
         DisConnect(scksend, True)
@@ -429,7 +429,7 @@ Partial Module SCProtocol
         End If
 
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve bufSend(15)
 
             bufSend(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
@@ -439,16 +439,16 @@ Partial Module SCProtocol
             bufSend(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             bufSend(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         bufSend(0) = &H6
         bufSend(1) = &H2
-        CalcIntToNByte(10 + x, bufSend, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, bufSend, 2, 5)
         bufSend(6) = CByte(Tid)
         bufSend(7) = &HC7
-        bufSend(8 + x) = CheckSum(bufSend, UBound(bufSend))
-        bufSend(9 + x) = &H3
+        bufSend(8 + KeyOffset) = CheckSum(bufSend, UBound(bufSend))
+        bufSend(9 + KeyOffset) = &H3
         SendAndReceiveData(scksend, bufSend, bufRecv, RetCode, True)
 
         DisConnect(scksend, True)
@@ -477,8 +477,8 @@ Partial Module SCProtocol
         End If
 
         If Parameter.Key_Switch = True Then
-            x = 6
-            ReDim Preserve bufSend(10 + Group.GetLength(0) * 25 + x)
+            KeyOffset = 6
+            ReDim Preserve bufSend(10 + Group.GetLength(0) * 25 + KeyOffset)
 
             bufSend(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             bufSend(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -487,36 +487,36 @@ Partial Module SCProtocol
             bufSend(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             bufSend(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         bufSend(0) = &H6
         bufSend(1) = &H2
-        CalcIntToNByte(11 + x + Group.GetLength(0) * 25, bufSend, 2, 5)
+        CalcIntToNByte(11 + KeyOffset + Group.GetLength(0) * 25, bufSend, 2, 5)
         bufSend(6) = CByte(Tid)
         bufSend(7) = &HA8
-        bufSend(8 + x) = CByte(Group.GetLength(0))
+        bufSend(8 + KeyOffset) = CByte(Group.GetLength(0))
 
         For i = 0 To Group.GetLength(0) - 1
-            bufSend(9 + x + i * 25) = CByte(Group(i, 0))
-            CalcStringToNByte(GroupName(i), bufSend, 10 + x + 25 * i, 24 + x + 25 * i, "big5")
+            bufSend(9 + KeyOffset + i * 25) = CByte(Group(i, 0))
+            CalcStringToNByte(GroupName(i), bufSend, 10 + KeyOffset + 25 * i, 24 + KeyOffset + 25 * i, "big5")
 
-            bufSend(25 + x + i * 25) = CByte(Group(i, 1))
-            bufSend(26 + x + i * 25) = CByte(Group(i, 2))
-            bufSend(27 + x + i * 25) = CByte(Group(i, 3))
+            bufSend(25 + KeyOffset + i * 25) = CByte(Group(i, 1))
+            bufSend(26 + KeyOffset + i * 25) = CByte(Group(i, 2))
+            bufSend(27 + KeyOffset + i * 25) = CByte(Group(i, 3))
             ' Bytes 28 to 33 of each record are always sent as zero.
-            bufSend(28 + x + i * 25) = 0
-            bufSend(29 + x + i * 25) = 0
-            bufSend(30 + x + i * 25) = 0
-            bufSend(31 + x + i * 25) = 0
-            bufSend(32 + x + i * 25) = 0
-            bufSend(33 + x + i * 25) = 0
+            bufSend(28 + KeyOffset + i * 25) = 0
+            bufSend(29 + KeyOffset + i * 25) = 0
+            bufSend(30 + KeyOffset + i * 25) = 0
+            bufSend(31 + KeyOffset + i * 25) = 0
+            bufSend(32 + KeyOffset + i * 25) = 0
+            bufSend(33 + KeyOffset + i * 25) = 0
         Next
 
         ' The checksum sits right after the last record. One group without a key gives a 36-byte
         ' frame with the checksum at 34 and the end byte at 35.
-        bufSend(9 + x + Group.GetLength(0) * 25) = CheckSum(bufSend, UBound(bufSend))
-        bufSend(10 + x + Group.GetLength(0) * 25) = &H3
+        bufSend(9 + KeyOffset + Group.GetLength(0) * 25) = CheckSum(bufSend, UBound(bufSend))
+        bufSend(10 + KeyOffset + Group.GetLength(0) * 25) = &H3
         SendAndReceiveData(scksend, bufSend, bufRecv, RetCode, True)
 
         DisConnect(scksend, True)
@@ -540,7 +540,7 @@ Partial Module SCProtocol
 
 
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve bufSend(16)
 
             bufSend(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
@@ -550,17 +550,17 @@ Partial Module SCProtocol
             bufSend(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             bufSend(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         bufSend(0) = &H6
         bufSend(1) = &H2
-        CalcIntToNByte(11 + x, bufSend, 2, 5)
+        CalcIntToNByte(11 + KeyOffset, bufSend, 2, 5)
         bufSend(6) = CByte(Tid)
         bufSend(7) = &HB8
-        bufSend(8 + x) = CByte(GroupIdx)
-        bufSend(9 + x) = CheckSum(bufSend, UBound(bufSend))
-        bufSend(10 + x) = &H3
+        bufSend(8 + KeyOffset) = CByte(GroupIdx)
+        bufSend(9 + KeyOffset) = CheckSum(bufSend, UBound(bufSend))
+        bufSend(10 + KeyOffset) = &H3
         SendAndReceiveData(scksend, bufSend, bufRecv, RetCode, True)
 
         DisConnect(scksend, True)

@@ -23,11 +23,11 @@ Partial Module SCProtocol
         ReDim RecvData(11 - 1)
 
         ' With Key_Switch on, six key bytes parsed from twelve hex characters of Conn_Key go into
-        ' positions 8..13. x = 6 then moves every later field, the checksum and the trailer six
+        ' positions 8..13. KeyOffset = 6 then moves every later field, the checksum and the trailer six
         ' places along. A Conn_Key shorter than twelve characters, or holding non-hex text, makes
         ' Substring or CByte throw before anything is sent.
         If (Parameter.Key_Switch) Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendData(16 - 1)
             SendData(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendData(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -36,7 +36,7 @@ Partial Module SCProtocol
             SendData(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendData(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         ' Each frame starts with 06 02 and holds its total length, including any key bytes, in
@@ -44,9 +44,9 @@ Partial Module SCProtocol
         SendData(0) = &H6
         SendData(1) = &H2
 
-        ' 10 + x equals the array length: eight head bytes, the checksum and the trailer, plus six
+        ' 10 + KeyOffset equals the array length: eight head bytes, the checksum and the trailer, plus six
         ' when the key is present, giving 16.
-        CalcIntToNByte(10 + x, SendData, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendData, 2, 5)
 
         ' Tid must convert to a number from 0 to 255, otherwise CByte throws.
         SendData(6) = CByte(Tid)
@@ -54,9 +54,9 @@ Partial Module SCProtocol
 
         ' The checksum is taken while its own slot and the last byte are still zero, so the &H3
         ' trailer has to be written after it.
-        SendData(8 + x) = CheckSum(SendData, UBound(SendData))
+        SendData(8 + KeyOffset) = CheckSum(SendData, UBound(SendData))
 
-        SendData(9 + x) = &H3
+        SendData(9 + KeyOffset) = &H3
 
         SendAndReceiveData(oSocket, SendData, RecvData, RetCode, True)
         DisConnect(oSocket, True)
@@ -84,7 +84,7 @@ Partial Module SCProtocol
         ReDim RecvData(36 - 1)
 
         If (Parameter.Key_Switch) Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendData(17 - 1)
             SendData(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendData(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -93,23 +93,23 @@ Partial Module SCProtocol
             SendData(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendData(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendData(0) = &H6
         SendData(1) = &H2
 
-        CalcIntToNByte(11 + x, SendData, 2, 5)
+        CalcIntToNByte(11 + KeyOffset, SendData, 2, 5)
 
         SendData(6) = CByte(Tid)
         SendData(7) = &HD8
 
 
         ' A GroupIdx outside 0..255 makes CByte throw.
-        SendData(8 + x) = CByte(GroupIdx)
-        SendData(9 + x) = CheckSum(SendData, UBound(SendData))
+        SendData(8 + KeyOffset) = CByte(GroupIdx)
+        SendData(9 + KeyOffset) = CheckSum(SendData, UBound(SendData))
 
-        SendData(10 + x) = &H3
+        SendData(10 + KeyOffset) = &H3
 
         SendAndReceiveData(oSocket, SendData, RecvData, RetCode, True)
 
@@ -151,7 +151,7 @@ Partial Module SCProtocol
         ReDim RecvData(11 - 1)
 
         If (Parameter.Key_Switch) Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendData(54 - 1)
             SendData(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendData(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -160,46 +160,46 @@ Partial Module SCProtocol
             SendData(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendData(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendData(0) = &H6
         SendData(1) = &H2
 
-        CalcIntToNByte(48 + x, SendData, 2, 5)
+        CalcIntToNByte(48 + KeyOffset, SendData, 2, 5)
 
         SendData(6) = CByte(Tid)
         SendData(7) = &HA9
 
-        SendData(8 + x) = &H0
-        ' data needs at least sixteen entries. data(0) goes at 9 + x, and data(1)..data(15) go at
-        ' 30 + x..44 + x; each must convert to 0..255.
-        SendData(9 + x) = CByte(data(0))
+        SendData(8 + KeyOffset) = &H0
+        ' data needs at least sixteen entries. data(0) goes at 9 + KeyOffset, and data(1)..data(15) go at
+        ' 30 + KeyOffset..44 + KeyOffset; each must convert to 0..255.
+        SendData(9 + KeyOffset) = CByte(data(0))
 
-        ' Location fills the twenty bytes 10 + x..29 + x as Big5.
-        CalcStringToNByte(Location, SendData, 10 + x, 29 + x, "big5")
+        ' Location fills the twenty bytes 10 + KeyOffset..29 + KeyOffset as Big5.
+        CalcStringToNByte(Location, SendData, 10 + KeyOffset, 29 + KeyOffset, "big5")
 
-        SendData(30 + x) = CByte(data(1))
-        SendData(31 + x) = CByte(data(2))
-        SendData(32 + x) = CByte(data(3))
-        SendData(33 + x) = CByte(data(4))
-        SendData(34 + x) = CByte(data(5))
-        SendData(35 + x) = CByte(data(6))
-        SendData(36 + x) = CByte(data(7))
-        SendData(37 + x) = CByte(data(8))
-        SendData(38 + x) = CByte(data(9))
-        SendData(39 + x) = CByte(data(10))
-        SendData(40 + x) = CByte(data(11))
-        SendData(41 + x) = CByte(data(12))
-        SendData(42 + x) = CByte(data(13))
-        SendData(43 + x) = CByte(data(14))
-        SendData(44 + x) = CByte(data(15))
-        ' Bytes 8 + x and 45 + x are always sent as zero.
-        SendData(45 + x) = &H0
+        SendData(30 + KeyOffset) = CByte(data(1))
+        SendData(31 + KeyOffset) = CByte(data(2))
+        SendData(32 + KeyOffset) = CByte(data(3))
+        SendData(33 + KeyOffset) = CByte(data(4))
+        SendData(34 + KeyOffset) = CByte(data(5))
+        SendData(35 + KeyOffset) = CByte(data(6))
+        SendData(36 + KeyOffset) = CByte(data(7))
+        SendData(37 + KeyOffset) = CByte(data(8))
+        SendData(38 + KeyOffset) = CByte(data(9))
+        SendData(39 + KeyOffset) = CByte(data(10))
+        SendData(40 + KeyOffset) = CByte(data(11))
+        SendData(41 + KeyOffset) = CByte(data(12))
+        SendData(42 + KeyOffset) = CByte(data(13))
+        SendData(43 + KeyOffset) = CByte(data(14))
+        SendData(44 + KeyOffset) = CByte(data(15))
+        ' Bytes 8 + KeyOffset and 45 + KeyOffset are always sent as zero.
+        SendData(45 + KeyOffset) = &H0
         
-        SendData(46 + x) = CheckSum(SendData, UBound(SendData))
+        SendData(46 + KeyOffset) = CheckSum(SendData, UBound(SendData))
 
-        SendData(47 + x) = &H3
+        SendData(47 + KeyOffset) = &H3
 
         SendAndReceiveData(oSocket, SendData, RecvData, RetCode, True)
         DisConnect(oSocket, True)
@@ -227,7 +227,7 @@ Partial Module SCProtocol
         ReDim RecvData(49 - 1)
 
         If (Parameter.Key_Switch) Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendData(18 - 1)
             SendData(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendData(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -236,23 +236,23 @@ Partial Module SCProtocol
             SendData(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendData(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendData(0) = &H6
         SendData(1) = &H2
 
-        CalcIntToNByte(12 + x, SendData, 2, 5)
+        CalcIntToNByte(12 + KeyOffset, SendData, 2, 5)
 
         SendData(6) = CByte(Tid)
         SendData(7) = &HD9
 
-        SendData(8 + x) = &H0
-        SendData(9 + x) = CByte(Door)
+        SendData(8 + KeyOffset) = &H0
+        SendData(9 + KeyOffset) = CByte(Door)
 
-        SendData(10 + x) = CheckSum(SendData, UBound(SendData))
+        SendData(10 + KeyOffset) = CheckSum(SendData, UBound(SendData))
 
-        SendData(11 + x) = &H3
+        SendData(11 + KeyOffset) = &H3
 
         SendAndReceiveData(oSocket, SendData, RecvData, RetCode, True)
         If (RetCode = 0) Then
@@ -292,7 +292,7 @@ Partial Module SCProtocol
         ReDim RecvData(11 - 1)
 
         If (Parameter.Key_Switch) Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendData(19 - 1)
             SendData(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendData(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -301,24 +301,24 @@ Partial Module SCProtocol
             SendData(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendData(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendData(0) = &H6
         SendData(1) = &H2
 
-        CalcIntToNByte(13 + x, SendData, 2, 5)
+        CalcIntToNByte(13 + KeyOffset, SendData, 2, 5)
 
         SendData(6) = CByte(Tid)
         SendData(7) = &HB9
 
-        SendData(8 + x) = &H0
-        SendData(9 + x) = CByte(Door)
+        SendData(8 + KeyOffset) = &H0
+        SendData(9 + KeyOffset) = CByte(Door)
         ' The flag is inverted on the wire: IsOpen True is sent as 0, and False as 1.
-        SendData(10 + x) = IIf(IsOpen, 0, 1)
-        SendData(11 + x) = CheckSum(SendData, UBound(SendData))
+        SendData(10 + KeyOffset) = IIf(IsOpen, 0, 1)
+        SendData(11 + KeyOffset) = CheckSum(SendData, UBound(SendData))
 
-        SendData(12 + x) = &H3
+        SendData(12 + KeyOffset) = &H3
 
         SendAndReceiveData(oSocket, SendData, RecvData, RetCode, True)
         DisConnect(oSocket, True)
@@ -346,7 +346,7 @@ Partial Module SCProtocol
         ReDim RecvData(11 - 1)
 
         If (Parameter.Key_Switch) Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendData(19 - 1)
             SendData(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendData(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -355,13 +355,13 @@ Partial Module SCProtocol
             SendData(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendData(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendData(0) = &H6
         SendData(1) = &H2
 
-        CalcIntToNByte(13 + x, SendData, 2, 5)
+        CalcIntToNByte(13 + KeyOffset, SendData, 2, 5)
 
         SendData(6) = CByte(Tid)
         SendData(7) = &H69
@@ -369,12 +369,12 @@ Partial Module SCProtocol
 
         ' These three values are stored straight into single bytes, so each must lie in 0..255 to
         ' fit.
-        SendData(8 + x) = EventType
-        SendData(9 + x) = RelayNO
-        SendData(10 + x) = HoldTime
-        SendData(11 + x) = CheckSum(SendData, UBound(SendData))
+        SendData(8 + KeyOffset) = EventType
+        SendData(9 + KeyOffset) = RelayNO
+        SendData(10 + KeyOffset) = HoldTime
+        SendData(11 + KeyOffset) = CheckSum(SendData, UBound(SendData))
 
-        SendData(12 + x) = &H3
+        SendData(12 + KeyOffset) = &H3
 
         SendAndReceiveData(oSocket, SendData, RecvData, RetCode, True)
         DisConnect(oSocket, True)
@@ -402,7 +402,7 @@ Partial Module SCProtocol
         ReDim RecvData(10 - 1)
 
         If (Parameter.Key_Switch) Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendData(16 - 1)
             SendData(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendData(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -411,21 +411,21 @@ Partial Module SCProtocol
             SendData(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendData(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendData(0) = &H6
         SendData(1) = &H2
 
-        CalcIntToNByte(10 + x, SendData, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendData, 2, 5)
 
         SendData(6) = CByte(Tid)
         SendData(7) = &H79
 
 
-        SendData(8 + x) = CheckSum(SendData, UBound(SendData))
+        SendData(8 + KeyOffset) = CheckSum(SendData, UBound(SendData))
 
-        SendData(9 + x) = &H3
+        SendData(9 + KeyOffset) = &H3
 
         Dim Datalen As Integer
         Dim packets As Integer
@@ -508,7 +508,7 @@ Partial Module SCProtocol
         ReDim RecvData(11 - 1)
 
         If (Parameter.Key_Switch) Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendData(19 - 1)
             SendData(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendData(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -517,26 +517,26 @@ Partial Module SCProtocol
             SendData(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendData(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendData(0) = &H6
         SendData(1) = &H2
 
-        CalcIntToNByte(13 + x, SendData, 2, 5)
+        CalcIntToNByte(13 + KeyOffset, SendData, 2, 5)
 
         SendData(6) = CByte(Tid)
         SendData(7) = &HE9
 
-        SendData(8 + x) = Passback
+        SendData(8 + KeyOffset) = Passback
 
-        ' Times takes the two bytes 9 + x and 10 + x, so it must fit in two bytes. Passback must
+        ' Times takes the two bytes 9 + KeyOffset and 10 + KeyOffset, so it must fit in two bytes. Passback must
         ' fit in one.
-        CalcIntToNByte(Times, SendData, 9 + x, 10 + x)
+        CalcIntToNByte(Times, SendData, 9 + KeyOffset, 10 + KeyOffset)
 
-        SendData(11 + x) = CheckSum(SendData, UBound(SendData))
+        SendData(11 + KeyOffset) = CheckSum(SendData, UBound(SendData))
 
-        SendData(12 + x) = &H3
+        SendData(12 + KeyOffset) = &H3
 
         SendAndReceiveData(oSocket, SendData, RecvData, RetCode, True)
         DisConnect(oSocket, True)
@@ -564,7 +564,7 @@ Partial Module SCProtocol
         ReDim RecvData(14 - 1)
 
         If (Parameter.Key_Switch) Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendData(16 - 1)
             SendData(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendData(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -573,20 +573,20 @@ Partial Module SCProtocol
             SendData(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendData(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendData(0) = &H6
         SendData(1) = &H2
 
-        CalcIntToNByte(10 + x, SendData, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendData, 2, 5)
 
         SendData(6) = CByte(Tid)
         SendData(7) = &HF9
 
-        SendData(8 + x) = CheckSum(SendData, UBound(SendData))
+        SendData(8 + KeyOffset) = CheckSum(SendData, UBound(SendData))
 
-        SendData(9 + x) = &H3
+        SendData(9 + KeyOffset) = &H3
 
         SendAndReceiveData(oSocket, SendData, RecvData, RetCode, True)
         If (RetCode = 0) Then
@@ -621,7 +621,7 @@ Partial Module SCProtocol
         ReDim RecvData(11 - 1)
 
         If (Parameter.Key_Switch) Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendData(17 - 1)
             SendData(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendData(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -630,23 +630,23 @@ Partial Module SCProtocol
             SendData(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendData(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendData(0) = &H6
         SendData(1) = &H2
 
 
-        CalcIntToNByte(11 + x, SendData, 2, 5)
+        CalcIntToNByte(11 + KeyOffset, SendData, 2, 5)
 
         SendData(6) = CByte(Tid)
         SendData(7) = &H99
 
         ' Interlocking is stored straight into one byte, so it must lie in 0..255.
-        SendData(8 + x) = Interlocking
-        SendData(9 + x) = CheckSum(SendData, UBound(SendData))
+        SendData(8 + KeyOffset) = Interlocking
+        SendData(9 + KeyOffset) = CheckSum(SendData, UBound(SendData))
 
-        SendData(10 + x) = &H3
+        SendData(10 + KeyOffset) = &H3
 
         SendAndReceiveData(oSocket, SendData, RecvData, RetCode, True)
         DisConnect(oSocket, True)
@@ -674,7 +674,7 @@ Partial Module SCProtocol
         ReDim RecvData(12 - 1)
 
         If (Parameter.Key_Switch) Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendData(16 - 1)
             SendData(8) = CByte("&H" & Parameter.Conn_Key.Substring(0, 2))
             SendData(9) = CByte("&H" & Parameter.Conn_Key.Substring(2, 2))
@@ -683,21 +683,21 @@ Partial Module SCProtocol
             SendData(12) = CByte("&H" & Parameter.Conn_Key.Substring(8, 2))
             SendData(13) = CByte("&H" & Parameter.Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendData(0) = &H6
         SendData(1) = &H2
 
-        CalcIntToNByte(10 + x, SendData, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendData, 2, 5)
 
         SendData(6) = CByte(Tid)
         SendData(7) = &H89
 
 
-        SendData(8 + x) = CheckSum(SendData, UBound(SendData))
+        SendData(8 + KeyOffset) = CheckSum(SendData, UBound(SendData))
 
-        SendData(9 + x) = &H3
+        SendData(9 + KeyOffset) = &H3
 
         SendAndReceiveData(oSocket, SendData, RecvData, RetCode, True)
 

@@ -1,7 +1,7 @@
 Partial Module SCProtocol
     ''' <summary>
     ''' Frame layout used by every request: 6, 2, total length in bytes 2 to 5, terminal id at 6,
-    ''' command at 7, the 6-byte key at 8 to 13 when Key_Switch is on, payload at 8+x, checksum,
+    ''' command at 7, the 6-byte key at 8 to 13 when Key_Switch is on, payload at 8+KeyOffset, checksum,
     ''' then end byte 3. Reply offsets are fixed; the key appears only in requests. Reply bytes 9 to
     ''' 17 go to status, which needs at least nine entries.
     ''' </summary>
@@ -17,7 +17,7 @@ Partial Module SCProtocol
         ' Key_Switch requires Conn_Key to hold at least 12 hex digits. Each pair becomes one byte,
         ' so "1F" gives &H1F = 31. A shorter key or a non-hex pair throws.
         If Key_Switch Then
-            x = 6
+            KeyOffset = 6
             ' Growing by 6 moves the checksum and end byte to indices 14 and 15.
             ReDim Preserve Send_data_Security(15)
             Send_data_Security(8) = "&H" & Conn_Key.Substring(0, 2)
@@ -27,21 +27,21 @@ Partial Module SCProtocol
             Send_data_Security(12) = "&H" & Conn_Key.Substring(8, 2)
             Send_data_Security(13) = "&H" & Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
-        '//***** Send Byte Total( 10 +X)Bytes *****\\
+        '//***** Send Byte Total( 10 +KeyOffset)Bytes *****\\
         Send_data_Security(0) = 6
         Send_data_Security(1) = 2
         ' The length counts the whole frame: 10 bytes, or 16 with the key.
-        CalcIntToNByte(10 + x, Send_data_Security, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, Send_data_Security, 2, 5)
         ' Tid must be a numeric string from 0 to 255 to convert to a Byte.
         Send_data_Security(6) = Tid
         Send_data_Security(7) = 152
         ' The checksum is taken once header, key and payload bytes are in place, before the end
         ' byte is written.
-        Send_data_Security(8 + x) = CheckSum(Send_data_Security, UBound(Send_data_Security))
-        Send_data_Security(9 + x) = 3
-        '//***** Send Byte Total( 10 +X)Bytes *****\\
+        Send_data_Security(8 + KeyOffset) = CheckSum(Send_data_Security, UBound(Send_data_Security))
+        Send_data_Security(9 + KeyOffset) = 3
+        '//***** Send Byte Total( 10 +KeyOffset)Bytes *****\\
         SendAndReceiveData(s_Client_Security, Send_data_Security, Recv_data_Security, RetCode, True)
         If RetCode = 0 Then
             For i = 0 To 8 Step 1
@@ -57,7 +57,7 @@ Partial Module SCProtocol
         End If
     End Function
     ''' <summary>
-    ''' Payload is duress at 8+x, then the password packed into three bytes at 9+x to 11+x. The
+    ''' Payload is duress at 8+KeyOffset, then the password packed into three bytes at 9+KeyOffset to 11+KeyOffset. The
     ''' frame is 14 bytes, or 20 with the key. Duress must fit a byte.
     ''' </summary>
     Function SetAntiDuress(ByVal Tid As String, ByRef Ip As String, ByRef Port As Integer, ByRef RetCode As Integer, ByRef Duress As Integer, ByVal Password As String) As Integer
@@ -69,7 +69,7 @@ Partial Module SCProtocol
             If Not Connect(s_Client_Security, Ip, Port, RetCode) Then Return RetCode
         End If
         If Key_Switch Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve Send_data_Security(19)
             Send_data_Security(8) = "&H" & Conn_Key.Substring(0, 2)
             Send_data_Security(9) = "&H" & Conn_Key.Substring(2, 2)
@@ -78,19 +78,19 @@ Partial Module SCProtocol
             Send_data_Security(12) = "&H" & Conn_Key.Substring(8, 2)
             Send_data_Security(13) = "&H" & Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
-        '//***** Send Byte Total( 14 +X)Bytes *****\\
+        '//***** Send Byte Total( 14 +KeyOffset)Bytes *****\\
         Send_data_Security(0) = 6
         Send_data_Security(1) = 2
-        CalcIntToNByte(14 + x, Send_data_Security, 2, 5)
+        CalcIntToNByte(14 + KeyOffset, Send_data_Security, 2, 5)
         Send_data_Security(6) = Tid
         Send_data_Security(7) = 150
-        Send_data_Security(8 + x) = Duress
-        CalcTpwTo3Byte(Password, Send_data_Security, 9 + x, 11 + x)
-        Send_data_Security(12 + x) = CheckSum(Send_data_Security, UBound(Send_data_Security))
-        Send_data_Security(13 + x) = 3
-        '//***** Send Byte Total( 14 +X)Bytes *****\\
+        Send_data_Security(8 + KeyOffset) = Duress
+        CalcTpwTo3Byte(Password, Send_data_Security, 9 + KeyOffset, 11 + KeyOffset)
+        Send_data_Security(12 + KeyOffset) = CheckSum(Send_data_Security, UBound(Send_data_Security))
+        Send_data_Security(13 + KeyOffset) = 3
+        '//***** Send Byte Total( 14 +KeyOffset)Bytes *****\\
         SendAndReceiveData(s_Client_Security, Send_data_Security, Recv_data_Security, RetCode, True)
         DisConnect(s_Client_Security, True)
         Return RetCode
@@ -104,7 +104,7 @@ Partial Module SCProtocol
             If Not Connect(s_Client_Security, Ip, Port, RetCode) Then Return RetCode
         End If
         If Key_Switch Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve Send_data_Security(15)
             Send_data_Security(8) = "&H" & Conn_Key.Substring(0, 2)
             Send_data_Security(9) = "&H" & Conn_Key.Substring(2, 2)
@@ -113,17 +113,17 @@ Partial Module SCProtocol
             Send_data_Security(12) = "&H" & Conn_Key.Substring(8, 2)
             Send_data_Security(13) = "&H" & Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
-        '//***** Send Byte Total( 10 +X)Bytes *****\\
+        '//***** Send Byte Total( 10 +KeyOffset)Bytes *****\\
         Send_data_Security(0) = 6
         Send_data_Security(1) = 2
-        CalcIntToNByte(10 + x, Send_data_Security, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, Send_data_Security, 2, 5)
         Send_data_Security(6) = Tid
         Send_data_Security(7) = 151
-        Send_data_Security(8 + x) = CheckSum(Send_data_Security, UBound(Send_data_Security))
-        Send_data_Security(9 + x) = 3
-        '//***** Send Byte Total( 10 +X)Bytes *****\\
+        Send_data_Security(8 + KeyOffset) = CheckSum(Send_data_Security, UBound(Send_data_Security))
+        Send_data_Security(9 + KeyOffset) = 3
+        '//***** Send Byte Total( 10 +KeyOffset)Bytes *****\\
         SendAndReceiveData(s_Client_Security, Send_data_Security, Recv_data_Security, RetCode, True)
         If RetCode = 0 Then
             Duress = Recv_data_Security(9)
@@ -143,7 +143,7 @@ Partial Module SCProtocol
             If Not Connect(s_Client_Security, Ip, Port, RetCode) Then Return False
         End If
         If Key_Switch Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve Send_data_Security(15)
             Send_data_Security(8) = "&H" & Conn_Key.Substring(0, 2)
             Send_data_Security(9) = "&H" & Conn_Key.Substring(2, 2)
@@ -152,17 +152,17 @@ Partial Module SCProtocol
             Send_data_Security(12) = "&H" & Conn_Key.Substring(8, 2)
             Send_data_Security(13) = "&H" & Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
-        '//***** Send Byte Total( 10 +X)Bytes *****\\
+        '//***** Send Byte Total( 10 +KeyOffset)Bytes *****\\
         Send_data_Security(0) = 6
         Send_data_Security(1) = 2
-        CalcIntToNByte(10 + x, Send_data_Security, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, Send_data_Security, 2, 5)
         Send_data_Security(6) = Tid
         Send_data_Security(7) = 84
-        Send_data_Security(8 + x) = CheckSum(Send_data_Security, UBound(Send_data_Security))
-        Send_data_Security(9 + x) = 3
-        '//***** Send Byte Total( 10 +X)Bytes *****\\
+        Send_data_Security(8 + KeyOffset) = CheckSum(Send_data_Security, UBound(Send_data_Security))
+        Send_data_Security(9 + KeyOffset) = 3
+        '//***** Send Byte Total( 10 +KeyOffset)Bytes *****\\
         SendAndReceiveData(s_Client_Security, Send_data_Security, Recv_data_Security, RetCode, True)
         If RetCode = 0 Then
             For i = 0 To 8 Step 1
@@ -189,7 +189,7 @@ Partial Module SCProtocol
             If Not Connect(s_Client_Security, Ip, Port, RetCode) Then Return False
         End If
         If Key_Switch Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve Send_data_Security(15)
             Send_data_Security(8) = "&H" & Conn_Key.Substring(0, 2)
             Send_data_Security(9) = "&H" & Conn_Key.Substring(2, 2)
@@ -198,17 +198,17 @@ Partial Module SCProtocol
             Send_data_Security(12) = "&H" & Conn_Key.Substring(8, 2)
             Send_data_Security(13) = "&H" & Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
-        '//***** Send Byte Total( 10 +X)Bytes *****\\
+        '//***** Send Byte Total( 10 +KeyOffset)Bytes *****\\
         Send_data_Security(0) = 6
         Send_data_Security(1) = 2
-        CalcIntToNByte(10 + x, Send_data_Security, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, Send_data_Security, 2, 5)
         Send_data_Security(6) = Tid
         Send_data_Security(7) = 218
-        Send_data_Security(8 + x) = CheckSum(Send_data_Security, UBound(Send_data_Security))
-        Send_data_Security(9 + x) = 3
-        '//***** Send Byte Total( 10 +X)Bytes *****\\
+        Send_data_Security(8 + KeyOffset) = CheckSum(Send_data_Security, UBound(Send_data_Security))
+        Send_data_Security(9 + KeyOffset) = 3
+        '//***** Send Byte Total( 10 +KeyOffset)Bytes *****\\
         SendAndReceiveData(s_Client_Security, Send_data_Security, Recv_data_Security, RetCode, True)
         If RetCode <> 0 Then
             DisConnect(s_Client_Security, True)
@@ -284,8 +284,8 @@ Partial Module SCProtocol
             If Not Connect(s_Client_Security, Ip, Port, RetCode) Then Return False
         End If
         If Key_Switch Then
-            x = 6
-            ReDim Preserve Send_data_Security(10 + (23 * HolidayIdx.GetLength(0)) + x)
+            KeyOffset = 6
+            ReDim Preserve Send_data_Security(10 + (23 * HolidayIdx.GetLength(0)) + KeyOffset)
             Send_data_Security(8) = "&H" & Conn_Key.Substring(0, 2)
             Send_data_Security(9) = "&H" & Conn_Key.Substring(2, 2)
             Send_data_Security(10) = "&H" & Conn_Key.Substring(4, 2)
@@ -293,28 +293,28 @@ Partial Module SCProtocol
             Send_data_Security(12) = "&H" & Conn_Key.Substring(8, 2)
             Send_data_Security(13) = "&H" & Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
-        '//***** Send Byte Total( 11 +23*n +X)Bytes *****\\
+        '//***** Send Byte Total( 11 +23*n +KeyOffset)Bytes *****\\
         Send_data_Security(0) = 6
         Send_data_Security(1) = 2
-        CalcIntToNByte((11 + (23 * HolidayIdx.GetLength(0))) + x, Send_data_Security, 2, 5)
+        CalcIntToNByte((11 + (23 * HolidayIdx.GetLength(0))) + KeyOffset, Send_data_Security, 2, 5)
         Send_data_Security(6) = Tid
         Send_data_Security(7) = 170
         ' The count goes in one byte, so n must not exceed 255. Index, month and day must each fit
         ' a byte too.
-        Send_data_Security(8 + x) = HolidayIdx.GetLength(0)
+        Send_data_Security(8 + KeyOffset) = HolidayIdx.GetLength(0)
         For HolidayNo = 0 To HolidayIdx.GetLength(0) - 1 Step 1
-            Send_data_Security(9 + x + (23 * HolidayNo)) = HolidayIdx(HolidayNo)
-            Send_data_Security(10 + x + (23 * HolidayNo)) = HolidayMon(HolidayNo)
-            Send_data_Security(11 + x + (23 * HolidayNo)) = HolidayDay(HolidayNo)
+            Send_data_Security(9 + KeyOffset + (23 * HolidayNo)) = HolidayIdx(HolidayNo)
+            Send_data_Security(10 + KeyOffset + (23 * HolidayNo)) = HolidayMon(HolidayNo)
+            Send_data_Security(11 + KeyOffset + (23 * HolidayNo)) = HolidayDay(HolidayNo)
             ' The comment is written as 20 Big5 bytes, matching the 20 bytes read back in
             ' GetHolidaySets.
-            CalcStringToNByte(HolidayComm(HolidayNo), Send_data_Security, 12 + (23 * HolidayNo) + x, 31 + (23 * HolidayNo) + x, "big5")
+            CalcStringToNByte(HolidayComm(HolidayNo), Send_data_Security, 12 + (23 * HolidayNo) + KeyOffset, 31 + (23 * HolidayNo) + KeyOffset, "big5")
         Next
-        Send_data_Security(9 + x + (23 * HolidayIdx.GetLength(0))) = CheckSum(Send_data_Security, UBound(Send_data_Security))
-        Send_data_Security(10 + x + (23 * HolidayIdx.GetLength(0))) = 3
-        '//*****Send Byte Total( 11 +23*n +X)Bytes *****\\
+        Send_data_Security(9 + KeyOffset + (23 * HolidayIdx.GetLength(0))) = CheckSum(Send_data_Security, UBound(Send_data_Security))
+        Send_data_Security(10 + KeyOffset + (23 * HolidayIdx.GetLength(0))) = 3
+        '//*****Send Byte Total( 11 +23*n +KeyOffset)Bytes *****\\
         SendAndReceiveData(s_Client_Security, Send_data_Security, Recv_data_Security, RetCode, True)
         DisConnect(s_Client_Security, True)
         If RetCode = 0 Then Return True Else Return False
@@ -328,7 +328,7 @@ Partial Module SCProtocol
             If Not Connect(s_Client_Security, Ip, Port, RetCode) Then Return False
         End If
         If Key_Switch Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve Send_data_Security(16)
             Send_data_Security(8) = "&H" & Conn_Key.Substring(0, 2)
             Send_data_Security(9) = "&H" & Conn_Key.Substring(2, 2)
@@ -337,19 +337,19 @@ Partial Module SCProtocol
             Send_data_Security(12) = "&H" & Conn_Key.Substring(8, 2)
             Send_data_Security(13) = "&H" & Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
-        '//***** Send Byte Total( 11 +X)Bytes *****\\
+        '//***** Send Byte Total( 11 +KeyOffset)Bytes *****\\
         Send_data_Security(0) = 6
         Send_data_Security(1) = 2
-        CalcIntToNByte(11 + x, Send_data_Security, 2, 5)
+        CalcIntToNByte(11 + KeyOffset, Send_data_Security, 2, 5)
         Send_data_Security(6) = Tid
         Send_data_Security(7) = 186
         ' The holiday index must fit a byte.
-        Send_data_Security(8 + x) = HolidayIdx
-        Send_data_Security(9 + x) = CheckSum(Send_data_Security, UBound(Send_data_Security))
-        Send_data_Security(10 + x) = 3
-        '//***** Send Byte Total( 11 +X)Bytes *****\\
+        Send_data_Security(8 + KeyOffset) = HolidayIdx
+        Send_data_Security(9 + KeyOffset) = CheckSum(Send_data_Security, UBound(Send_data_Security))
+        Send_data_Security(10 + KeyOffset) = 3
+        '//***** Send Byte Total( 11 +KeyOffset)Bytes *****\\
         SendAndReceiveData(s_Client_Security, Send_data_Security, Recv_data_Security, RetCode, True)
         DisConnect(s_Client_Security, True)
         If RetCode = 0 Then Return True Else Return False
@@ -363,7 +363,7 @@ Partial Module SCProtocol
             If Not Connect(s_Client_Security, Ip, Port, RetCode) Then Return False
         End If
         If Key_Switch Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve Send_data_Security(15)
             Send_data_Security(8) = "&H" & Conn_Key.Substring(0, 2)
             Send_data_Security(9) = "&H" & Conn_Key.Substring(2, 2)
@@ -372,17 +372,17 @@ Partial Module SCProtocol
             Send_data_Security(12) = "&H" & Conn_Key.Substring(8, 2)
             Send_data_Security(13) = "&H" & Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
-        '//***** Send Byte Total( 10 +X)Bytes *****\\
+        '//***** Send Byte Total( 10 +KeyOffset)Bytes *****\\
         Send_data_Security(0) = 6
         Send_data_Security(1) = 2
-        CalcIntToNByte(10 + x, Send_data_Security, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, Send_data_Security, 2, 5)
         Send_data_Security(6) = Tid
         Send_data_Security(7) = 202
-        Send_data_Security(8 + x) = CheckSum(Send_data_Security, UBound(Send_data_Security))
-        Send_data_Security(9 + x) = 3
-        '//***** Send Byte Total( 10 +X)Bytes *****\\
+        Send_data_Security(8 + KeyOffset) = CheckSum(Send_data_Security, UBound(Send_data_Security))
+        Send_data_Security(9 + KeyOffset) = 3
+        '//***** Send Byte Total( 10 +KeyOffset)Bytes *****\\
         SendAndReceiveData(s_Client_Security, Send_data_Security, Recv_data_Security, RetCode, True)
         DisConnect(s_Client_Security, True)
         If RetCode = 0 Then Return True Else Return False
@@ -405,7 +405,7 @@ Partial Module SCProtocol
         Const Timeout As Integer = 3000
         Const Timeout2 As Integer = 5000
         If Key_Switch Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve Send_data_Security(19)
             Send_data_Security(8) = "&H" & Conn_Key.Substring(0, 2)
             Send_data_Security(9) = "&H" & Conn_Key.Substring(2, 2)
@@ -414,20 +414,20 @@ Partial Module SCProtocol
             Send_data_Security(12) = "&H" & Conn_Key.Substring(8, 2)
             Send_data_Security(13) = "&H" & Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
-        '//***** Send Byte Total( 14 +X)Bytes *****\\
+        '//***** Send Byte Total( 14 +KeyOffset)Bytes *****\\
         Send_data_Security(0) = 6
         Send_data_Security(1) = 2
-        CalcIntToNByte(14 + x, Send_data_Security, 2, 5)
+        CalcIntToNByte(14 + KeyOffset, Send_data_Security, 2, 5)
         Send_data_Security(6) = Tid
         Send_data_Security(7) = 219
-        ' UserId must be a numeric string that fits a Long. It is written to bytes 8+x to 11+x.
+        ' UserId must be a numeric string that fits a Long. It is written to bytes 8+KeyOffset to 11+KeyOffset.
         UserNo = UserId
-        CalcIntToNByte(UserNo, Send_data_Security, 8 + x, 11 + x)
-        Send_data_Security(12 + x) = CheckSum(Send_data_Security, UBound(Send_data_Security))
-        Send_data_Security(13 + x) = 3
-        '//***** Send Byte Total( 14 +X)Bytes *****\\
+        CalcIntToNByte(UserNo, Send_data_Security, 8 + KeyOffset, 11 + KeyOffset)
+        Send_data_Security(12 + KeyOffset) = CheckSum(Send_data_Security, UBound(Send_data_Security))
+        Send_data_Security(13 + KeyOffset) = 3
+        '//***** Send Byte Total( 14 +KeyOffset)Bytes *****\\
         ReDim Recv_data_Security(1024)
         s_Client_Security = New System.Net.Sockets.Socket(System.Net.Sockets.AddressFamily.InterNetwork, System.Net.Sockets.SocketType.Stream, System.Net.Sockets.ProtocolType.Tcp)
         s_Client_Security.ReceiveTimeout = Timeout

@@ -34,11 +34,11 @@ Partial Module SCProtocol
             End If
         End If
 
-        ' The key takes bytes 8 to 13 and pushes every later field back by x. x is shared by the
+        ' The key takes bytes 8 to 13 and pushes every later field back by KeyOffset. KeyOffset is shared by the
         ' whole module, so each call sets it before any offset uses it.
         If Key_Switch = True Then
-            x = 6
-            ReDim Preserve SendBuffer(99 + A1 * A2 + x)
+            KeyOffset = 6
+            ReDim Preserve SendBuffer(99 + A1 * A2 + KeyOffset)
             ' Conn_Key must hold at least 12 hex digits, two per byte, or Substring or CByte
             ' throws.
             SendBuffer(8) = CByte("&H" & Conn_Key.Substring(0, 2))
@@ -48,7 +48,7 @@ Partial Module SCProtocol
             SendBuffer(12) = CByte("&H" & Conn_Key.Substring(8, 2))
             SendBuffer(13) = CByte("&H" & Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         ' Every frame starts with 6, 2, a 4-byte length, the terminal id and a command byte.
@@ -56,73 +56,73 @@ Partial Module SCProtocol
         SendBuffer(1) = 2
         ' The length field counts the whole frame, including the header, the checksum and the end
         ' byte.
-        CalcIntToNByte(100 + x + A1 * A2, SendBuffer, 2, 5)
+        CalcIntToNByte(100 + KeyOffset + A1 * A2, SendBuffer, 2, 5)
         ' Tid must be a numeric string in 0 to 255 for CByte.
         SendBuffer(6) = CByte(Tid)
         SendBuffer(7) = &HAB
-        CalcIntToNByte(UserId, SendBuffer, 8 + x, 11 + x)
-        SendBuffer(12 + x) = UserDatas(0)
-        SendBuffer(13 + x) = UserDatas(1)
-        SendBuffer(14 + x) = UserDatas(2)
+        CalcIntToNByte(UserId, SendBuffer, 8 + KeyOffset, 11 + KeyOffset)
+        SendBuffer(12 + KeyOffset) = UserDatas(0)
+        SendBuffer(13 + KeyOffset) = UserDatas(1)
+        SendBuffer(14 + KeyOffset) = UserDatas(2)
         For i = 15 To 22
-            SendBuffer(i + x) = 0
+            SendBuffer(i + KeyOffset) = 0
         Next i
-        CalcStringToNByte(UserName(0), SendBuffer, 23 + x, 37 + x, "big5")
+        CalcStringToNByte(UserName(0), SendBuffer, 23 + KeyOffset, 37 + KeyOffset, "big5")
         ' Outside English, the second name fills 38 to 52 and 60 to 74 stays zero. In English,
         ' UserName(3) takes 38 to 52 and UserName(1) moves to 60 to 74.
         If Tongue <> "ENGLISH" Then
-            CalcStringToNByte(UserName(1), SendBuffer, 38 + x, 52 + x, "big5")
+            CalcStringToNByte(UserName(1), SendBuffer, 38 + KeyOffset, 52 + KeyOffset, "big5")
             For i = 60 To 74
-                SendBuffer(i + x) = 0
+                SendBuffer(i + KeyOffset) = 0
             Next i
         Else
-            CalcStringToNByte(UserName(3), SendBuffer, 38 + x, 52 + x, "big5")
-            CalcStringToNByte(UserName(1), SendBuffer, 60 + x, 74 + x, "big5")
+            CalcStringToNByte(UserName(3), SendBuffer, 38 + KeyOffset, 52 + KeyOffset, "big5")
+            CalcStringToNByte(UserName(1), SendBuffer, 60 + KeyOffset, 74 + KeyOffset, "big5")
         End If
         ' These fill the gap from 53 to 59 between the two name fields.
-        SendBuffer(53 + x) = UserDatas(3)
-        SendBuffer(54 + x) = UserDatas(4)
-        SendBuffer(55 + x) = UserDatas(5)
-        SendBuffer(56 + x) = UserDatas(6)
-        SendBuffer(57 + x) = UserDatas(7)
-        SendBuffer(58 + x) = UserDatas(8)
-        SendBuffer(59 + x) = UserDatas(9)
-        SendBuffer(75 + x) = 0 'BirthdayFlag
-        SendBuffer(76 + x) = 0 'ReminderFlag
-        SendBuffer(77 + x) = UserDatas(10)
-        SendBuffer(78 + x) = UserDatas(11)
+        SendBuffer(53 + KeyOffset) = UserDatas(3)
+        SendBuffer(54 + KeyOffset) = UserDatas(4)
+        SendBuffer(55 + KeyOffset) = UserDatas(5)
+        SendBuffer(56 + KeyOffset) = UserDatas(6)
+        SendBuffer(57 + KeyOffset) = UserDatas(7)
+        SendBuffer(58 + KeyOffset) = UserDatas(8)
+        SendBuffer(59 + KeyOffset) = UserDatas(9)
+        SendBuffer(75 + KeyOffset) = 0 'BirthdayFlag
+        SendBuffer(76 + KeyOffset) = 0 'ReminderFlag
+        SendBuffer(77 + KeyOffset) = UserDatas(10)
+        SendBuffer(78 + KeyOffset) = UserDatas(11)
         ' The year field is a single byte.
-        CalcIntToNByte(UserDatas(12), SendBuffer, 79 + x, 79 + x) 'BirthDayYear
-        SendBuffer(80 + x) = UserDatas(13)
-        SendBuffer(81 + x) = UserDatas(14)
-        CalcIntToNByte(UserDatas(15), SendBuffer, 82 + x, 82 + x) 'ReminderDayYear
-        SendBuffer(83 + x) = UserDatas(16)
-        SendBuffer(84 + x) = UserDatas(17)
+        CalcIntToNByte(UserDatas(12), SendBuffer, 79 + KeyOffset, 79 + KeyOffset) 'BirthDayYear
+        SendBuffer(80 + KeyOffset) = UserDatas(13)
+        SendBuffer(81 + KeyOffset) = UserDatas(14)
+        CalcIntToNByte(UserDatas(15), SendBuffer, 82 + KeyOffset, 82 + KeyOffset) 'ReminderDayYear
+        SendBuffer(83 + KeyOffset) = UserDatas(16)
+        SendBuffer(84 + KeyOffset) = UserDatas(17)
         ' This 10-byte field at 85 to 94 is the same span GetUserPasswd reads back from the
         ' device.
-        CalcStringToNByte(UserName(2), SendBuffer, 85 + x, 94 + x, "big5")
-        SendBuffer(95 + x) = A2 'FingerDatasType
-        CalcIntToNByte(A1, SendBuffer, 96 + x, 97 + x) 'FingerDatasLength
+        CalcStringToNByte(UserName(2), SendBuffer, 85 + KeyOffset, 94 + KeyOffset, "big5")
+        SendBuffer(95 + KeyOffset) = A2 'FingerDatasType
+        CalcIntToNByte(A1, SendBuffer, 96 + KeyOffset, 97 + KeyOffset) 'FingerDatasLength
         If A2 = 0 Then
         ElseIf A2 = 1 Then
             ' FD columns are resized to fit A1, so the copy loop stays inside the array. Any added
             ' columns read as zero.
             If UBound(FD, 2) <> A1 - 1 Then ReDim Preserve FD(1, A1)
             For i = 98 To A1 + 97
-                SendBuffer(i + x) = FD(0, i - 98)
+                SendBuffer(i + KeyOffset) = FD(0, i - 98)
             Next i
         Else
             ' The second template row follows the first directly, starting at 98 + A1.
             If UBound(FD, 2) <> A1 - 1 Then ReDim Preserve FD(1, A1)
             For i = 98 To A1 + 97
-                SendBuffer(i + x) = FD(0, i - 98)
-                SendBuffer(i + x + A1) = FD(1, i - 98)
+                SendBuffer(i + KeyOffset) = FD(0, i - 98)
+                SendBuffer(i + KeyOffset + A1) = FD(1, i - 98)
             Next i
         End If
         ' The checksum sits in the second-to-last byte and reads the buffer, so it must come after
         ' every field is written. The last byte is the end marker 3.
-        SendBuffer(98 + x + A1 * A2) = CheckSum(SendBuffer, UBound(SendBuffer))
-        SendBuffer(99 + x + A1 * A2) = &H3
+        SendBuffer(98 + KeyOffset + A1 * A2) = CheckSum(SendBuffer, UBound(SendBuffer))
+        SendBuffer(99 + KeyOffset + A1 * A2) = &H3
         SendAndReceiveData(CTSocket, SendBuffer, ReceiveBuffer, RetCode, True)
         DisConnect(CTSocket, True)
         If RetCode = 0 Then Return True
@@ -151,7 +151,7 @@ Partial Module SCProtocol
         Dim SendBuffer(13) As Byte
         Dim ReceiveBuffer(94) As Byte
         If Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuffer(19) 'Key長度是6 Bytes，故多開6的容量
             SendBuffer(8) = CByte("&H" & Conn_Key.Substring(0, 2))
             SendBuffer(9) = CByte("&H" & Conn_Key.Substring(2, 2))
@@ -160,17 +160,17 @@ Partial Module SCProtocol
             SendBuffer(12) = CByte("&H" & Conn_Key.Substring(8, 2))
             SendBuffer(13) = CByte("&H" & Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendBuffer(0) = 6
         SendBuffer(1) = 2
-        CalcIntToNByte(14 + x, SendBuffer, 2, 5)
+        CalcIntToNByte(14 + KeyOffset, SendBuffer, 2, 5)
         SendBuffer(6) = CByte(Tid)
         SendBuffer(7) = &HDB
-        CalcIntToNByte(CInt(UserId), SendBuffer, 8 + x, 11 + x)
-        SendBuffer(12 + x) = CheckSum(SendBuffer, UBound(SendBuffer))
-        SendBuffer(13 + x) = &H3
+        CalcIntToNByte(CInt(UserId), SendBuffer, 8 + KeyOffset, 11 + KeyOffset)
+        SendBuffer(12 + KeyOffset) = CheckSum(SendBuffer, UBound(SendBuffer))
+        SendBuffer(13 + KeyOffset) = &H3
         SendAndReceiveData(CTSocket, SendBuffer, ReceiveBuffer, RetCode, True)
         DisConnect(CTSocket, True)
         Return CalcNByteToString(ReceiveBuffer, 85, 94, "big5")
@@ -195,7 +195,7 @@ Partial Module SCProtocol
         End If
 
         If Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuffer(15) 'Key長度是6 Bytes，故多開6的容量
             SendBuffer(8) = CByte("&H" & Conn_Key.Substring(0, 2))
             SendBuffer(9) = CByte("&H" & Conn_Key.Substring(2, 2))
@@ -204,18 +204,18 @@ Partial Module SCProtocol
             SendBuffer(12) = CByte("&H" & Conn_Key.Substring(8, 2))
             SendBuffer(13) = CByte("&H" & Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendBuffer(0) = 6
         SendBuffer(1) = 2
-        CalcIntToNByte(10 + x, SendBuffer, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendBuffer, 2, 5)
         SendBuffer(6) = CByte(Tid)
         ' Command bytes pair up: low digit D for departments and C for job titles; high digit A to
         ' set, B to delete one, C to delete all and D to read.
         SendBuffer(7) = &HDD
-        SendBuffer(8 + x) = CheckSum(SendBuffer, UBound(SendBuffer))
-        SendBuffer(9 + x) = &H3
+        SendBuffer(8 + KeyOffset) = CheckSum(SendBuffer, UBound(SendBuffer))
+        SendBuffer(9 + KeyOffset) = &H3
         SendAndReceiveData(CTSocket, SendBuffer, ReceiveBuffer, RetCode, True)
         If RetCode = 0 Then
             ' Bytes 2 to 5 of the header carry the whole frame length and byte 9 the entry count.
@@ -280,7 +280,7 @@ Partial Module SCProtocol
         End If
 
         If Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuffer(31) 'Key長度是6 Bytes，故多開6的容量
             SendBuffer(8) = CByte("&H" & Conn_Key.Substring(0, 2))
             SendBuffer(9) = CByte("&H" & Conn_Key.Substring(2, 2))
@@ -289,19 +289,19 @@ Partial Module SCProtocol
             SendBuffer(12) = CByte("&H" & Conn_Key.Substring(8, 2))
             SendBuffer(13) = CByte("&H" & Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendBuffer(0) = 6
         SendBuffer(1) = 2
-        CalcIntToNByte(26 + x, SendBuffer, 2, 5)
+        CalcIntToNByte(26 + KeyOffset, SendBuffer, 2, 5)
         SendBuffer(6) = CByte(Tid)
         SendBuffer(7) = &HAD
-        SendBuffer(8 + x) = DepartmentIdx
+        SendBuffer(8 + KeyOffset) = DepartmentIdx
         ' The 15-byte name has the same width that GetDepartment reads back.
-        CalcStringToNByte(DepartmentName, SendBuffer, 9 + x, 23 + x, "big5")
-        SendBuffer(24 + x) = CheckSum(SendBuffer, UBound(SendBuffer))
-        SendBuffer(25 + x) = &H3
+        CalcStringToNByte(DepartmentName, SendBuffer, 9 + KeyOffset, 23 + KeyOffset, "big5")
+        SendBuffer(24 + KeyOffset) = CheckSum(SendBuffer, UBound(SendBuffer))
+        SendBuffer(25 + KeyOffset) = &H3
         SendAndReceiveData(CTSocket, SendBuffer, ReceiveBuffer, RetCode, True)
         DisConnect(CTSocket, True)
         If RetCode = 0 Then Return True
@@ -323,7 +323,7 @@ Partial Module SCProtocol
         End If
 
         If Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuffer(16) 'Key長度是6 Bytes，故多開6的容量
             SendBuffer(8) = CByte("&H" & Conn_Key.Substring(0, 2))
             SendBuffer(9) = CByte("&H" & Conn_Key.Substring(2, 2))
@@ -332,17 +332,17 @@ Partial Module SCProtocol
             SendBuffer(12) = CByte("&H" & Conn_Key.Substring(8, 2))
             SendBuffer(13) = CByte("&H" & Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendBuffer(0) = 6
         SendBuffer(1) = 2
-        CalcIntToNByte(11 + x, SendBuffer, 2, 5)
+        CalcIntToNByte(11 + KeyOffset, SendBuffer, 2, 5)
         SendBuffer(6) = CByte(Tid)
         SendBuffer(7) = &HBD
-        SendBuffer(8 + x) = DepartmentIdx
-        SendBuffer(9 + x) = CheckSum(SendBuffer, UBound(SendBuffer))
-        SendBuffer(10 + x) = &H3
+        SendBuffer(8 + KeyOffset) = DepartmentIdx
+        SendBuffer(9 + KeyOffset) = CheckSum(SendBuffer, UBound(SendBuffer))
+        SendBuffer(10 + KeyOffset) = &H3
         SendAndReceiveData(CTSocket, SendBuffer, ReceiveBuffer, RetCode, True)
         DisConnect(CTSocket, True)
         If RetCode = 0 Then Return True
@@ -363,7 +363,7 @@ Partial Module SCProtocol
         End If
 
         If Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuffer(15) 'Key長度是6 Bytes，故多開6的容量
             SendBuffer(8) = CByte("&H" & Conn_Key.Substring(0, 2))
             SendBuffer(9) = CByte("&H" & Conn_Key.Substring(2, 2))
@@ -372,16 +372,16 @@ Partial Module SCProtocol
             SendBuffer(12) = CByte("&H" & Conn_Key.Substring(8, 2))
             SendBuffer(13) = CByte("&H" & Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendBuffer(0) = 6
         SendBuffer(1) = 2
-        CalcIntToNByte(10 + x, SendBuffer, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendBuffer, 2, 5)
         SendBuffer(6) = CByte(Tid)
         SendBuffer(7) = &HCD
-        SendBuffer(8 + x) = CheckSum(SendBuffer, UBound(SendBuffer))
-        SendBuffer(9 + x) = &H3
+        SendBuffer(8 + KeyOffset) = CheckSum(SendBuffer, UBound(SendBuffer))
+        SendBuffer(9 + KeyOffset) = &H3
         SendAndReceiveData(CTSocket, SendBuffer, ReceiveBuffer, RetCode, True)
         DisConnect(CTSocket, True)
         If RetCode = 0 Then Return True
@@ -408,7 +408,7 @@ Partial Module SCProtocol
         End If
 
         If Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuffer(15) 'Key長度是6 Bytes，故多開6的容量
             SendBuffer(8) = CByte("&H" & Conn_Key.Substring(0, 2))
             SendBuffer(9) = CByte("&H" & Conn_Key.Substring(2, 2))
@@ -417,16 +417,16 @@ Partial Module SCProtocol
             SendBuffer(12) = CByte("&H" & Conn_Key.Substring(8, 2))
             SendBuffer(13) = CByte("&H" & Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendBuffer(0) = 6
         SendBuffer(1) = 2
-        CalcIntToNByte(10 + x, SendBuffer, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendBuffer, 2, 5)
         SendBuffer(6) = CByte(Tid)
         SendBuffer(7) = &HDC
-        SendBuffer(8 + x) = CheckSum(SendBuffer, UBound(SendBuffer))
-        SendBuffer(9 + x) = &H3
+        SendBuffer(8 + KeyOffset) = CheckSum(SendBuffer, UBound(SendBuffer))
+        SendBuffer(9 + KeyOffset) = &H3
         SendAndReceiveData(CTSocket, SendBuffer, ReceiveBuffer, RetCode, True)
         If RetCode = 0 Then
             ' The length and count from the header are checked before any buffer is sized from
@@ -484,7 +484,7 @@ Partial Module SCProtocol
         End If
 
         If Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuffer(31) 'Key長度是6 Bytes，故多開6的容量
             SendBuffer(8) = CByte("&H" & Conn_Key.Substring(0, 2))
             SendBuffer(9) = CByte("&H" & Conn_Key.Substring(2, 2))
@@ -493,18 +493,18 @@ Partial Module SCProtocol
             SendBuffer(12) = CByte("&H" & Conn_Key.Substring(8, 2))
             SendBuffer(13) = CByte("&H" & Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendBuffer(0) = 6
         SendBuffer(1) = 2
-        CalcIntToNByte(26 + x, SendBuffer, 2, 5)
+        CalcIntToNByte(26 + KeyOffset, SendBuffer, 2, 5)
         SendBuffer(6) = CByte(Tid)
         SendBuffer(7) = &HAC
-        SendBuffer(8 + x) = DesignationIdx
-        CalcStringToNByte(DesignationName, SendBuffer, 9 + x, 23 + x, "big5")
-        SendBuffer(24 + x) = CheckSum(SendBuffer, UBound(SendBuffer))
-        SendBuffer(25 + x) = &H3
+        SendBuffer(8 + KeyOffset) = DesignationIdx
+        CalcStringToNByte(DesignationName, SendBuffer, 9 + KeyOffset, 23 + KeyOffset, "big5")
+        SendBuffer(24 + KeyOffset) = CheckSum(SendBuffer, UBound(SendBuffer))
+        SendBuffer(25 + KeyOffset) = &H3
         SendAndReceiveData(CTSocket, SendBuffer, ReceiveBuffer, RetCode, True)
         DisConnect(CTSocket, True)
         If RetCode = 0 Then Return True
@@ -526,7 +526,7 @@ Partial Module SCProtocol
         End If
 
         If Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuffer(16) 'Key長度是6 Bytes，故多開6的容量
             SendBuffer(8) = CByte("&H" & Conn_Key.Substring(0, 2))
             SendBuffer(9) = CByte("&H" & Conn_Key.Substring(2, 2))
@@ -535,17 +535,17 @@ Partial Module SCProtocol
             SendBuffer(12) = CByte("&H" & Conn_Key.Substring(8, 2))
             SendBuffer(13) = CByte("&H" & Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendBuffer(0) = 6
         SendBuffer(1) = 2
-        CalcIntToNByte(11 + x, SendBuffer, 2, 5)
+        CalcIntToNByte(11 + KeyOffset, SendBuffer, 2, 5)
         SendBuffer(6) = CByte(Tid)
         SendBuffer(7) = &HBC
-        SendBuffer(8 + x) = DesignationIdx
-        SendBuffer(9 + x) = CheckSum(SendBuffer, UBound(SendBuffer))
-        SendBuffer(10 + x) = &H3
+        SendBuffer(8 + KeyOffset) = DesignationIdx
+        SendBuffer(9 + KeyOffset) = CheckSum(SendBuffer, UBound(SendBuffer))
+        SendBuffer(10 + KeyOffset) = &H3
         SendAndReceiveData(CTSocket, SendBuffer, ReceiveBuffer, RetCode, True)
         DisConnect(CTSocket, True)
         If RetCode = 0 Then Return True
@@ -567,7 +567,7 @@ Partial Module SCProtocol
         End If
 
         If Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuffer(15) 'Key長度是6 Bytes，故多開6的容量
             SendBuffer(8) = CByte("&H" & Conn_Key.Substring(0, 2))
             SendBuffer(9) = CByte("&H" & Conn_Key.Substring(2, 2))
@@ -576,16 +576,16 @@ Partial Module SCProtocol
             SendBuffer(12) = CByte("&H" & Conn_Key.Substring(8, 2))
             SendBuffer(13) = CByte("&H" & Conn_Key.Substring(10, 2))
         Else
-            x = 0
+            KeyOffset = 0
         End If
 
         SendBuffer(0) = 6
         SendBuffer(1) = 2
-        CalcIntToNByte(10 + x, SendBuffer, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendBuffer, 2, 5)
         SendBuffer(6) = CByte(Tid)
         SendBuffer(7) = &HCC
-        SendBuffer(8 + x) = CheckSum(SendBuffer, UBound(SendBuffer))
-        SendBuffer(9 + x) = &H3
+        SendBuffer(8 + KeyOffset) = CheckSum(SendBuffer, UBound(SendBuffer))
+        SendBuffer(9 + KeyOffset) = &H3
         SendAndReceiveData(CTSocket, SendBuffer, ReceiveBuffer, RetCode, True)
         DisConnect(CTSocket, True)
         If RetCode = 0 Then Return True

@@ -29,7 +29,7 @@ Partial Module SCProtocol
         ' Conn_Key must hold at least 12 hex digits. Each pair becomes one byte in positions 8-13,
         ' and the checksum and trailer move up by 6.
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuff(15)
             ' With Option Strict Off the "&H"-prefixed text is converted to a Byte, so a pair that
             ' is not valid hex throws here.
@@ -40,20 +40,20 @@ Partial Module SCProtocol
             SendBuff(12) = "&H" & Parameter.Conn_Key.Substring(8, 2)
             SendBuff(13) = "&H" & Parameter.Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
         SendBuff(0) = &H6
         SendBuff(1) = &H2
         ' The length field counts the whole frame: 10 without a key, 16 with one. With a key the
         ' checksum lands at 14 and the trailer at 15.
-        CalcIntToNByte(10 + x, SendBuff, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendBuff, 2, 5)
         SendBuff(6) = Tid
         SendBuff(7) = &H37
 
         ' The checksum is taken after every other byte is in place, while its own slot and the
         ' trailer slot are still zero.
-        SendBuff(8 + x) = CheckSum(SendBuff, UBound(SendBuff))
-        SendBuff(9 + x) = &H3
+        SendBuff(8 + KeyOffset) = CheckSum(SendBuff, UBound(SendBuff))
+        SendBuff(9 + KeyOffset) = &H3
 
         SendAndReceiveData(Sock, SendBuff, RecvBuff, RetCode, True)
         DisConnect(Sock, True)
@@ -87,7 +87,7 @@ Partial Module SCProtocol
         End If
 
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuff(15)
             SendBuff(8) = "&H" & Parameter.Conn_Key.Substring(0, 2)
             SendBuff(9) = "&H" & Parameter.Conn_Key.Substring(2, 2)
@@ -96,16 +96,16 @@ Partial Module SCProtocol
             SendBuff(12) = "&H" & Parameter.Conn_Key.Substring(8, 2)
             SendBuff(13) = "&H" & Parameter.Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
         SendBuff(0) = &H6
         SendBuff(1) = &H2
-        CalcIntToNByte(10 + x, SendBuff, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendBuff, 2, 5)
         SendBuff(6) = Tid
         SendBuff(7) = &H2F
 
-        SendBuff(8 + x) = CheckSum(SendBuff, UBound(SendBuff))
-        SendBuff(9 + x) = &H3
+        SendBuff(8 + KeyOffset) = CheckSum(SendBuff, UBound(SendBuff))
+        SendBuff(9 + KeyOffset) = &H3
 
         SendAndReceiveData(Sock, SendBuff, DataBuff, RetCode, True)
         If RetCode = 0 Then
@@ -150,7 +150,7 @@ Partial Module SCProtocol
         End If
 
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuff(15)
             SendBuff(8) = "&H" & Parameter.Conn_Key.Substring(0, 2)
             SendBuff(9) = "&H" & Parameter.Conn_Key.Substring(2, 2)
@@ -159,16 +159,16 @@ Partial Module SCProtocol
             SendBuff(12) = "&H" & Parameter.Conn_Key.Substring(8, 2)
             SendBuff(13) = "&H" & Parameter.Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
         SendBuff(0) = &H6
         SendBuff(1) = &H2
-        CalcIntToNByte(10 + x, SendBuff, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendBuff, 2, 5)
         SendBuff(6) = Tid
         SendBuff(7) = &H2F
 
-        SendBuff(8 + x) = CheckSum(SendBuff, UBound(SendBuff))
-        SendBuff(9 + x) = &H3
+        SendBuff(8 + KeyOffset) = CheckSum(SendBuff, UBound(SendBuff))
+        SendBuff(9 + KeyOffset) = &H3
 
         SendAndReceiveData(Sock, SendBuff, RecvBuff, RetCode, True)
         If RetCode = 0 Then
@@ -216,7 +216,7 @@ Partial Module SCProtocol
         End If
 
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuff(15)
             SendBuff(8) = "&H" & Parameter.Conn_Key.Substring(0, 2)
             SendBuff(9) = "&H" & Parameter.Conn_Key.Substring(2, 2)
@@ -225,16 +225,16 @@ Partial Module SCProtocol
             SendBuff(12) = "&H" & Parameter.Conn_Key.Substring(8, 2)
             SendBuff(13) = "&H" & Parameter.Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
         SendBuff(0) = &H6
         SendBuff(1) = &H2
-        CalcIntToNByte(10 + x, SendBuff, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendBuff, 2, 5)
         SendBuff(6) = Tid
         SendBuff(7) = &H32
 
-        SendBuff(8 + x) = CheckSum(SendBuff, UBound(SendBuff))
-        SendBuff(9 + x) = &H3
+        SendBuff(8 + KeyOffset) = CheckSum(SendBuff, UBound(SendBuff))
+        SendBuff(9 + KeyOffset) = &H3
 
         SendAndReceiveData(Sock, SendBuff, RecvBuff, RetCode, True)
         If RetCode = 0 Then
@@ -309,7 +309,7 @@ Partial Module SCProtocol
         Sock = New Net.Sockets.Socket(Net.Sockets.AddressFamily.InterNetwork, Net.Sockets.SocketType.Stream, Net.Sockets.ProtocolType.Tcp)
 
         ' The delete-one frame is 14 bytes without a key and 20 with one. The checksum and trailer
-        ' sit at 12+x and 13+x.
+        ' sit at 12+KeyOffset and 13+KeyOffset.
         ReDim SendBuff(13)
         ReDim RecvBuff(13)
 
@@ -320,7 +320,7 @@ Partial Module SCProtocol
         End If
 
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuff(19)
             SendBuff(8) = "&H" & Parameter.Conn_Key.Substring(0, 2)
             SendBuff(9) = "&H" & Parameter.Conn_Key.Substring(2, 2)
@@ -329,18 +329,18 @@ Partial Module SCProtocol
             SendBuff(12) = "&H" & Parameter.Conn_Key.Substring(8, 2)
             SendBuff(13) = "&H" & Parameter.Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
         SendBuff(0) = &H6
         SendBuff(1) = &H2
         ' The length matches the 14-byte frame, or 20 bytes with a key.
-        CalcIntToNByte(14 + x, SendBuff, 2, 5)
+        CalcIntToNByte(14 + KeyOffset, SendBuff, 2, 5)
         SendBuff(6) = Tid
         SendBuff(7) = &H34
-        CalcIntToNByte(HistoryIdx, SendBuff, 8 + x, 11 + x)
+        CalcIntToNByte(HistoryIdx, SendBuff, 8 + KeyOffset, 11 + KeyOffset)
 
-        SendBuff(12 + x) = CheckSum(SendBuff, UBound(SendBuff))
-        SendBuff(13 + x) = &H3
+        SendBuff(12 + KeyOffset) = CheckSum(SendBuff, UBound(SendBuff))
+        SendBuff(13 + KeyOffset) = &H3
 
         SendAndReceiveData(Sock, SendBuff, RecvBuff, RetCode, True)
         DisConnect(Sock, True)
@@ -363,7 +363,7 @@ Partial Module SCProtocol
         End If
 
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuff(15)
             SendBuff(8) = "&H" & Parameter.Conn_Key.Substring(0, 2)
             SendBuff(9) = "&H" & Parameter.Conn_Key.Substring(2, 2)
@@ -372,16 +372,16 @@ Partial Module SCProtocol
             SendBuff(12) = "&H" & Parameter.Conn_Key.Substring(8, 2)
             SendBuff(13) = "&H" & Parameter.Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
         SendBuff(0) = &H6
         SendBuff(1) = &H2
-        CalcIntToNByte(10 + x, SendBuff, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendBuff, 2, 5)
         SendBuff(6) = Tid
         SendBuff(7) = &H33
 
-        SendBuff(8 + x) = CheckSum(SendBuff, UBound(SendBuff))
-        SendBuff(9 + x) = &H3
+        SendBuff(8 + KeyOffset) = CheckSum(SendBuff, UBound(SendBuff))
+        SendBuff(9 + KeyOffset) = &H3
 
         SendAndReceiveData(Sock, SendBuff, RecvBuff, RetCode, True)
         DisConnect(Sock, True)
@@ -411,7 +411,7 @@ Partial Module SCProtocol
         End If
 
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuff(15)
             SendBuff(8) = "&H" & Parameter.Conn_Key.Substring(0, 2)
             SendBuff(9) = "&H" & Parameter.Conn_Key.Substring(2, 2)
@@ -420,16 +420,16 @@ Partial Module SCProtocol
             SendBuff(12) = "&H" & Parameter.Conn_Key.Substring(8, 2)
             SendBuff(13) = "&H" & Parameter.Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
         SendBuff(0) = &H6
         SendBuff(1) = &H2
-        CalcIntToNByte(10 + x, SendBuff, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendBuff, 2, 5)
         SendBuff(6) = Tid
         SendBuff(7) = &H38
 
-        SendBuff(8 + x) = CheckSum(SendBuff, UBound(SendBuff))
-        SendBuff(9 + x) = &H3
+        SendBuff(8 + KeyOffset) = CheckSum(SendBuff, UBound(SendBuff))
+        SendBuff(9 + KeyOffset) = &H3
 
         SendAndReceiveData(Sock, SendBuff, RecvBuff, RetCode, True)
         DisConnect(Sock, True)
@@ -463,7 +463,7 @@ Partial Module SCProtocol
         End If
 
         If Parameter.Key_Switch = True Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendBuff(15)
             SendBuff(8) = "&H" & Parameter.Conn_Key.Substring(0, 2)
             SendBuff(9) = "&H" & Parameter.Conn_Key.Substring(2, 2)
@@ -472,16 +472,16 @@ Partial Module SCProtocol
             SendBuff(12) = "&H" & Parameter.Conn_Key.Substring(8, 2)
             SendBuff(13) = "&H" & Parameter.Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
         SendBuff(0) = &H6
         SendBuff(1) = &H2
-        CalcIntToNByte(10 + x, SendBuff, 2, 5)
+        CalcIntToNByte(10 + KeyOffset, SendBuff, 2, 5)
         SendBuff(6) = Tid
         SendBuff(7) = &H39
 
-        SendBuff(8 + x) = CheckSum(SendBuff, UBound(SendBuff))
-        SendBuff(9 + x) = &H3
+        SendBuff(8 + KeyOffset) = CheckSum(SendBuff, UBound(SendBuff))
+        SendBuff(9 + KeyOffset) = &H3
 
         SendAndReceiveData(Sock, SendBuff, RecvBuff, RetCode, True)
         If RetCode = 0 Then

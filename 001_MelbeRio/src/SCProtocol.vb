@@ -13,7 +13,7 @@ Partial Module SCProtocol
     ''' Payload offset shared by every command builder: 6 when the connection key sits after the
     ''' command byte, else 0.
     ''' </summary>
-    Private x As Integer
+    Private KeyOffset As Integer
     Public User_Socket As Socket = New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
     Private aa As String = ""
     '把int值轉成4bytes,,eg. CalcIntTo4Bytes(123456, &h00, &h01, &he2, &h40) 
@@ -388,10 +388,10 @@ Partial Module SCProtocol
         If CBool(IsConnected(LSckA)) = False Then If CBool(Connect(LSckA, Ip, Port, RetCode)) = False Then Return False
 
         ' With the key on, six bytes taken from pairs of hex digits in Conn_Key go after the
-        ' command byte, and x moves the user id, checksum and end marker 6 places right. Conn_Key
+        ' command byte, and KeyOffset moves the user id, checksum and end marker 6 places right. Conn_Key
         ' needs at least 12 hex characters.
         If Key_Switch Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendData(19)
             SendData(8) = "&H" & Conn_Key.Substring(0, 2)
             SendData(9) = "&H" & Conn_Key.Substring(2, 2)
@@ -400,23 +400,23 @@ Partial Module SCProtocol
             SendData(12) = "&H" & Conn_Key.Substring(8, 2)
             SendData(13) = "&H" & Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
         SendData(0) = 6
         SendData(1) = 2
         ' The length field is the whole packet size: 14 bytes plain, or 20 when the 6 key bytes
         ' are inserted.
-        CalcIntToNByte(14 + x, SendData, 2, 5) 'DataLen(Undefine)=14'Size Of Packet
+        CalcIntToNByte(14 + KeyOffset, SendData, 2, 5) 'DataLen(Undefine)=14'Size Of Packet
         ' Tid is converted to a byte, so it must be a number from 0 to 255.
         SendData(6) = Tid 'DevType=4,DevNo = 1
         SendData(7) = 1 'Command=CMD_DELETE_USER
         ' UserId must be numeric. Its value is written as 4 big-endian bytes.
-        CalcIntToNByte(CLng(UserId), SendData, 8 + x, 11 + x)
+        CalcIntToNByte(CLng(UserId), SendData, 8 + KeyOffset, 11 + KeyOffset)
         ' Sums every byte before the end marker. The checksum slot is still 0 at this point, so it
         ' adds nothing. Example without key: 06+02+00+00+00+0E = 0x16 before the device, command
         ' and id bytes are added.
-        SendData(12 + x) = CheckSum(SendData, UBound(SendData)) 'CheckSum
-        SendData(13 + x) = 3
+        SendData(12 + KeyOffset) = CheckSum(SendData, UBound(SendData)) 'CheckSum
+        SendData(13 + KeyOffset) = 3
 
         SendAndReceiveData(LSckA, SendData, Receivedata, RetCode)
         DisConnect(LSckA, True)
@@ -435,7 +435,7 @@ Partial Module SCProtocol
         If GetAllUsersNumber(Tid, Ip, Port, RetCode) = 0 Then DisConnect(LSckA, True) : Return RetCode = 0
 
         If Key_Switch Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendData(15)
             SendData(8) = "&H" & Conn_Key.Substring(0, 2)
             SendData(9) = "&H" & Conn_Key.Substring(2, 2)
@@ -444,17 +444,17 @@ Partial Module SCProtocol
             SendData(12) = "&H" & Conn_Key.Substring(8, 2)
             SendData(13) = "&H" & Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
         SendData(0) = 6
         SendData(1) = 2
         ' Commands without payload are 10 bytes, or 16 with the key: header, device, command,
-        ' checksum at 8+x, and end marker 3.
-        CalcIntToNByte(10 + x, SendData, 2, 5) 'DataLen(Undefine)
+        ' checksum at 8+KeyOffset, and end marker 3.
+        CalcIntToNByte(10 + KeyOffset, SendData, 2, 5) 'DataLen(Undefine)
         SendData(6) = Tid 'DevType=4,DevNo = 1
         SendData(7) = 2 '02 - CMD_DELETE_ALL_USERS
-        SendData(8 + x) = CheckSum(SendData, UBound(SendData))
-        SendData(9 + x) = 3
+        SendData(8 + KeyOffset) = CheckSum(SendData, UBound(SendData))
+        SendData(9 + KeyOffset) = 3
 
         SendAndReceiveData(LSckA, SendData, Receivedata, RetCode)
         DisConnect(LSckA, True)
@@ -470,7 +470,7 @@ Partial Module SCProtocol
         If CBool(IsConnected(LSckA)) = False Then If CBool(Connect(LSckA, Ip, Port, RetCode)) = False Then Return False
 
         If Key_Switch Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendData(19)
             SendData(8) = "&H" & Conn_Key.Substring(0, 2)
             SendData(9) = "&H" & Conn_Key.Substring(2, 2)
@@ -479,16 +479,16 @@ Partial Module SCProtocol
             SendData(12) = "&H" & Conn_Key.Substring(8, 2)
             SendData(13) = "&H" & Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
         SendData(0) = 6
         SendData(1) = 2
-        CalcIntToNByte(14 + x, SendData, 2, 5) 'DataLen(Undefine)=14'Size Of Packet
+        CalcIntToNByte(14 + KeyOffset, SendData, 2, 5) 'DataLen(Undefine)=14'Size Of Packet
         SendData(6) = Tid 'DevType=4,DevNo = 1
         SendData(7) = 3 'Command=CMD_USER_REGISTERED
-        CalcIntToNByte(CLng(UserId), SendData, 8 + x, 11 + x)
-        SendData(12 + x) = CheckSum(SendData, UBound(SendData)) 'CheckSum
-        SendData(13 + x) = 3
+        CalcIntToNByte(CLng(UserId), SendData, 8 + KeyOffset, 11 + KeyOffset)
+        SendData(12 + KeyOffset) = CheckSum(SendData, UBound(SendData)) 'CheckSum
+        SendData(13 + KeyOffset) = 3
 
         SendAndReceiveData(LSckA, SendData, Receivedata, RetCode)
         DisConnect(LSckA, True)
@@ -505,7 +505,7 @@ Partial Module SCProtocol
         If Not IsConnected(LSckA) AndAlso Not Connect(LSckA, Ip, Port, RetCode) Then Return 0
 
         If Key_Switch Then
-            x = 6
+            KeyOffset = 6
             ReDim Preserve SendData(15)
             SendData(8) = "&H" & Conn_Key.Substring(0, 2)
             SendData(9) = "&H" & Conn_Key.Substring(2, 2)
@@ -514,15 +514,15 @@ Partial Module SCProtocol
             SendData(12) = "&H" & Conn_Key.Substring(8, 2)
             SendData(13) = "&H" & Conn_Key.Substring(10, 2)
         Else
-            x = 0
+            KeyOffset = 0
         End If
         SendData(0) = 6
         SendData(1) = 2
-        CalcIntToNByte(10 + x, SendData, 2, 5) 'DataLen(Undefine)
+        CalcIntToNByte(10 + KeyOffset, SendData, 2, 5) 'DataLen(Undefine)
         SendData(6) = Tid 'DevType=4,DevNo = 1
         SendData(7) = 4 'Command=CMD_GET_ALL_USER_ID
-        SendData(8 + x) = CheckSum(SendData, UBound(SendData)) 'CheckSum
-        SendData(9 + x) = 3
+        SendData(8 + KeyOffset) = CheckSum(SendData, UBound(SendData)) 'CheckSum
+        SendData(9 + KeyOffset) = 3
 
         SendAndReceiveData(LSckA, SendData, Receivedata, RetCode)
         DisConnect(LSckA, True)
