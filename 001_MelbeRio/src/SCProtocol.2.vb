@@ -15,13 +15,13 @@ Partial Module SCProtocol
     Public Function GetMaxUsersNumber(ByVal Tid As String, ByRef Ip As String, ByRef Port As Integer, ByRef RetCode As Integer) As Integer
         ' Each call makes its own socket and passes it to DisConnect after its one exchange, so
         ' nothing is kept open between commands.
-        Dim UDPSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+        Dim TcpSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
         Dim SendBuf(9) As Byte
         Dim RecvBuf(11) As Byte
         '------------------------------------------------------
 
-        If IsConnected(UDPSocket) = False Then
-            If Connect(UDPSocket, Ip, Port, RetCode) = False Then
+        If IsConnected(TcpSocket) = False Then
+            If Connect(TcpSocket, Ip, Port, RetCode) = False Then
                 Return 0
             End If
         End If
@@ -57,8 +57,8 @@ Partial Module SCProtocol
         ' still hold zero, so the final 3 must be written only after this line.
         SendBuf(8 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
         SendBuf(9 + KeyOffset) = 3
-        Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
-        DisConnect(UDPSocket, True)
+        Call SendAndReceiveData(TcpSocket, SendBuf, RecvBuf, RetCode, True)
+        DisConnect(TcpSocket, True)
         '------------------------------------------------------
         If RetCode = 0 Then
             ' Reply fields are read at fixed offsets from byte 8 whether or not a key was sent. A
@@ -81,12 +81,12 @@ Partial Module SCProtocol
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function GetDateOfTerminal(ByVal Tid As String, ByRef Ip As String, ByRef Port As Integer, ByRef RetCode As Integer, ByRef NowDate As Date, ByRef NowWeek As Integer) As Boolean
-        Dim UDPSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+        Dim TcpSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
         Dim SendBuf(9) As Byte
         Dim RecvBuf(13) As Byte
         '------------------------------------------------------
-        If IsConnected(UDPSocket) = False Then
-            If Connect(UDPSocket, Ip, Port, RetCode) = False Then
+        If IsConnected(TcpSocket) = False Then
+            If Connect(TcpSocket, Ip, Port, RetCode) = False Then
                 Return False
             End If
         End If
@@ -110,8 +110,8 @@ Partial Module SCProtocol
         SendBuf(7) = 16
         SendBuf(8 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
         SendBuf(9 + KeyOffset) = 3
-        Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
-        DisConnect(UDPSocket, True)
+        Call SendAndReceiveData(TcpSocket, SendBuf, RecvBuf, RetCode, True)
+        DisConnect(TcpSocket, True)
         '------------------------------------------------------
         If RetCode = 0 Then
             ' The date comes from reply bytes 8 to 10 and the weekday from byte 11.
@@ -139,12 +139,12 @@ Partial Module SCProtocol
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function SetDateOfTerminal(ByVal Tid As String, ByRef Ip As String, ByRef Port As Integer, ByRef RetCode As Integer, ByRef NowDate As Date) As Boolean
-        Dim UDPSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+        Dim TcpSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
         Dim SendBuf(13) As Byte
         Dim RecvBuf(9) As Byte
         '------------------------------------------------------
-        If IsConnected(UDPSocket) = False Then
-            If Connect(UDPSocket, Ip, Port, RetCode) = False Then
+        If IsConnected(TcpSocket) = False Then
+            If Connect(TcpSocket, Ip, Port, RetCode) = False Then
                 Return False
             End If
         End If
@@ -173,8 +173,8 @@ Partial Module SCProtocol
         SendBuf(11 + KeyOffset) = CByte(NowDate.DayOfWeek)
         SendBuf(12 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
         SendBuf(13 + KeyOffset) = 3
-        Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
-        DisConnect(UDPSocket, True)
+        Call SendAndReceiveData(TcpSocket, SendBuf, RecvBuf, RetCode, True)
+        DisConnect(TcpSocket, True)
         '------------------------------------------------------
         If RetCode = 0 Then
             Return True
@@ -194,12 +194,12 @@ Partial Module SCProtocol
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function GetTimeOfTerminal(ByVal Tid As String, ByRef Ip As String, ByRef Port As Integer, ByRef RetCode As Integer, ByRef NowDate As Date) As Boolean
-        Dim UDPSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+        Dim TcpSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
         Dim SendBuf(9) As Byte
         Dim RecvBuf(12) As Byte
         '------------------------------------------------------
-        If IsConnected(UDPSocket) = False Then
-            If Connect(UDPSocket, Ip, Port, RetCode) = False Then
+        If IsConnected(TcpSocket) = False Then
+            If Connect(TcpSocket, Ip, Port, RetCode) = False Then
                 Return False
             End If
         End If
@@ -223,8 +223,8 @@ Partial Module SCProtocol
         SendBuf(7) = 18
         SendBuf(8 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
         SendBuf(9 + KeyOffset) = 3
-        Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
-        DisConnect(UDPSocket, True)
+        Call SendAndReceiveData(TcpSocket, SendBuf, RecvBuf, RetCode, True)
+        DisConnect(TcpSocket, True)
         '------------------------------------------------------
         If RetCode = 0 Then
             Calc3ByteToTime(RecvBuf(8), RecvBuf(9), RecvBuf(10), NowDate)
@@ -245,12 +245,12 @@ Partial Module SCProtocol
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function SetTimeOfTerminal(ByVal Tid As String, ByRef Ip As String, ByRef Port As Integer, ByRef RetCode As Integer, ByRef NowDate As Date) As Boolean
-        Dim UDPSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+        Dim TcpSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
         Dim SendBuf(12) As Byte
         Dim RecvBuf(9) As Byte
         '------------------------------------------------------
-        If IsConnected(UDPSocket) = False Then
-            If Connect(UDPSocket, Ip, Port, RetCode) = False Then
+        If IsConnected(TcpSocket) = False Then
+            If Connect(TcpSocket, Ip, Port, RetCode) = False Then
                 Return False
             End If
         End If
@@ -276,8 +276,8 @@ Partial Module SCProtocol
         CalcTimeTo3Byte(NowDate, SendBuf(8 + KeyOffset), SendBuf(9 + KeyOffset), SendBuf(10 + KeyOffset))
         SendBuf(11 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
         SendBuf(12 + KeyOffset) = 3
-        Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
-        DisConnect(UDPSocket, True)
+        Call SendAndReceiveData(TcpSocket, SendBuf, RecvBuf, RetCode, True)
+        DisConnect(TcpSocket, True)
         '------------------------------------------------------
         If RetCode = 0 Then
             Return True
@@ -346,12 +346,12 @@ Partial Module SCProtocol
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function SetTerminalId(ByVal Tid As String, ByRef Ip As String, ByRef Port As Integer, ByRef RetCode As Integer, ByRef NewId As Integer) As Boolean
-        Dim UDPSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+        Dim TcpSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
         Dim SendBuf(10) As Byte
         Dim RecvBuf(9) As Byte
         '------------------------------------------------------
-        If IsConnected(UDPSocket) = False Then
-            If Connect(UDPSocket, Ip, Port, RetCode) = False Then
+        If IsConnected(TcpSocket) = False Then
+            If Connect(TcpSocket, Ip, Port, RetCode) = False Then
                 Return False
             End If
         End If
@@ -378,8 +378,8 @@ Partial Module SCProtocol
         SendBuf(8 + KeyOffset) = CByte(NewId)
         SendBuf(9 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
         SendBuf(10 + KeyOffset) = 3
-        Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
-        DisConnect(UDPSocket, True)
+        Call SendAndReceiveData(TcpSocket, SendBuf, RecvBuf, RetCode, True)
+        DisConnect(TcpSocket, True)
         '------------------------------------------------------
         If RetCode = 0 Then
             Return True
@@ -398,12 +398,12 @@ Partial Module SCProtocol
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function SetTerminalReboot(ByVal Tid As String, ByRef Ip As String, ByRef Port As Integer, ByRef RetCode As Integer) As Boolean
-        Dim UDPSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+        Dim TcpSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
         Dim SendBuf(9) As Byte
         Dim RecvBuf(9) As Byte
         '------------------------------------------------------
-        If IsConnected(UDPSocket) = False Then
-            If Connect(UDPSocket, Ip, Port, RetCode) = False Then
+        If IsConnected(TcpSocket) = False Then
+            If Connect(TcpSocket, Ip, Port, RetCode) = False Then
                 Return False
             End If
         End If
@@ -426,8 +426,8 @@ Partial Module SCProtocol
         SendBuf(7) = 40
         SendBuf(8 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
         SendBuf(9 + KeyOffset) = 3
-        Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
-        DisConnect(UDPSocket, True)
+        Call SendAndReceiveData(TcpSocket, SendBuf, RecvBuf, RetCode, True)
+        DisConnect(TcpSocket, True)
         '------------------------------------------------------
         If RetCode = 0 Then
             Return True
@@ -447,12 +447,12 @@ Partial Module SCProtocol
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function SetFKeyDefine(ByVal Tid As String, ByRef Ip As String, ByRef Port As Integer, ByRef RetCode As Integer, ByVal FunKeyName As String, ByVal FKIndex As Integer) As Boolean
-        Dim UDPSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+        Dim TcpSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
         Dim SendBuf(25) As Byte
         Dim RecvBuf(9) As Byte
         '------------------------------------------------------
-        If IsConnected(UDPSocket) = False Then
-            If Connect(UDPSocket, Ip, Port, RetCode) = False Then
+        If IsConnected(TcpSocket) = False Then
+            If Connect(TcpSocket, Ip, Port, RetCode) = False Then
                 Return False
             End If
         End If
@@ -482,8 +482,8 @@ Partial Module SCProtocol
         CalcStringToNByte(FunKeyName, SendBuf, 9 + KeyOffset, 23 + KeyOffset, "big5")
         SendBuf(24 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
         SendBuf(25 + KeyOffset) = 3
-        Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
-        DisConnect(UDPSocket, True)
+        Call SendAndReceiveData(TcpSocket, SendBuf, RecvBuf, RetCode, True)
+        DisConnect(TcpSocket, True)
         '------------------------------------------------------
         If RetCode = 0 Then
             Return True
@@ -503,12 +503,12 @@ Partial Module SCProtocol
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function DelFKeyDefine(ByVal Tid As String, ByRef Ip As String, ByRef Port As Integer, ByRef RetCode As Integer, ByVal FKIndex As Integer) As Boolean
-        Dim UDPSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+        Dim TcpSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
         Dim SendBuf(10) As Byte
         Dim RecvBuf(9) As Byte
         '------------------------------------------------------
-        If IsConnected(UDPSocket) = False Then
-            If Connect(UDPSocket, Ip, Port, RetCode) = False Then
+        If IsConnected(TcpSocket) = False Then
+            If Connect(TcpSocket, Ip, Port, RetCode) = False Then
                 Return False
             End If
         End If
@@ -534,8 +534,8 @@ Partial Module SCProtocol
         SendBuf(8 + KeyOffset) = CByte(FKIndex)
         SendBuf(9 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
         SendBuf(10 + KeyOffset) = 3
-        Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
-        DisConnect(UDPSocket, True)
+        Call SendAndReceiveData(TcpSocket, SendBuf, RecvBuf, RetCode, True)
+        DisConnect(TcpSocket, True)
         '------------------------------------------------------
         If RetCode = 0 Then
             Return True
@@ -554,12 +554,12 @@ Partial Module SCProtocol
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function SetTerminalPassword(ByVal Tid As String, ByRef Ip As String, ByRef Port As Integer, ByRef RetCode As Integer) As String
-        Dim UDPSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+        Dim TcpSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
         Dim SendBuf(9) As Byte
         Dim RecvBuf(15) As Byte
         '------------------------------------------------------
-        If IsConnected(UDPSocket) = False Then
-            If Connect(UDPSocket, Ip, Port, RetCode) = False Then
+        If IsConnected(TcpSocket) = False Then
+            If Connect(TcpSocket, Ip, Port, RetCode) = False Then
                 ' This overload, without NewTpw, reads the password. On failure it returns 0,
                 ' which Option Strict Off turns into the string "0".
                 Return 0
@@ -584,8 +584,8 @@ Partial Module SCProtocol
         SendBuf(7) = 46
         SendBuf(8 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
         SendBuf(9 + KeyOffset) = 3
-        Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
-        DisConnect(UDPSocket, True)
+        Call SendAndReceiveData(TcpSocket, SendBuf, RecvBuf, RetCode, True)
+        DisConnect(TcpSocket, True)
         '------------------------------------------------------
         If RetCode = 0 Then
             ' The password comes from the six reply bytes 8 to 13.
@@ -606,12 +606,12 @@ Partial Module SCProtocol
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function SetTerminalPassword(ByVal Tid As String, ByRef Ip As String, ByRef Port As Integer, ByRef RetCode As Integer, ByRef NewTpw As String) As Boolean
-        Dim UDPSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+        Dim TcpSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
         Dim SendBuf(15) As Byte
         Dim RecvBuf(9) As Byte
         '------------------------------------------------------
-        If IsConnected(UDPSocket) = False Then
-            If Connect(UDPSocket, Ip, Port, RetCode) = False Then
+        If IsConnected(TcpSocket) = False Then
+            If Connect(TcpSocket, Ip, Port, RetCode) = False Then
                 Return False
             End If
         End If
@@ -639,8 +639,8 @@ Partial Module SCProtocol
         CalcTpwTo6Byte(NewTpw, SendBuf(8 + KeyOffset), SendBuf(9 + KeyOffset), SendBuf(10 + KeyOffset), SendBuf(11 + KeyOffset), SendBuf(12 + KeyOffset), SendBuf(13 + KeyOffset))
         SendBuf(14 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
         SendBuf(15 + KeyOffset) = 3
-        Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
-        DisConnect(UDPSocket, True)
+        Call SendAndReceiveData(TcpSocket, SendBuf, RecvBuf, RetCode, True)
+        DisConnect(TcpSocket, True)
         '------------------------------------------------------
         If RetCode = 0 Then
             Return True
@@ -659,12 +659,12 @@ Partial Module SCProtocol
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function GetSecurityLevel(ByVal Tid As String, ByRef Ip As String, ByRef Port As Integer, ByRef RetCode As Integer) As Integer
-        Dim UDPSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+        Dim TcpSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
         Dim SendBuf(9) As Byte
         Dim RecvBuf(10) As Byte
         '------------------------------------------------------
-        If IsConnected(UDPSocket) = False Then
-            If Connect(UDPSocket, Ip, Port, RetCode) = False Then
+        If IsConnected(TcpSocket) = False Then
+            If Connect(TcpSocket, Ip, Port, RetCode) = False Then
                 Return 0
             End If
         End If
@@ -687,8 +687,8 @@ Partial Module SCProtocol
         SendBuf(7) = 36
         SendBuf(8 + KeyOffset) = CheckSum(SendBuf, UBound(SendBuf))
         SendBuf(9 + KeyOffset) = 3
-        Call SendAndReceiveData(UDPSocket, SendBuf, RecvBuf, RetCode, True)
-        DisConnect(UDPSocket, True)
+        Call SendAndReceiveData(TcpSocket, SendBuf, RecvBuf, RetCode, True)
+        DisConnect(TcpSocket, True)
         '------------------------------------------------------
         If RetCode = 0 Then
             ' The level is the single reply byte 8. Because 0 is also returned on failure, check
