@@ -217,20 +217,20 @@ Partial Module SCProtocol
 
     '16進制轉化為十進制
     Public Function HexToDec(ByVal strHEX As String) As Long
-        Dim strDEC As Long
+        Dim decValue As Long
         Dim a As Integer = strHEX.Length
         For i As Integer = 1 To strHEX.Length
             a = strHEX.Length - i
-            Dim strH As Integer = Asc(Mid(strHEX, i, 1))
+            Dim charCode As Integer = Asc(Mid(strHEX, i, 1))
             ' Expects uppercase digits only: "A" is 65-55 = 10. For example "1F" gives 31, and ""
             ' gives 0.
-            If strH >= 65 Then
-                strDEC = strDEC + (16 ^ a) * (strH - 55)
+            If charCode >= 65 Then
+                decValue = decValue + (16 ^ a) * (charCode - 55)
             Else
-                strDEC = strDEC + (16 ^ a) * (strH - 48)
+                decValue = decValue + (16 ^ a) * (charCode - 48)
             End If
         Next
-        HexToDec = strDEC
+        HexToDec = decValue
     End Function
 
     Private Sub SendAndReceiveData(ByRef CTSocket As Socket, ByRef SendData() As Byte, ByRef Receivedata() As Byte, ByRef RetCode As Integer, Optional ByVal ReSend As Boolean = True)
