@@ -393,7 +393,7 @@ Partial Module SCProtocol
     ''' passed ByVal, but its elements are still the caller's, so the writes reach the caller; it
     ''' needs at least 20 entries.
     ''' </summary>
-    Function GetUserDatas(ByVal Tid As String, ByRef Ip As String, ByRef Port As Integer, ByRef RetCode As Integer, ByRef UserId As String, ByVal UserDatas() As ULong, ByRef UserName() As String, ByRef FD(,) As Byte, ByVal Tongue As String) As Integer
+    Function GetUserDatas(ByVal Tid As String, ByRef Ip As String, ByRef Port As Integer, ByRef RetCode As Integer, ByRef UserId As String, ByVal UserDatas() As ULong, ByRef UserName() As String, ByRef FD(,) As Byte, ByVal UiLanguage As String) As Integer
         'Variables declare for Socket Client 
         Dim s_Client_Security As System.Net.Sockets.Socket
         Dim Send_data_Security(13) As Byte
@@ -475,7 +475,7 @@ Partial Module SCProtocol
             UserName(0) = CalcNByteToString(Recv_data_Security, 23, 37, "big5")
             ' For "ENGLISH", UserName grows to four entries, and the names at 60 to 74 and 38 to
             ' 52 go to entries 1 and 3. Otherwise the caller's array needs at least three entries.
-            If Tongue <> "ENGLISH" Then
+            If UiLanguage <> "ENGLISH" Then
                 UserName(1) = CalcNByteToString(Recv_data_Security, 38, 52, "big5")
             Else
                 ReDim Preserve UserName(3)

@@ -17,7 +17,7 @@ Partial Module SCProtocol
     ''' 512 and 2 give 1124 bytes, or 1130 with the key. FD must be supplied when UserDatas(18) is
     ''' not zero.
     ''' </summary>
-    Public Function SetUserDatas(ByVal Tid As String, ByRef Ip As String, ByRef Port As Integer, ByRef RetCode As Integer, ByRef UserId As UInteger, ByRef UserDatas() As Integer, ByRef UserName() As String, ByVal Tongue As String, Optional ByRef FD(,) As Byte = Nothing) As Boolean
+    Public Function SetUserDatas(ByVal Tid As String, ByRef Ip As String, ByRef Port As Integer, ByRef RetCode As Integer, ByRef UserId As UInteger, ByRef UserDatas() As Integer, ByRef UserName() As String, ByVal UiLanguage As String, Optional ByRef FD(,) As Byte = Nothing) As Boolean
         Dim CTSocket As Socket = New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
         Dim i As Integer
         Dim SendBuffer() As Byte
@@ -70,7 +70,7 @@ Partial Module SCProtocol
         CalcStringToNByte(UserName(0), SendBuffer, 23 + KeyOffset, 37 + KeyOffset, "big5")
         ' Outside English, the second name fills 38 to 52 and 60 to 74 stays zero. In English,
         ' UserName(3) takes 38 to 52 and UserName(1) moves to 60 to 74.
-        If Tongue <> "ENGLISH" Then
+        If UiLanguage <> "ENGLISH" Then
             CalcStringToNByte(UserName(1), SendBuffer, 38 + KeyOffset, 52 + KeyOffset, "big5")
             For i = 60 To 74
                 SendBuffer(i + KeyOffset) = 0
