@@ -14,8 +14,6 @@ Partial Module SCProtocol
     ''' command byte, else 0.
     ''' </summary>
     Private KeyOffset As Integer
-    Public User_Socket As Socket = New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
-    Private aa As String = ""
     '把int值轉成4bytes,,eg. CalcIntTo4Bytes(123456, &h00, &h01, &he2, &h40) 
     Public Sub CalcIntTo4Byte(ByVal Int0 As Integer, ByRef Byte1 As Byte, ByRef Byte2 As Byte, ByRef Byte3 As Byte, ByRef Byte4 As Byte)
         ' Each line keeps the low 8 bits, i.e. Int0 Mod 256, and then shifts right one byte. Int0
