@@ -263,7 +263,7 @@ Public Class AutoLog
                         End If
                         If (j = 1) Then ' Similarly For the Next Column
                             ' Each line is the time, a tab, the message and a line break.
-                            Data = Data + (ChrW(9) + row(j) + System.Environment.NewLine)
+                            Data = Data + (ControlChars.Tab + row(j) + System.Environment.NewLine)
                         End If
                         
                     Next

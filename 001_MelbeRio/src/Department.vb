@@ -120,8 +120,7 @@ Public Class Department
 
 
         Dim Msg1 As Integer = MsgBox(ini("AYSTDD"), MsgBoxStyle.OkCancel)
-        If Msg1 = 1 Then
-            '1		确定	OK	返回值1,2分别代表你点击确定或取消按钮
+        If Msg1 = MsgBoxResult.Ok Then
             '最外层循环个数
             Do While DelRow < DataGridView.Rows.Count
                 ' Cells(0) is the tick-box column inserted by DataGridView_Type. A cell that has

@@ -103,9 +103,8 @@ Public Class Designation
         Dim chg As Boolean = False
         Hashsave = New Hashtable
 
-        ' MsgBox returns 1 for OK, so Cancel leaves everything as it was.
         k = MsgBox(ini("AYSTDD"), MsgBoxStyle.OkCancel)
-        If k = 1 Then
+        If k = MsgBoxResult.Ok Then
             Do While (i < DataGridView.Rows.Count)
                 ' Column 0 is the checkbox column that DataGridView_Type inserts in front of the
                 ' data columns, so only ticked rows are deleted.

@@ -83,7 +83,7 @@ Public Class Door
     End Sub
 
     ''' <summary>
-    ''' Deletes every row whose tick box in column 0 is set. MsgBox returns 1 for OK. CheckNumber
+    ''' Deletes every row whose tick box in column 0 is set. CheckNumber
     ''' counts the ticked rows, so zero means nothing was selected.
     ''' </summary>
     Private Sub Del_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -91,7 +91,7 @@ Public Class Door
         Dim i% = 0, CheckNumber% = 0, Readout% = 0, UID$
         Dim readouts As Boolean = False
         Readout = MsgBox(ini("AYSTDD"), MsgBoxStyle.OkCancel)
-        If Readout = 1 Then
+        If Readout = MsgBoxResult.Ok Then
 
             While i < DataGridView.Rows.Count
                 If CBool(DataGridView.Rows(i).Cells(0).Value) = True Then

@@ -748,8 +748,8 @@ Public Class DoorLog
     End Sub
 
     Private Sub Emploee_txt_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Emploee_txt.KeyPress
-        ' Only digits and Backspace (ChrW(8)) get through. Pasted text does not raise KeyPress.
-        If e.KeyChar <> ChrW(8) Then
+        ' Only digits and Backspace get through. Pasted text does not raise KeyPress.
+        If e.KeyChar <> ControlChars.Back Then
             e.Handled = Not Char.IsDigit(e.KeyChar)
         End If
 

@@ -131,8 +131,8 @@ Public Class Group
         n = 0
 
         MSG = MsgBox(ini("AYSTDD"), MsgBoxStyle.OkCancel, Nothing)
-        ' MsgBox returns 1 for OK. Cancel skips everything, including the refresh.
-        If MSG = 1 Then
+        ' Cancel skips everything, including the refresh.
+        If MSG = MsgBoxResult.Ok Then
 
             While i < DataGridView.Rows.Count
                 ' Only rows with their checkbox ticked are processed. An unset cell counts as

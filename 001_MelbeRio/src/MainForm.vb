@@ -1140,7 +1140,7 @@ Public Class MainForm
         SaveFileDialog.RestoreDirectory = True
         SaveFileDialog.ShowDialog() '调用显示处理
         If IO.File.Exists(SaveFileDialog.FileName) Then
-            result = MsgBox(Parameter.ini("TFHE") & "!" & Chr(13) + Chr(10) & Parameter.ini("ICTF") & "?", MsgBoxStyle.YesNo, Parameter.ini("Confirm"))
+            result = MsgBox(Parameter.ini("TFHE") & "!" & vbCrLf & Parameter.ini("ICTF") & "?", MsgBoxStyle.YesNo, Parameter.ini("Confirm"))
             If result = MsgBoxResult.No Then
                 MsgBox(Parameter.ini("UDTIF") & "!", MsgBoxStyle.Critical)
                 Exit Sub

@@ -82,9 +82,8 @@ Public Class Privilege
         Dim msg As Integer
         Dim del_sql As String
         Dim flag As Boolean = False
-        ' MsgBox returns 1 for OK, so Cancel leaves every row untouched.
         msg = MsgBox(ini("AYSTDD"), vbOKCancel)
-        If msg = 1 Then
+        If msg = MsgBoxResult.Ok Then
             Do While i < DataGridView.Rows.Count
                 ' Cell 0 is the tick-box column inserted in DataGridView_Type, so the data columns
                 ' start at cell 1.

@@ -111,8 +111,7 @@ Partial Public Class Set_Terminal
         OrElse IP_3.Text = Nothing _
         OrElse IP_4.Text = Nothing Then
 
-            ' Style 16 shows the critical-stop icon.
-            MsgBox(ini("IINV") & "!", 16)
+            MsgBox(ini("IINV") & "!", MsgBoxStyle.Critical)
             TabControl.SelectedTab = Ter_Comm
             IP_1.Focus()
             Return False
@@ -124,7 +123,7 @@ Partial Public Class Set_Terminal
         OrElse Subnet_3.Text = Nothing _
         OrElse Subnet_4.Text = Nothing Then
 
-            MsgBox(ini("SINV") & "!", 16)
+            MsgBox(ini("SINV") & "!", MsgBoxStyle.Critical)
             TabControl.SelectedTab = Ter_Comm
             Subnet_1.Focus()
             Return False
@@ -136,7 +135,7 @@ Partial Public Class Set_Terminal
         OrElse Gateway_3.Text = Nothing _
         OrElse Gateway_4.Text = Nothing Then
 
-            MsgBox(ini("GINV") & "!", 16)
+            MsgBox(ini("GINV") & "!", MsgBoxStyle.Critical)
             TabControl.SelectedTab = Ter_Comm
             Gateway_1.Focus()
             Return False
@@ -148,7 +147,7 @@ Partial Public Class Set_Terminal
         OrElse Dns_3.Text = Nothing _
         OrElse Dns_4.Text = Nothing Then
 
-            MsgBox(ini("DINV") & "!", 16)
+            MsgBox(ini("DINV") & "!", MsgBoxStyle.Critical)
             TabControl.SelectedTab = Ter_Comm
             Dns_1.Focus()
             Return False
@@ -157,7 +156,7 @@ Partial Public Class Set_Terminal
 
         If Ter_Port.Text = Nothing Then
 
-            MsgBox(ini("PINV") & "!", 16)
+            MsgBox(ini("PINV") & "!", MsgBoxStyle.Critical)
             TabControl.SelectedTab = Ter_Comm
             Ter_Port.Focus()
             Return False
@@ -166,7 +165,7 @@ Partial Public Class Set_Terminal
 
         If Last_Scan_Time.Text = Nothing Then
 
-            MsgBox(ini("LVSTINV") & "!", 16)
+            MsgBox(ini("LVSTINV") & "!", MsgBoxStyle.Critical)
             TabControl.SelectedTab = Ter_Work
             Last_Scan_Time.Focus()
             Return False
@@ -175,7 +174,7 @@ Partial Public Class Set_Terminal
 
         If Late_Time.Text = Nothing Then
 
-            MsgBox(ini("LTINV") & "!", 16)
+            MsgBox(ini("LTINV") & "!", MsgBoxStyle.Critical)
             TabControl.SelectedTab = Ter_Work
             Late_Time.Focus()
             Return False
@@ -184,7 +183,7 @@ Partial Public Class Set_Terminal
 
         If Ter_id.Text = Nothing Then
 
-            MsgBox(ini("TIINV") & "!", 16)
+            MsgBox(ini("TIINV") & "!", MsgBoxStyle.Critical)
             TabControl.SelectedTab = TerInfo
             Ter_id.Focus()
             Return False
@@ -194,7 +193,7 @@ Partial Public Class Set_Terminal
         If Main_Time_Hour.Text = Nothing OrElse _
         Main_Time_Minute.Text = Nothing Then
 
-            MsgBox(ini("MTINV") & "!", 16)
+            MsgBox(ini("MTINV") & "!", MsgBoxStyle.Critical)
             TabControl.SelectedTab = TerInfo
             Main_Time_Hour.Focus()
             Return False
@@ -203,7 +202,7 @@ Partial Public Class Set_Terminal
 
         If Lcd_Sleep_Time.Text = Nothing Then
 
-            MsgBox(ini("LSTINV") & "!", 16)
+            MsgBox(ini("LSTINV") & "!", MsgBoxStyle.Critical)
             TabControl.SelectedTab = TerInfo
             Lcd_Sleep_Time.Focus()
             Return False
@@ -226,7 +225,7 @@ Partial Public Class Set_Terminal
                 If CInt(IP_1.Text) > 255 Then
 
                     ' The out-of-range value stays in the box, and only the message is shown.
-                    MsgBox("0~255!", 16)
+                    MsgBox("0~255!", MsgBoxStyle.Critical)
                     IP_1.Focus()
 
                 Else
@@ -249,7 +248,7 @@ Partial Public Class Set_Terminal
 
                 If CInt(IP_2.Text) > 255 Then
 
-                    MsgBox("0~255!", 16)
+                    MsgBox("0~255!", MsgBoxStyle.Critical)
                     IP_2.Focus()
 
                 Else
@@ -272,7 +271,7 @@ Partial Public Class Set_Terminal
 
                 If CInt(IP_3.Text) > 255 Then
 
-                    MsgBox("0~255!", 16)
+                    MsgBox("0~255!", MsgBoxStyle.Critical)
                     IP_3.Focus()
 
                 Else
@@ -295,7 +294,7 @@ Partial Public Class Set_Terminal
             ' as soon as it is complete.
             If CInt(IP_4.Text) > 255 Then
 
-                MsgBox("0~255!", 16)
+                MsgBox("0~255!", MsgBoxStyle.Critical)
                 IP_4.Focus()
 
             End If
@@ -316,7 +315,7 @@ Partial Public Class Set_Terminal
 
                 If CInt(Subnet_1.Text) > 255 Then
 
-                    MsgBox("0~255!", 16)
+                    MsgBox("0~255!", MsgBoxStyle.Critical)
                     Subnet_1.Focus()
 
                 Else
@@ -339,7 +338,7 @@ Partial Public Class Set_Terminal
 
                 If CInt(Subnet_2.Text) > 255 Then
 
-                    MsgBox("0~255!", 16)
+                    MsgBox("0~255!", MsgBoxStyle.Critical)
                     Subnet_2.Focus()
 
                 Else
@@ -362,7 +361,7 @@ Partial Public Class Set_Terminal
 
                 If CInt(Subnet_3.Text) > 255 Then
 
-                    MsgBox("0~255!", 16)
+                    MsgBox("0~255!", MsgBoxStyle.Critical)
                     Subnet_3.Focus()
 
                 Else
@@ -383,7 +382,7 @@ Partial Public Class Set_Terminal
 
             If CInt(Subnet_4.Text) > 255 Then
 
-                MsgBox("0~255!", 16)
+                MsgBox("0~255!", MsgBoxStyle.Critical)
                 Subnet_4.Focus()
 
             End If
@@ -400,7 +399,7 @@ Partial Public Class Set_Terminal
 
                 If CInt(Gateway_1.Text) > 255 Then
 
-                    MsgBox("0~255!", 16)
+                    MsgBox("0~255!", MsgBoxStyle.Critical)
                     Gateway_1.Focus()
 
                 Else
@@ -423,7 +422,7 @@ Partial Public Class Set_Terminal
 
                 If CInt(Gateway_2.Text) > 255 Then
 
-                    MsgBox("0~255!", 16)
+                    MsgBox("0~255!", MsgBoxStyle.Critical)
                     Gateway_2.Focus()
 
                 Else
@@ -446,7 +445,7 @@ Partial Public Class Set_Terminal
 
                 If CInt(Gateway_3.Text) > 255 Then
 
-                    MsgBox("0~255!", 16)
+                    MsgBox("0~255!", MsgBoxStyle.Critical)
                     Gateway_3.Focus()
 
                 Else
@@ -467,7 +466,7 @@ Partial Public Class Set_Terminal
 
             If CInt(Gateway_4.Text) > 255 Then
 
-                MsgBox("0~255!", 16)
+                MsgBox("0~255!", MsgBoxStyle.Critical)
                 Gateway_4.Focus()
 
             End If
@@ -484,7 +483,7 @@ Partial Public Class Set_Terminal
 
                 If CInt(Dns_1.Text) > 255 Then
 
-                    MsgBox("0~255!", 16)
+                    MsgBox("0~255!", MsgBoxStyle.Critical)
                     Dns_1.Focus()
 
                 Else
@@ -507,7 +506,7 @@ Partial Public Class Set_Terminal
 
                 If CInt(Dns_2.Text) > 255 Then
 
-                    MsgBox("0~255!", 16)
+                    MsgBox("0~255!", MsgBoxStyle.Critical)
                     Dns_2.Focus()
 
                 Else
@@ -530,7 +529,7 @@ Partial Public Class Set_Terminal
 
                 If CInt(Dns_3.Text) > 255 Then
 
-                    MsgBox("0~255!", 16)
+                    MsgBox("0~255!", MsgBoxStyle.Critical)
                     Dns_3.Focus()
 
                 Else
@@ -551,7 +550,7 @@ Partial Public Class Set_Terminal
 
             If CInt(Dns_4.Text) > 255 Then
 
-                MsgBox("0~255!", 16)
+                MsgBox("0~255!", MsgBoxStyle.Critical)
                 Dns_4.Focus()
 
             End If
@@ -567,7 +566,7 @@ Partial Public Class Set_Terminal
             ' Upper bound of the TCP/UDP port range.
             If CInt(Ter_Port.Text) > 65535 Then
 
-                MsgBox("0~65535!", 16)
+                MsgBox("0~65535!", MsgBoxStyle.Critical)
                 Ter_Port.Focus()
 
             End If
@@ -584,7 +583,7 @@ Partial Public Class Set_Terminal
             ' to wait for.
             If CInt(Last_Scan_Time.Text) > 86400 Then
 
-                MsgBox("0~86400", 16)
+                MsgBox("0~86400", MsgBoxStyle.Critical)
                 Last_Scan_Time.Focus()
 
             End If
@@ -599,7 +598,7 @@ Partial Public Class Set_Terminal
 
             If CInt(Late_Time.Text) > 255 Then
 
-                MsgBox("0~255", 16)
+                MsgBox("0~255", MsgBoxStyle.Critical)
                 Late_Time.Focus()
 
             End If
@@ -615,7 +614,7 @@ Partial Public Class Set_Terminal
             ' The terminal id is limited to 0-255.
             If CInt(Ter_id.Text) > 255 Then
 
-                MsgBox("0~255", 16)
+                MsgBox("0~255", MsgBoxStyle.Critical)
                 Ter_id.Focus()
 
             End If
@@ -632,7 +631,7 @@ Partial Public Class Set_Terminal
             ' time.
             If CInt(Main_Time_Hour.Text) > 23 Then
 
-                MsgBox("0~23", 16)
+                MsgBox("0~23", MsgBoxStyle.Critical)
                 Main_Time_Hour.Focus()
 
             End If
@@ -647,7 +646,7 @@ Partial Public Class Set_Terminal
 
             If CInt(Main_Time_Minute.Text) > 59 Then
 
-                MsgBox("0~59", 16)
+                MsgBox("0~59", MsgBoxStyle.Critical)
                 Main_Time_Minute.Focus()
 
             End If
@@ -662,7 +661,7 @@ Partial Public Class Set_Terminal
 
             If CInt(Lcd_Sleep_Time.Text) > 255 Then
 
-                MsgBox("0~255", 16)
+                MsgBox("0~255", MsgBoxStyle.Critical)
                 Lcd_Sleep_Time.Focus()
 
             End If

@@ -122,9 +122,8 @@ Public Class TerminalInfo
         Dim flag As Integer
         Dim DeleResult As Boolean = False
         Dim SqlCondDic As New Hashtable
-        ' MsgBox returns 1 for OK; Cancel skips the whole deletion.
         flag = MsgBox(ini.Item("AYSTDD"), MsgBoxStyle.OkCancel)
-        If flag = 1 Then
+        If flag = MsgBoxResult.Ok Then
             While i < DataGridView.Rows.Count
                 If CType(DataGridView.Rows(i).Cells(0).Value, Boolean) = True Then
                     ' The key is the column name, and the dictionary is cleared after each row.

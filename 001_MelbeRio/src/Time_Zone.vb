@@ -117,10 +117,9 @@ Public Class Time_Zone
         i = 0
         Dim flag As Integer
         Dim ReDataS As String
-        ' MsgBox returns 1 for OK, so Cancel skips everything.
         flag = MsgBox(ini("AYSTDD"), MsgBoxStyle.OkCancel)
 
-        If flag = 1 Then
+        If flag = MsgBoxResult.Ok Then
 
             If Not RemoteDB.IsConnOK Then
                 RemoteDB.Data_Connect()

@@ -125,9 +125,9 @@ Public Class UserData
         Dim BL1 As Boolean = False
         Dim Command As String
         Dim htSelect As New Hashtable
-        Result = MsgBox(ini("AYSTDD"), 1)
+        Result = MsgBox(ini("AYSTDD"), MsgBoxStyle.OkCancel)
 
-        If Result = 1 Then
+        If Result = MsgBoxResult.Ok Then
             For Row = 0 To DataGridView.Rows.Count - 1
                 If DataGridView.Rows(Row).Cells(0).Value = True Then
                     htSelect.Add(DataGridView.Columns(1).Name.ToString, DataGridView.Rows(Row).Cells("re_user_id").Value)
@@ -142,7 +142,7 @@ Public Class UserData
             Next
             RemoteDB.Data_Close()
             If BL1 = True Then
-                MsgBox(ini("LogDeleted") & "!", 0)
+                MsgBox(ini("LogDeleted") & "!", MsgBoxStyle.OkOnly)
             ElseIf Index_Count = 0 Then
                 MsgBox(ini("NDIS") & "!", MsgBoxStyle.Exclamation)
             Else
@@ -160,7 +160,7 @@ Public Class UserData
         Dim Finger1() As Byte = New Byte(383) {}
         Dim Finger2() As Byte = New Byte(383) {}
         If DataGridView.Rows.Count = 0 Then
-            MsgBox(ini("NoData") & "!", 0)
+            MsgBox(ini("NoData") & "!", MsgBoxStyle.OkOnly)
             Exit Sub
         End If
         Row = DataGridView.CurrentRow.Index
