@@ -639,7 +639,7 @@ Module CommonTool
                             ' value.
                             If (MelbeRioContext.Current.CardManage.CardMode = CardMode.Hex) Then
                                 model = 8
-                                tprstr(1) = CStr(8)
+                                tprstr(1) = "8"
                             End If
                             If (MelbeRioContext.Current.CardManage.CardMode = CardMode.CompanyNum) Then
                                 model = filestr.Length
@@ -1053,7 +1053,7 @@ Module CommonTool
                             End If
                             If (MelbeRioContext.Current.CardManage.CardMode = CardMode.Hex) Then
                                 model = 8
-                                tprstr(1) = CStr(8)
+                                tprstr(1) = "8"
                             End If
                             If (MelbeRioContext.Current.CardManage.CardMode = CardMode.CompanyNum) Then
                                 model = filestr.Length

@@ -74,7 +74,7 @@ Public Class D3reader
             ' On any failure the flag byte is set to 0 and a message box is shown. Nothing is
             ' returned.
             user_data(1008) = 0
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
 
     End Function

@@ -101,8 +101,8 @@ Public Class Down_DoorLog
 
                             ' Columns 0 to 5 hold second, minute, hour, day, month and year since
                             ' 2000. For example, 9,5,14,3,7,24 gives "14:05:09" and "2024/07/03".
-                            LogTime = Format(logs(J, 2), "00").ToString & ":" & Format(logs(J, 1), "00").ToString & ":" & Format(logs(J, 0), "00").ToString
-                            LogDay = CStr(logs(J, 5) + 2000) & "/" & Format(logs(J, 4), "00").ToString & "/" & Format(logs(J, 3), "00").ToString
+                            LogTime = Format(logs(J, 2), "00") & ":" & Format(logs(J, 1), "00") & ":" & Format(logs(J, 0), "00")
+                            LogDay = CStr(logs(J, 5) + 2000) & "/" & Format(logs(J, 4), "00") & "/" & Format(logs(J, 3), "00")
 
                             Accessindication = CommonTool.Indication(CInt(logs(J, 6)))
                             VerificationSource = CommonTool.Verification(CInt(logs(J, 7)))

@@ -279,10 +279,10 @@ Public Class Log_Start_End
                 ' BETWEEN includes both days. Testing DL.Log_Day drops users with no door log rows
                 ' despite the LEFT JOIN. The "/" in the pattern is quoted, so it stays a slash
                 ' inside the # literal.
-                Log_SQL = Log_SQL + " DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# and #" + Format(End_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# "
+                Log_SQL = Log_SQL + " DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd") + "# and #" + Format(End_Date.Value.Date, "yyyy '/' MM '/' dd") + "# "
 
             Else
-                Log_SQL = Log_SQL + " where DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# and #" + Format(End_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# "
+                Log_SQL = Log_SQL + " where DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd") + "# and #" + Format(End_Date.Value.Date, "yyyy '/' MM '/' dd") + "# "
             End If
             If fkey_state.Checked = True Then
                 ' FUNCTION_KEY is compared with a bare number built by functionkey from the two
@@ -327,10 +327,10 @@ Public Class Log_Start_End
                             Log_SQL = Microsoft.VisualBasic.Left(Log_SQL, Log_SQL.Length - 3) + ")"
                         End If
 
-                        Log_SQL = Log_SQL + " and DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# and #" + Format(End_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# "
+                        Log_SQL = Log_SQL + " and DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd") + "# and #" + Format(End_Date.Value.Date, "yyyy '/' MM '/' dd") + "# "
 
                     Else
-                        Log_SQL = Log_SQL + "  and DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# and #" + Format(End_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# "
+                        Log_SQL = Log_SQL + "  and DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd") + "# and #" + Format(End_Date.Value.Date, "yyyy '/' MM '/' dd") + "# "
                     End If
 
                     If fkey_state.Checked = True Then
@@ -387,9 +387,9 @@ Public Class Log_Start_End
                         Log_SQL = Microsoft.VisualBasic.Left(Log_SQL, Log_SQL.Length - 3) + ")"
                     End If
 
-                    Log_SQL = Log_SQL + " and DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# and #" + Format(End_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# "
+                    Log_SQL = Log_SQL + " and DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd") + "# and #" + Format(End_Date.Value.Date, "yyyy '/' MM '/' dd") + "# "
                 Else
-                    Log_SQL = Log_SQL + "  and DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# and #" + Format(End_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# "
+                    Log_SQL = Log_SQL + "  and DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd") + "# and #" + Format(End_Date.Value.Date, "yyyy '/' MM '/' dd") + "# "
 
                 End If
                 If fkey_state.Checked = True Then
@@ -1118,8 +1118,8 @@ Public Class Log_Start_End
 
         ' The parentheses keep the BETWEEN as one term after the optional OR group. ORDER BY
         ' Log_Day, Log_Time is what makes the last matching row of a day its last swipe.
-        Log_SQL = Log_SQL + " and (DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "# and #" + _
-                Format(End_Date.Value.Date, "yyyy '/' MM '/' dd").ToString + "#) ORDER BY DL.Log_Day, DL.Log_Time"
+        Log_SQL = Log_SQL + " and (DL.Log_Day BETWEEN #" + Format(Start_Date.Value.Date, "yyyy '/' MM '/' dd") + "# and #" + _
+                Format(End_Date.Value.Date, "yyyy '/' MM '/' dd") + "#) ORDER BY DL.Log_Day, DL.Log_Time"
 
         ' BF.mdb is a relative path, so it is found against the working directory. Fill opens and
         ' closes this connection itself.
@@ -1309,103 +1309,103 @@ Public Class Log_Start_End
         Dim str As String = String.Empty
         Select Case fkey
             Case "0"
-                str = CStr(0)
+                str = "0"
             Case "1"
                 Select Case num
                     Case "0"
-                        str = CStr(1)
+                        str = "1"
                     Case "1"
-                        str = CStr(5)
+                        str = "5"
                     Case "2"
-                        str = CStr(6)
+                        str = "6"
                     Case "3"
-                        str = CStr(7)
+                        str = "7"
                     Case "4"
-                        str = CStr(8)
+                        str = "8"
                     Case "5"
-                        str = CStr(9)
+                        str = "9"
                     Case "6"
-                        str = CStr(10)
+                        str = "10"
                     Case "7"
-                        str = CStr(11)
+                        str = "11"
                     Case "8"
-                        str = CStr(12)
+                        str = "12"
                     Case "9"
-                        str = CStr(13)
+                        str = "13"
                 End Select
             Case "2"
                 Select Case num
                     Case "0"
-                        str = CStr(2)
+                        str = "2"
                     Case "1"
-                        str = CStr(14)
+                        str = "14"
                     Case "2"
-                        str = CStr(15)
+                        str = "15"
                     Case "3"
-                        str = CStr(16)
+                        str = "16"
                     Case "4"
-                        str = CStr(17)
+                        str = "17"
                     Case "5"
-                        str = CStr(18)
+                        str = "18"
                     Case "6"
-                        str = CStr(19)
+                        str = "19"
                     Case "7"
-                        str = CStr(20)
+                        str = "20"
                     Case "8"
-                        str = CStr(21)
+                        str = "21"
                     Case "9"
-                        str = CStr(22)
+                        str = "22"
                 End Select
             Case "3"
                 Select Case num
                     Case "0"
-                        str = CStr(3)
+                        str = "3"
                     Case "1"
-                        str = CStr(23)
+                        str = "23"
                     Case "2"
-                        str = CStr(24)
+                        str = "24"
                     Case "3"
-                        str = CStr(25)
+                        str = "25"
                     Case "4"
-                        str = CStr(26)
+                        str = "26"
                     Case "5"
-                        str = CStr(27)
+                        str = "27"
                     Case "6"
-                        str = CStr(28)
+                        str = "28"
                     Case "7"
-                        str = CStr(29)
+                        str = "29"
                     Case "8"
-                        str = CStr(30)
+                        str = "30"
                     Case "9"
-                        str = CStr(31)
+                        str = "31"
                 End Select
             Case "4"
                 Select Case num
                     Case "0"
-                        str = CStr(4)
+                        str = "4"
                     Case "1"
-                        str = CStr(32)
+                        str = "32"
                     Case "2"
-                        str = CStr(33)
+                        str = "33"
                     Case "3"
-                        str = CStr(34)
+                        str = "34"
                     Case "4"
-                        str = CStr(35)
+                        str = "35"
                     Case "5"
-                        str = CStr(36)
+                        str = "36"
                     Case "6"
-                        str = CStr(37)
+                        str = "37"
                     Case "7"
-                        str = CStr(38)
+                        str = "38"
                     Case "8"
-                        str = CStr(39)
+                        str = "39"
                     Case "9"
-                        str = CStr(40)
+                        str = "40"
                 End Select
             Case "5"
-                str = CStr(41)
+                str = "41"
             Case "6"
-                str = CStr(42)
+                str = "42"
         End Select
         Return str
     End Function

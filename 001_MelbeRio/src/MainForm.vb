@@ -998,10 +998,10 @@ Public Class MainForm
                 ht.Add("User_Id", logs(logIdx, 12))
                 ' Columns 2, 1 and 0 hold hour, minute and second, so hour 8, minute 5, second 3
                 ' gives 08:05:03. sCardIdx carries this time string.
-                sCardIdx = Format(logs(logIdx, 2), "00").ToString + ":" + Format(logs(logIdx, 1), "00").ToString + ":" + Format(logs(logIdx, 0), "00").ToString
+                sCardIdx = Format(logs(logIdx, 2), "00") + ":" + Format(logs(logIdx, 1), "00") + ":" + Format(logs(logIdx, 0), "00")
                 ' Columns 5, 4 and 3 hold the year since 2000, the month and the day, so 9, 3, 7
                 ' gives 2009/03/07. sVerifyFinger carries this date string.
-                sVerifyFinger = (logs(logIdx, 5) + 2000).ToString + "/" + Format(logs(logIdx, 4), "00").ToString + "/" + Format(logs(logIdx, 3), "00").ToString
+                sVerifyFinger = (logs(logIdx, 5) + 2000).ToString + "/" + Format(logs(logIdx, 4), "00") + "/" + Format(logs(logIdx, 3), "00")
                 ht.Add("Log_Day", sVerifyFinger)                                      '將時間放入 Hashtable
                 ht.Add("Log_Time", sCardIdx)
                 ' A row counts as already stored when terminal, user, day and time all match, so

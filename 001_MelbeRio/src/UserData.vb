@@ -476,13 +476,13 @@ Public Class UserData
             If Count_Start > 0 Or Card <> "" Or CheckBox1.Checked = True Or CheckBox2.Checked = True Or Not Employee_Id.Text = "" Or Not FirstName.Text = "" Or Not LastName.Text = "" Then
                 sql += " and "
             End If
-            sql += " US.RegDate = #" + Format(DateTime1.Value.Date, "yyyy '/' MM '/' dd").ToString + "#"
+            sql += " US.RegDate = #" + Format(DateTime1.Value.Date, "yyyy '/' MM '/' dd") + "#"
         End If
         If Card_Check.Checked = True Then
             If Count_Start > 0 Or Card <> "" Or CheckBox1.Checked = True Or CheckBox2.Checked = True Or Not Employee_Id.Text = "" Or Not FirstName.Text = "" Or Not LastName.Text = "" Or CheckBox.Checked = True Then
                 sql += " and "
             End If
-            sql += " US.CARD_STATE = 1 and US.CARD_END = #" + Format(Card_State.Value.Date, "yyyy '/' MM '/' dd").ToString + "#"
+            sql += " US.CARD_STATE = 1 and US.CARD_END = #" + Format(Card_State.Value.Date, "yyyy '/' MM '/' dd") + "#"
         End If
 
         If Count_Start = 0 And Card = "" And CheckBox1.Checked = False And CheckBox2.Checked = False And Employee_Id.Text = "" And FirstName.Text = "" And LastName.Text = "" And CheckBox.Checked = False And Card_Check.Checked = False Then
