@@ -586,23 +586,23 @@ Module CommonTool
                     ' hold Date values. DBNull throws here.
                     Select Case tprstr(0)
                         Case "YEAR"
-                            filestr = Format(usedata.Rows(i).Item("LOG_DAY").year, "0000").ToString
+                            filestr = Format(usedata.Rows(i).Item("LOG_DAY").year, "0000")
                         Case "MONTH"
-                            filestr = Format(usedata.Rows(i).Item("LOG_DAY").month, "00").ToString
+                            filestr = Format(usedata.Rows(i).Item("LOG_DAY").month, "00")
                         Case "DAY"
-                            filestr = Format(usedata.Rows(i).Item("LOG_DAY").day, "00").ToString
+                            filestr = Format(usedata.Rows(i).Item("LOG_DAY").day, "00")
                         Case "HOUR"
-                            filestr = Format(usedata.Rows(i).Item("LOG_Time").hour, "00").ToString
+                            filestr = Format(usedata.Rows(i).Item("LOG_Time").hour, "00")
                         Case "MINUTE"
-                            filestr = Format(usedata.Rows(i).Item("LOG_Time").minute, "00").ToString
+                            filestr = Format(usedata.Rows(i).Item("LOG_Time").minute, "00")
                         Case "SEC"
-                            filestr = Format(usedata.Rows(i).Item("LOG_Time").second, "00").ToString
+                            filestr = Format(usedata.Rows(i).Item("LOG_Time").second, "00")
                         Case "TYEAR"
-                            filestr = Format(usedata.Rows(i).Item("LOG_DAY").year - 1911, "000").ToString
+                            filestr = Format(usedata.Rows(i).Item("LOG_DAY").year - 1911, "000")
                         Case "USER_ID"
-                            filestr = MelbeRioContext.Current.CardManage.getFormatCardNo(Format(usedata.Rows(i).Item(tprstr(0)), "0000000000").ToString)
+                            filestr = MelbeRioContext.Current.CardManage.getFormatCardNo(Format(usedata.Rows(i).Item(tprstr(0)), "0000000000"))
                         Case "TERMINAL_ID"
-                            filestr = Format(CInt(usedata.Rows(i).Item(tprstr(0))), "000").ToString
+                            filestr = Format(CInt(usedata.Rows(i).Item(tprstr(0))), "000")
                         Case Else
                             filestr = usedata.Rows(i).Item(tprstr(0)).ToString
                     End Select
@@ -1007,23 +1007,23 @@ Module CommonTool
 
                     Select Case tprstr(0)
                         Case "YEAR"
-                            filestr = Format(tb.Rows(i).Item("LOG_DAY").year, "0000").ToString
+                            filestr = Format(tb.Rows(i).Item("LOG_DAY").year, "0000")
                         Case "MONTH"
-                            filestr = Format(tb.Rows(i).Item("LOG_DAY").month, "00").ToString
+                            filestr = Format(tb.Rows(i).Item("LOG_DAY").month, "00")
                         Case "DAY"
-                            filestr = Format(tb.Rows(i).Item("LOG_DAY").day, "00").ToString
+                            filestr = Format(tb.Rows(i).Item("LOG_DAY").day, "00")
                         Case "HOUR"
-                            filestr = Format(tb.Rows(i).Item("LOG_Time").hour, "00").ToString
+                            filestr = Format(tb.Rows(i).Item("LOG_Time").hour, "00")
                         Case "MINUTE"
-                            filestr = Format(tb.Rows(i).Item("LOG_Time").minute, "00").ToString
+                            filestr = Format(tb.Rows(i).Item("LOG_Time").minute, "00")
                         Case "SEC"
-                            filestr = Format(tb.Rows(i).Item("LOG_Time").second, "00").ToString
+                            filestr = Format(tb.Rows(i).Item("LOG_Time").second, "00")
                         Case "TYEAR"
-                            filestr = Format(tb.Rows(i).Item("LOG_DAY").year - 1911, "000").ToString
+                            filestr = Format(tb.Rows(i).Item("LOG_DAY").year - 1911, "000")
                         Case "USER_ID"
-                            filestr = MelbeRioContext.Current.CardManage.getFormatCardNo(Format(tb.Rows(i).Item(tprstr(0)), "0000000000").ToString)
+                            filestr = MelbeRioContext.Current.CardManage.getFormatCardNo(Format(tb.Rows(i).Item(tprstr(0)), "0000000000"))
                         Case "TERMINAL_ID"
-                            filestr = Format(CInt(tb.Rows(i).Item(tprstr(0))), "000").ToString
+                            filestr = Format(CInt(tb.Rows(i).Item(tprstr(0))), "000")
                         Case Else
                             filestr = tb.Rows(i).Item(tprstr(0)).ToString
                     End Select
