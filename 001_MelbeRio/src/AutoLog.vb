@@ -228,7 +228,6 @@ Public Class AutoLog
         Dim filedia As New SaveFileDialog()
         Dim Sql As String
         Dim Data As String = ""
-        Dim Road As String
         Dim Datatable As New DataTable
         Dim dss As New DataSet
         Dim sj As String = Nothing
@@ -267,9 +266,8 @@ Public Class AutoLog
                         End If
                         
                     Next
-                    Road = Data.ToString
                     ' Every row is appended to the file, which was emptied before the loop.
-                    My.Computer.FileSystem.WriteAllText(sj, Road, True, System.Text.Encoding.Default)
+                    My.Computer.FileSystem.WriteAllText(sj, Data, True, System.Text.Encoding.Default)
                     Data = ""
                 Next
                 MsgBox(Parameter.ini.Item("OutputLog") + Parameter.ini.Item("Success") + "!")

@@ -161,8 +161,7 @@ Public Class ConfSave
             MsgBox("no set fiel!", MsgBoxStyle.Critical) : Return False
         End If
         ' Export reads into StrData1, so the StrData being edited in the form is left untouched.
-        Dim bRet As Boolean = CommonTool.SaveTypeFile(ds, "DoorLog", Road, SaveStyle, file_name, StrData1)
-        Return bRet
+        Return CommonTool.SaveTypeFile(ds, "DoorLog", Road, SaveStyle, file_name, StrData1)
     End Function
     ''' <summary>
     ''' 透過搜尋字串存檔, 因應CSV報表需求
@@ -187,8 +186,7 @@ Public Class ConfSave
         End If
         '取資料
         Dim dt As DataTable = DoorLog.GetAllDataTable(search)
-        Dim bRet As Boolean = CommonTool.SaveTypeFile(dt, Road, SaveStyle, file_name, StrData1)
-        Return bRet
+        Return CommonTool.SaveTypeFile(dt, Road, SaveStyle, file_name, StrData1)
     End Function
 
     Private Sub SaveFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveFile.Click

@@ -55,7 +55,7 @@ Public Class Department
     'Remarks         : ToolStripAdd()調用
     '****************************************************
     Private Sub ToolStripAddItem(ByVal ToolStr() As String)
-        Dim Item As Integer, Concent As Integer
+        Dim Item As Integer
         For Item = 0 To UBound(ToolStr) Step 1
             ' Items.Add appends, so Item matches the new button's index only while the toolbar
             ' starts out empty.

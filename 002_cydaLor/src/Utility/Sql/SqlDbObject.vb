@@ -379,8 +379,7 @@ Public Class SqlDbObject
         ' afterwards.
         Try
             Me.Open()
-            Dim dt As DataTable = Me.getDataTable(sql)
-            Return dt
+            Return Me.getDataTable(sql)
         Catch ex As Exception
             Throw New Exception(ex.ToString)
         Finally

@@ -20,14 +20,12 @@ Public Class Manipulation
     End Property
     'RenderControl (HTML Code)
     Public Function ControlToHTML(ByVal Control As System.Web.UI.Control) As String
-        Dim Content As String = String.Empty
         Dim sw As StringWriter = New StringWriter()
         Dim hw As HtmlTextWriter = New HtmlTextWriter(sw)
         ' Renders into an in-memory writer and returns the markup instead of writing it to the
         ' response.
         Control.RenderControl(hw)
-        Content = sw.ToString()
-        Return Content
+        Return sw.ToString()
     End Function
 
     '根據「型別」、「屬性名稱」、「屬性值」搜尋單欄物件
