@@ -940,22 +940,22 @@ Public Class MainForm
     Private Function GetNewLog(ByVal Tid As String) As Boolean
         Dim host As String = ""
         Dim logIdx As Integer
-        Dim sCardIdx As String
+        Dim sLogTime As String
         Dim sFunctionKey As Integer
-        Dim sVerifyFinger As String
+        Dim sLogDay As String
         Dim iTotal As Integer
         Dim logs(,) As Int64 = Nothing
         Dim lastlogday As String
         Dim port As Integer
         Dim bFlag, bFlag1 As Boolean
         Dim allSaved As Boolean = True
-        Dim sName As String
-        Dim sDpt As String
+        Dim sVerificationSource As String
+        Dim sVerifyMode As String
         Dim sInOutM As String
         Dim Log_Write_Str As String
         Dim ht As New Hashtable
         Dim Query_string As String
-        Dim txt_line As String
+        Dim existingLogId As String
         bFlag = False
         iTotal = 0
         lastlogday = ""
@@ -997,30 +997,30 @@ Public Class MainForm
                 ' Column 12 is the user id. Columns 6 to 11 are read only for rows not yet stored.
                 ht.Add("User_Id", logs(logIdx, 12))
                 ' Columns 2, 1 and 0 hold hour, minute and second, so hour 8, minute 5, second 3
-                ' gives 08:05:03. sCardIdx carries this time string.
-                sCardIdx = Format(logs(logIdx, 2), "00") + ":" + Format(logs(logIdx, 1), "00") + ":" + Format(logs(logIdx, 0), "00")
+                ' gives 08:05:03. sLogTime carries this time string.
+                sLogTime = Format(logs(logIdx, 2), "00") + ":" + Format(logs(logIdx, 1), "00") + ":" + Format(logs(logIdx, 0), "00")
                 ' Columns 5, 4 and 3 hold the year since 2000, the month and the day, so 9, 3, 7
-                ' gives 2009/03/07. sVerifyFinger carries this date string.
-                sVerifyFinger = (logs(logIdx, 5) + 2000).ToString + "/" + Format(logs(logIdx, 4), "00") + "/" + Format(logs(logIdx, 3), "00")
-                ht.Add("Log_Day", sVerifyFinger)                                      '將時間放入 Hashtable
-                ht.Add("Log_Time", sCardIdx)
+                ' gives 2009/03/07. sLogDay carries this date string.
+                sLogDay = (logs(logIdx, 5) + 2000).ToString + "/" + Format(logs(logIdx, 4), "00") + "/" + Format(logs(logIdx, 3), "00")
+                ht.Add("Log_Day", sLogDay)                                      '將時間放入 Hashtable
+                ht.Add("Log_Time", sLogTime)
                 ' A row counts as already stored when terminal, user, day and time all match, so
                 ' downloading the same logs again adds nothing. Two events by one user on one
                 ' terminal in the same second are stored once.
-                Query_string = "Terminal_id = '" + Tid.Replace("'", "''") + "' and User_Id = " + logs(logIdx, 12).ToString + " and Log_Day = #" + sVerifyFinger + "# and Log_Time = #" + sCardIdx + "#"
+                Query_string = "Terminal_id = '" + Tid.Replace("'", "''") + "' and User_Id = " + logs(logIdx, 12).ToString + " and Log_Day = #" + sLogDay + "# and Log_Time = #" + sLogTime + "#"
                 If RemoteDB.IsConnOK = False Then
                     RemoteDB.Data_Connect()
                 End If
-                txt_line = RemoteDB.GetOneDataSet("DoorLog", "Logid", Query_string)
+                existingLogId = RemoteDB.GetOneDataSet("DoorLog", "Logid", Query_string)
                 ' A result of "0" is taken as no matching LOGID.
-                If txt_line = "0" Then
+                If existingLogId = "0" Then
                     sInOutM = CommonTool.Indication(logs(logIdx, 6))
-                    sName = CommonTool.Verification(logs(logIdx, 7))
-                    sDpt = CommonTool.Verify(logs(logIdx, 8))
+                    sVerificationSource = CommonTool.Verification(logs(logIdx, 7))
+                    sVerifyMode = CommonTool.Verify(logs(logIdx, 8))
                     sFunctionKey = CommonTool.Function_key(logs(logIdx, 9))
                     ht.Add("ACCESS_INDICATION", sInOutM)
-                    ht.Add("VERIFICATION_SOURCE", sName)
-                    ht.Add("VERIFY", sDpt)
+                    ht.Add("VERIFICATION_SOURCE", sVerificationSource)
+                    ht.Add("VERIFY", sVerifyMode)
                     ht.Add("FUNCTION_KEY", sFunctionKey.ToString)
                     ht.Add("SLAVE_TID", logs(logIdx, 10).ToString)
                     ht.Add("DOOR_NUMBER", logs(logIdx, 11).ToString)
@@ -1034,7 +1034,7 @@ Public Class MainForm
                     ' The summary is built only when the last log row is a new one. If that row is
                     ' a duplicate, lastlogday stays empty and no summary line is written, even
                     ' when earlier rows were added. The separators are full-width spaces.
-                    If logIdx = UBound(logs) Then lastlogday = Parameter.ini("Terminal") + ":" + Tid + "　" + Parameter.ini("LogCount") + ":" + iTotal.ToString + "　" + Parameter.ini("LastLog") + ":" + sVerifyFinger + " " + sCardIdx + "　" + Parameter.ini("Employee_id") + ":" + logs(logIdx, 12).ToString
+                    If logIdx = UBound(logs) Then lastlogday = Parameter.ini("Terminal") + ":" + Tid + "　" + Parameter.ini("LogCount") + ":" + iTotal.ToString + "　" + Parameter.ini("LastLog") + ":" + sLogDay + " " + sLogTime + "　" + Parameter.ini("Employee_id") + ":" + logs(logIdx, 12).ToString
                 End If
                 ' Hashtable.Add throws on a key that is already present. The table must be emptied
                 ' before the next log row reuses the same keys.
