@@ -230,17 +230,17 @@ Public Class AutoLog
         Dim Data As String = ""
         Dim Datatable As New DataTable
         Dim dss As New DataSet
-        Dim sj As String = Nothing
+        Dim filePath As String = Nothing
         If (DataGridView1.Rows.Count = 0) Then
             MsgBox(Parameter.ini.Item("NoData"))
             Exit Sub
         End If
         filedia.RestoreDirectory = True
         If (filedia.ShowDialog = Windows.Forms.DialogResult.OK) Then
-            sj = filedia.FileName
+            filePath = filedia.FileName
             ' ".txt" is always added, so "log" becomes "log.txt" and "log.txt" becomes
             ' "log.txt.txt".
-            sj = sj + ".txt"
+            filePath = filePath + ".txt"
             ' The export reads every entry from the database, not only the ticked rows.
             Sql = "SELECT Time,Message from AutoLog"
             If RemoteDB.IsConnOK = False Then RemoteDB.Data_Connect()
@@ -251,7 +251,7 @@ Public Class AutoLog
 
             Try
 
-                My.Computer.FileSystem.WriteAllText(sj, "", False, System.Text.Encoding.Default)
+                My.Computer.FileSystem.WriteAllText(filePath, "", False, System.Text.Encoding.Default)
                 For i As Integer = 0 To Datatable.Rows.Count - 1
 
                     Dim row As DataRow = Datatable.Rows(i) 'Getting Each Row of Data Table 
@@ -267,7 +267,7 @@ Public Class AutoLog
                         
                     Next
                     ' Every row is appended to the file, which was emptied before the loop.
-                    My.Computer.FileSystem.WriteAllText(sj, Data, True, System.Text.Encoding.Default)
+                    My.Computer.FileSystem.WriteAllText(filePath, Data, True, System.Text.Encoding.Default)
                     Data = ""
                 Next
                 MsgBox(Parameter.ini.Item("OutputLog") + Parameter.ini.Item("Success") + "!")

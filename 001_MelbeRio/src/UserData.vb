@@ -122,7 +122,7 @@ Public Class UserData
         Dim Index_Count As Integer = 0
         Dim Row As Integer = 0
         Dim Result As Integer
-        Dim BL1 As Boolean = False
+        Dim allDeleted As Boolean = False
         Dim Command As String
         Dim htSelect As New Hashtable
         Result = MsgBox(ini("AYSTDD"), MsgBoxStyle.OkCancel)
@@ -132,7 +132,7 @@ Public Class UserData
                 If DataGridView.Rows(Row).Cells(0).Value = True Then
                     htSelect.Add(DataGridView.Columns(1).Name.ToString, DataGridView.Rows(Row).Cells("re_user_id").Value)
                     If RemoteDB.IsConnOK = False Then RemoteDB.Data_Connect()
-                    BL1 = RemoteDB.Data("Del", "UserData", htSelect, Nothing) And (Index_Count = 0 OrElse BL1)
+                    allDeleted = RemoteDB.Data("Del", "UserData", htSelect, Nothing) And (Index_Count = 0 OrElse allDeleted)
 
                     Command = "Delete from userterm where user_id = " & DataGridView.Rows(Row).Cells("re_user_id").Value
                     RemoteDB.Decide_Data(Command)
@@ -141,7 +141,7 @@ Public Class UserData
                 End If
             Next
             RemoteDB.Data_Close()
-            If BL1 = True Then
+            If allDeleted = True Then
                 MsgBox(ini("LogDeleted") & "!", MsgBoxStyle.OkOnly)
             ElseIf Index_Count = 0 Then
                 MsgBox(ini("NDIS") & "!", MsgBoxStyle.Exclamation)
