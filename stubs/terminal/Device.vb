@@ -228,7 +228,7 @@ Public Class Device
         Return Answer(cmd, New Byte() {}, "security level " & SecurityLevel)
     End Function
 
-    ' 0x2C DupFP: [8] 0 = duplicate fingerprints allowed, 1 = not (Set_Terminal.3.vb). Reply 10.
+    ' 0x2C DupFP: [8] 0 = duplicate fingerprints allowed, 1 = not (Set_Terminal.Save.vb). Reply 10.
     Private Function SetDuplicateFingers(ByVal cmd As Byte, ByVal d As Byte()) As Byte()
         If d.Length <> 1 Then Return WrongLength(cmd, d, "1")
         If d(0) > 1 Then Return Refuse(cmd, BadParameter, "duplicate-finger setting " & d(0) & ", not 0 or 1")
@@ -238,7 +238,7 @@ Public Class Device
     End Function
 
     ' 0x26 SetTerminalParameter: [8] SysPara, the value from [9]; its width depends on SysPara
-    ' (SCProtocol.3.vb). Reply 10.
+    ' (SCProtocol.Parameters.vb). Reply 10.
     Private Function SetParameter(ByVal cmd As Byte, ByVal d As Byte()) As Byte()
         If d.Length < 1 Then Return WrongLength(cmd, d, "1 + value")
         Dim para As Integer = d(0)
