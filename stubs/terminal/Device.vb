@@ -1,6 +1,6 @@
 ' The memory and the commands of the plain stand-in terminal described at the top of Program.vb.
 '
-' Offsets in the comments are those of 001_MelbeRio/src/SCProtocol*.vb. Request offsets are given
+' Offsets in the comments are those of MelbeRio/src/SCProtocol*.vb. Request offsets are given
 ' without the key (with the key every byte from 8 on moves 6 along); reply offsets are where the
 ' program reads them. A reply is 08 02, its total length (u32, big-endian), the terminal id, the
 ' status, data from byte 8, a checksum (sum of all bytes before it, mod 256) and 03, sent in one write.

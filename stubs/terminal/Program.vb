@@ -1,6 +1,6 @@
 ' A plain stand-in for one access-control terminal, for running the program without the device.
 '
-' It plays the terminal side of what 001_MelbeRio/src/SCProtocol*.vb sends: one TCP port that takes
+' It plays the terminal side of what MelbeRio/src/SCProtocol*.vb sends: one TCP port that takes
 ' frames (06 02, total length, terminal id, command, [6 key bytes], data, checksum, 03) and answers
 ' each with one frame (08 02, total length, terminal id, status, data, checksum, 03). It also answers
 ' the status probe of TerminalInfo.vb on UDP port 5050 and serves a one-line web page on TCP port 80.
