@@ -32,19 +32,16 @@ Public Class Up_Designation
                     ' its rows are sent one at a time.
                     RemoteDB.GetDataSet("Designation", tempDs)
                     RemoteDB.Data_Close()
-                    re = False
-                    Dim failed As Boolean = False
                     Using dtr As DataTableReader = tempDs.CreateDataReader
+                        re = dtr.HasRows
                         Do While dtr.Read
                             designation_id = dtr("Designation_id")
                             designation_name = dtr("Designation_Name")
-                            If Not SCProtocol.SetDesignation(tempterid, ter, portid, 1, designation_id, designation_name) Then
-                                failed = True
-                            End If
-                            re = Not failed
+                            re = SCProtocol.SetDesignation(tempterid, ter, portid, 1, designation_id, designation_name) AndAlso re
                         Loop
                     End Using
-                    ' This line reports success only when at least one row was sent and every row sent to this terminal succeeded.
+                    ' This line reports success only when at least one row was sent and every row
+                    ' sent to this terminal succeeded.
                     If re Then
                         message.Append(Parameter.ini("DIT") & ":" & tempterid & Parameter.ini("ADIS") + Environment.NewLine)
                     Else

@@ -70,13 +70,11 @@ Public Class Up_User
 
                         DataStr(19) = GetOneDataSet("TerminalInfo", "Tmpsize", "Terminal_Id='" & ids.Replace("'", "''") & "'")
                         ExecuteSQL(sql, myds, "UserData")
-                        Dim found As Boolean = False
                         Using reader As DataTableReader = myds.CreateDataReader
                             With reader
                                 Do While .Read
                                     ' An overwrite of 0 means a user already on the terminal is
                                     ' skipped, not replaced.
-                                    found = True
                                     DataStr(0) = .Item("overwrite")
 
                                     DataStr(1) = .Item("Designation_id")
@@ -142,7 +140,7 @@ Public Class Up_User
                                 Loop
                             End With
                         End Using
-                        If Not found Then
+                        If myds.Tables("UserData").Rows.Count = 0 Then
                             tmp = tmp + User(j) & ","
                             GoTo NXTN
                         End If
