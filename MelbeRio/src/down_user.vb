@@ -132,9 +132,9 @@ Public Class down_user
                                         ht.Add("finger_num", UserInfo_down(17))
                                         ht.Add("Regdate", Date.Now.ToShortDateString)
                                         ht.Add("Reguser", Parameter.RegUser)
-                                        ' Element 18 is the template length. When it is 0, the
-                                        ' UInt64 subtraction overflows and throws before any array
-                                        ' is made.
+                                        ' Element 18 is the template length. When it is 0, both
+                                        ' arrays are empty, and Add_User throws for a finger count
+                                        ' of 1.
                                         ReDim fngr1(CInt(UserInfo_down(18) - 1))
                                         ReDim fngr2(CInt(UserInfo_down(18) - 1))
                                         ' Element 17 is the finger count. A count of 1 fills only
@@ -168,9 +168,10 @@ Public Class down_user
                                     End If
                                 Catch ex As Exception
                                     ' An exception for one user is added to the report, and the
-                                    ' loop goes on with the next user.
+                                    ' loop goes on with the next user with an empty table.
                                     message_.Append(ex.ToString)
                                     message_.Append(System.Environment.NewLine)
+                                    ht.Clear()
                                 End Try
                             End If
                         Next

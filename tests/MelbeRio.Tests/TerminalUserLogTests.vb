@@ -127,6 +127,24 @@ Public Class TerminalUserLogTests
     End Sub
 
     <Fact>
+    Public Sub DownloadAllUsersGoesOnAfterAUserThatFails()
+        Using t As New TerminalStandIn(1)
+            Program.Restart(t.Row(), User(11, 1), User(12, 1))
+            Dim screen As Form = Menu("Main_UserData_Click", "UserData")
+            ' With no template size, 11's one finger goes up with a template length of 0, which its download can't store.
+            Program.Execute("UPDATE UserData SET FINGER_NUM = 1, FINGER1 = zeroblob(384) WHERE USER_ID = 11")
+            Program.Execute("UPDATE TerminalInfo SET TMPSIZE = NULL")
+            UserDialog(screen, 3, "Up_User", "Send", "11")
+            Program.Execute("UPDATE TerminalInfo SET TMPSIZE = 384")
+            UserDialog(screen, 3, "Up_User", "Send", "12")
+            Program.Execute("DELETE FROM UserData")
+            Program.Execute("DELETE FROM UserTerm")
+            Download(screen)
+            Assert.Equal("Ann12", Program.Scalar("SELECT FIRSTNAME FROM UserData WHERE USER_ID = 12"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DownloadAllLogsWithEraseThenEraseTerminalLogs()
         Using t As New TerminalStandIn(1)
             Program.Restart(t.Row(), User(11, 1))
