@@ -95,6 +95,10 @@ Public Class SetUSerData
         fg1 = New Byte(383) {}
         fg2 = New Byte(383) {}
         SC_CloseReader(hport)
+        If icdev >= 0 Then
+            dc_exit(icdev)
+            icdev = -1
+        End If
         UserData.GetAllUserData()
     End Sub
     Private Sub SetUSerData_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -696,8 +700,8 @@ Public Class SetUSerData
             Password1.Text = ""
             Password2.Text = ""
             Radio_Status1.Checked = True
-            fg1 = fg3
-            fg2 = fg3
+            fg1 = fg3.Clone()
+            fg2 = fg3.Clone()
             Get_Card()
         End If
     End Sub
@@ -1001,6 +1005,9 @@ Public Class SetUSerData
             End If
             '--------Work mode------------------
             ok_cancel = Work_Mode_Choose()
+            If ok_cancel = -1 Then
+                Exit Sub
+            End If
 
             If Password1.Text = "" And fg1(0) = 0 And fg2(0) = 0 Then
                 Select Case ok_cancel

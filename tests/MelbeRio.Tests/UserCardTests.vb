@@ -276,4 +276,36 @@ Public Class UserCardTests
         Assert.DoesNotContain(MelbeRio.Parameter.ini("WIS") & "!", texts)
         Assert.DoesNotContain(MelbeRio.Parameter.ini("Format_d") & "!", texts)
     End Sub
+
+    <Fact>
+    Public Sub WritesNoCardForARefusedWorkModeAndReadsOneFingerBackAsOne()
+        Fresh()
+        Dim blank As Byte() = Nothing
+        Dialog(0, Sub(f)
+                      UseReader(f, 0)
+                      blank = IO.File.ReadAllBytes(CardFile)
+                      Tab(f, 0)
+                      Type(f, "First_name", "Bob")
+                      Pick(f, "Work_Mode", "Only Password")
+                      Type(f, "Password1", "secret1") : Type(f, "Password2", "secret2")
+                      Tab(f, 2)
+                      UI.Click(f, "Button3")
+                      Assert.Equal(blank, IO.File.ReadAllBytes(CardFile))
+                      Tab(f, 1)
+                      UI.Click(f, "Finger1")
+                      Tab(f, 0)
+                      Pick(f, "Work_Mode", "Only Finger")
+                      Tab(f, 2)
+                      UI.Click(f, "Button3")
+                      Assert.Equal(MelbeRio.Parameter.ini("WIS") & "!", Text(f, "TextBox2"))
+                  End Sub)
+        Dialog(0, Sub(f)
+                      UseReader(f, 0)
+                      UI.Click(f, "Button4")
+                      Assert.Equal("Bob", Text(f, "First_name"))
+                      UI.Click(f, "Set_UserData")
+                  End Sub)
+        Assert.Equal(MelbeRio.Parameter.ini("TPID") & "!", UI.Messages(0))
+        Assert.Equal(1L, Program.Scalar("SELECT FINGER_NUM FROM UserData"))
+    End Sub
 End Class
