@@ -100,6 +100,10 @@ Partial Class TerminalInfo
         '
         Me.Timer.Interval = 5000
         '
+        'BackgroundWorker
+        '
+        Me.BackgroundWorker.WorkerReportsProgress = True
+        '
         'TerminalInfo
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)

@@ -516,7 +516,9 @@ Public Class TerminalInfo
         Timer.Enabled = False
         If BackgroundWorker.IsBusy Then
         Else
-            BackgroundWorker.RunWorkerAsync()
+            ' The worker gets the addresses and hands each status back through ReportProgress, so
+            ' only the UI thread touches the grid.
+            BackgroundWorker.RunWorkerAsync(DataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("terminal_ip").Value.ToString).ToArray())
         End If
         Timer.Enabled = True
     End Sub
@@ -532,12 +534,13 @@ Public Class TerminalInfo
         ReDim Preserve SendBuff(19)
         SendBuff(16) = 4
         Num = 0
+        Dim ips() As String = e.Argument
 
-        While (Num < DataGridView.Rows.Count)
+        While (Num < ips.Length)
             Try
                 ' Connect on a UDP socket only fixes the default peer for Send and Receive on port
                 ' 5050. It can be called again for the next row.
-                theSocket.Connect(DataGridView.Rows(Num).Cells("terminal_ip").Value.ToString, 5050)
+                theSocket.Connect(ips(Num), 5050)
                 theSocket.ReceiveTimeout = 5000
                 theSocket.Send(SendBuff)
                 ' When no reply arrives within ReceiveTimeout, Receive throws and the row is
@@ -545,20 +548,25 @@ Public Class TerminalInfo
                 theSocket.Receive(theBuff)
                 ' Byte 16 of the reply equal to 5 means Online; any other value means Off-line.
                 If theBuff(16) = &H5 Then
-                    DataGridView.Rows(Num).Cells.Item(ini.Item("Status")).Value = ini.Item("Online")
+                    BackgroundWorker.ReportProgress(Num, ini.Item("Online"))
                 Else
-                    DataGridView.Rows(Num).Cells.Item(ini.Item("Status")).Value = ini.Item("Off-line")
+                    BackgroundWorker.ReportProgress(Num, ini.Item("Off-line"))
                 End If
             Catch ex As Exception
                 ' The socket is replaced after any failure, because a closed socket cannot be used
                 ' for the next row.
                 theSocket.Close()
                 theSocket = New Socket(AddressFamily.InterNetwork, SocketType.Dgram, ProtocolType.Udp)
-                DataGridView.Rows(Num).Cells.Item(ini.Item("Status")).Value = ini.Item("Off-line")
+                BackgroundWorker.ReportProgress(Num, ini.Item("Off-line"))
             End Try
 
             Num = Num + 1
         End While
+    End Sub
+
+    Private Sub BackgroundWorker_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker.ProgressChanged
+        ' A refresh may have shortened the list since the poll began.
+        If e.ProgressPercentage < DataGridView.Rows.Count Then DataGridView.Rows(e.ProgressPercentage).Cells.Item(ini.Item("Status")).Value = e.UserState
     End Sub
 
     Private Sub TerminalInfo_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate

@@ -6,17 +6,22 @@ Public Class TerminalRunTests
     <Fact>
     Public Sub StatusColumnShowsOnlineForARunningTerminalAndOfflineForOneWithoutAlsoAfterComingBack()
         Using t As New TerminalStandIn(1)
-            ' Nothing listens on 127.0.0.250.
-            Program.Restart(t.Row(), t.Row(id:=2, address:="127.0.0.250"))
-            ' The screen the program shows (the default instance of the UI thread).
-            Dim screen As Form = UI.Get(Function() MelbeRio.My.MyProject.Forms.TerminalInfo)
-            TerminalJobTests.WaitUntil(Function() TerminalJobTests.GridColumn(screen, "Status").All(Function(s) s <> ""))
-            Assert.Equal({"Online", "Offline"}, TerminalJobTests.GridColumn(screen, "Status"))
-            ' Another screen, back to the Terminal screen, then the terminal stops: the next polls show it.
-            UI.Run(Sub() MelbeRio.My.MyProject.Forms.MainForm.Main_UserData.PerformClick())
-            UI.Run(Sub() MelbeRio.My.MyProject.Forms.MainForm.Main_TerminalInfo.PerformClick())
-            t.Dispose()
-            TerminalJobTests.WaitUntil(Function() TerminalJobTests.GridColumn(screen, "Status")(0) = "Offline")
+            ' Nothing listens on 127.0.0.250. The poll touches the grid only from the UI thread.
+            Control.CheckForIllegalCrossThreadCalls = True
+            Try
+                Program.Restart(t.Row(), t.Row(id:=2, address:="127.0.0.250"))
+                ' The screen the program shows (the default instance of the UI thread).
+                Dim screen As Form = UI.Get(Function() MelbeRio.My.MyProject.Forms.TerminalInfo)
+                TerminalJobTests.WaitUntil(Function() TerminalJobTests.GridColumn(screen, "Status").All(Function(s) s <> ""))
+                Assert.Equal({"Online", "Offline"}, TerminalJobTests.GridColumn(screen, "Status"))
+                ' Another screen, back to the Terminal screen, then the terminal stops: the next polls show it.
+                UI.Run(Sub() MelbeRio.My.MyProject.Forms.MainForm.Main_UserData.PerformClick())
+                UI.Run(Sub() MelbeRio.My.MyProject.Forms.MainForm.Main_TerminalInfo.PerformClick())
+                t.Dispose()
+                TerminalJobTests.WaitUntil(Function() TerminalJobTests.GridColumn(screen, "Status")(0) = "Offline")
+            Finally
+                Control.CheckForIllegalCrossThreadCalls = False
+            End Try
         End Using
     End Sub
 
