@@ -269,7 +269,7 @@ Partial Public Class Set_Terminal
             Dup_FP_Disallowed.Checked = True
         End If
         ' Setting the model raises Ter_Type_SelectedIndexChanged after Security_Level was filled.
-        ' For models other than 870, 880 and 830, a selected index of 0 or -1 is then replaced by
+        ' For models other than 870, 880 and 830, no selection (index -1) is then replaced by
         ' index 1.
         Ter_Type.SelectedItem = DataS(23)
         Dim tmp() As String
@@ -370,9 +370,9 @@ Partial Public Class Set_Terminal
             Security_Level.Enabled = True
             Panel8.Enabled = True
             Panel9.Enabled = True
-            ' Index 1 is the row shown as "2", which matches the Default2 hint. Index 0 ("1") or
-            ' no selection is replaced by it whenever the fingerprint options are enabled.
-            If Security_Level.SelectedIndex <= 0 Then Security_Level.SelectedIndex = 1
+            ' Index 1 is the row shown as "2", which matches the Default2 hint. No selection is
+            ' replaced by it whenever the fingerprint options are enabled.
+            If Security_Level.SelectedIndex < 0 Then Security_Level.SelectedIndex = 1
         End If
     End Sub
 

@@ -198,9 +198,9 @@ Public Class TerminalInfo
         Parameter.DataS(28) = DataGridView.Rows(Index).Cells("connection_port").Value.ToString
         Parameter.DataS(29) = DataGridView.Rows(Index).Cells("tmpsize").Value.ToString
         Parameter.DataS(30) = DataGridView.Rows(Index).Cells("KEY_SWITCH").Value.ToString
-        ' Unlike the other slots, this value is assigned without ToString and relies on implicit
-        ' conversion to String.
-        Parameter.DataS(31) = DataGridView.Rows(Index).Cells("CONN_KEY").Value
+        ' A key stored empty or short is filled out with "0" to the 12 characters Set_Terminal
+        ' cuts into six boxes.
+        Parameter.DataS(31) = DataGridView.Rows(Index).Cells("CONN_KEY").Value.ToString.PadRight(12, "0"c)
         Parameter.Status = "Mod"
         Set_Terminal.ShowDialog()
     End Sub

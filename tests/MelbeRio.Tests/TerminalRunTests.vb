@@ -36,6 +36,13 @@ Public Class TerminalRunTests
             Assert.Equal(3, CInt(Program.Scalar("SELECT SECURITY_LEVEL FROM TerminalInfo WHERE TERMINAL_ID = '4'")))
             Assert.Contains("security level 3", t.Lines)
 
+            ' Level 1 is kept too, and a terminal stored without a connection key opens as one with key 00…00.
+            Program.Execute("UPDATE TerminalInfo SET SECURITY_LEVEL = 1, CONN_KEY = NULL")
+            TerminalJobTests.Tool(screen, 5)
+            TerminalJobTests.Dialog("Set_Terminal", Sub() TerminalJobTests.Tool(screen, 2), Sub(f) UI.Click(f, "Set_Ter"))
+            Assert.Equal(1, CInt(Program.Scalar("SELECT SECURITY_LEVEL FROM TerminalInfo WHERE TERMINAL_ID = '4'")))
+            Assert.Equal("000000000000", Program.Scalar("SELECT CONN_KEY FROM TerminalInfo WHERE TERMINAL_ID = '4'"))
+
             Dim parts As String() = t.Ip.Split("."c)
             TerminalJobTests.Dialog("Set_Terminal", Sub() TerminalJobTests.Tool(screen, 0), Sub(f)
                                                                                                UI.Find(Of Control)(f, "Ter_id").Text = "5"
