@@ -990,9 +990,9 @@ Public Class DoorLog
     End Sub
 
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
-        toppage = ToolStripTextBox1.Text
-        ' Only 1 to pagemax is accepted. Anything else shows "Page Erro" and keeps the current
-        ' page.
+        Integer.TryParse(ToolStripTextBox1.Text, toppage)
+        ' Only 1 to pagemax is accepted. Anything else, text that is no number included, shows
+        ' "Page Erro" and keeps the current page.
         If toppage > 0 And toppage <= pagemax Then
             page = toppage
             Get1000DoorLog()

@@ -145,6 +145,12 @@ Public Class LogBrowseTests
                End Sub)
         Assert.Equal("Page Erro", UI.Messages.Last())
         Assert.Equal(Enumerable.Range(501, 500).Reverse(), Shown())
+        ' An empty box is no page either.
+        UI.Run(Sub()
+                   f.ToolStripTextBox1.Text = ""
+                   f.ToolStripButton3.PerformClick()
+               End Sub)
+        Assert.Equal({"Page Erro", "Page Erro"}, UI.Messages.ToArray())
     End Sub
 
     <Fact>
