@@ -35,7 +35,7 @@ Public Class MainForm
         ' Set visible.
         If Array.IndexOf(MyStringArray, "ALL") >= 0 Then Exit Sub
 
-        If Array.IndexOf(MyStringArray, "01") < 0 AndAlso Array.IndexOf(MyStringArray, "0101") < 0 AndAlso Array.IndexOf(MyStringArray, "0102") < 0 AndAlso Array.IndexOf(MyStringArray, "0103") < 0 AndAlso Array.IndexOf(MyStringArray, "0104") < 0 AndAlso Array.IndexOf(MyStringArray, "0105") < 0 AndAlso Array.IndexOf(MyStringArray, "0106") < 0 AndAlso Array.IndexOf(MyStringArray, "0107") < 0 Then
+        If Array.IndexOf(MyStringArray, "01") < 0 AndAlso Array.IndexOf(MyStringArray, "0101") < 0 AndAlso Array.IndexOf(MyStringArray, "0102") < 0 AndAlso Array.IndexOf(MyStringArray, "0103") < 0 AndAlso Array.IndexOf(MyStringArray, "0104") < 0 AndAlso Array.IndexOf(MyStringArray, "0105") < 0 AndAlso Array.IndexOf(MyStringArray, "0106") < 0 AndAlso Array.IndexOf(MyStringArray, "0107") < 0 AndAlso Array.IndexOf(MyStringArray, "0108") < 0 AndAlso Array.IndexOf(MyStringArray, "010801") < 0 AndAlso Array.IndexOf(MyStringArray, "010802") < 0 Then
             Main_UserData.Visible = 0
         ElseIf Array.IndexOf(MyStringArray, "01") < 0 Then
             If Array.IndexOf(MyStringArray, "0101") < 0 Then
@@ -62,8 +62,8 @@ Public Class MainForm
                 UserData.ToolStrip.Items(5).Visible = 0
             End If
             ' The 0108 codes are read only inside this branch, when 01 is absent but some 0101 to
-            ' 0107 code is present. Otherwise the User Data Backup submenu keeps its designer
-            ' setting.
+            ' 0108 code is present. Otherwise the User Data Backup submenu keeps its designer
+            ' setting. The submenu sits in Other Tools, which these codes keep visible too.
             If Array.IndexOf(MyStringArray, "0108") < 0 AndAlso Array.IndexOf(MyStringArray, "010801") < 0 AndAlso Array.IndexOf(MyStringArray, "010802") < 0 Then
                 Main_UserDataBackup.Visible = 0
             ElseIf Array.IndexOf(MyStringArray, "0108") < 0 Then
@@ -118,9 +118,8 @@ Public Class MainForm
             End If
         End If
 
-        ' This test lists 0401 to 0405 and their children only. A list whose only 04 codes belong
-        ' to 0406 or 0407 hides the whole SystemSetup menu.
-        If Array.IndexOf(MyStringArray, "04") < 0 AndAlso Array.IndexOf(MyStringArray, "0401") < 0 AndAlso Array.IndexOf(MyStringArray, "040101") < 0 AndAlso Array.IndexOf(MyStringArray, "040102") < 0 AndAlso Array.IndexOf(MyStringArray, "040103") < 0 AndAlso Array.IndexOf(MyStringArray, "040104") < 0 AndAlso Array.IndexOf(MyStringArray, "040105") < 0 AndAlso Array.IndexOf(MyStringArray, "0402") < 0 AndAlso Array.IndexOf(MyStringArray, "040201") < 0 AndAlso Array.IndexOf(MyStringArray, "040202") < 0 AndAlso Array.IndexOf(MyStringArray, "040203") < 0 AndAlso Array.IndexOf(MyStringArray, "040204") < 0 AndAlso Array.IndexOf(MyStringArray, "040205") < 0 AndAlso Array.IndexOf(MyStringArray, "0403") < 0 AndAlso Array.IndexOf(MyStringArray, "040301") < 0 AndAlso Array.IndexOf(MyStringArray, "040302") < 0 AndAlso Array.IndexOf(MyStringArray, "0404") < 0 AndAlso Array.IndexOf(MyStringArray, "040401") < 0 AndAlso Array.IndexOf(MyStringArray, "040402") < 0 AndAlso Array.IndexOf(MyStringArray, "040403") < 0 AndAlso Array.IndexOf(MyStringArray, "040404") < 0 AndAlso Array.IndexOf(MyStringArray, "040405") < 0 AndAlso Array.IndexOf(MyStringArray, "0405") < 0 AndAlso Array.IndexOf(MyStringArray, "040501") < 0 AndAlso Array.IndexOf(MyStringArray, "040502") < 0 AndAlso Array.IndexOf(MyStringArray, "040503") < 0 AndAlso Array.IndexOf(MyStringArray, "040504") < 0 AndAlso Array.IndexOf(MyStringArray, "040505") < 0 Then
+        ' This test lists 0401 to 0407 and their children, so any of them keeps SystemSetup.
+        If Array.IndexOf(MyStringArray, "04") < 0 AndAlso Array.IndexOf(MyStringArray, "0401") < 0 AndAlso Array.IndexOf(MyStringArray, "040101") < 0 AndAlso Array.IndexOf(MyStringArray, "040102") < 0 AndAlso Array.IndexOf(MyStringArray, "040103") < 0 AndAlso Array.IndexOf(MyStringArray, "040104") < 0 AndAlso Array.IndexOf(MyStringArray, "040105") < 0 AndAlso Array.IndexOf(MyStringArray, "0402") < 0 AndAlso Array.IndexOf(MyStringArray, "040201") < 0 AndAlso Array.IndexOf(MyStringArray, "040202") < 0 AndAlso Array.IndexOf(MyStringArray, "040203") < 0 AndAlso Array.IndexOf(MyStringArray, "040204") < 0 AndAlso Array.IndexOf(MyStringArray, "040205") < 0 AndAlso Array.IndexOf(MyStringArray, "0403") < 0 AndAlso Array.IndexOf(MyStringArray, "040301") < 0 AndAlso Array.IndexOf(MyStringArray, "040302") < 0 AndAlso Array.IndexOf(MyStringArray, "0404") < 0 AndAlso Array.IndexOf(MyStringArray, "040401") < 0 AndAlso Array.IndexOf(MyStringArray, "040402") < 0 AndAlso Array.IndexOf(MyStringArray, "040403") < 0 AndAlso Array.IndexOf(MyStringArray, "040404") < 0 AndAlso Array.IndexOf(MyStringArray, "040405") < 0 AndAlso Array.IndexOf(MyStringArray, "0405") < 0 AndAlso Array.IndexOf(MyStringArray, "040501") < 0 AndAlso Array.IndexOf(MyStringArray, "040502") < 0 AndAlso Array.IndexOf(MyStringArray, "040503") < 0 AndAlso Array.IndexOf(MyStringArray, "040504") < 0 AndAlso Array.IndexOf(MyStringArray, "040505") < 0 AndAlso Array.IndexOf(MyStringArray, "0406") < 0 AndAlso Array.IndexOf(MyStringArray, "040601") < 0 AndAlso Array.IndexOf(MyStringArray, "040602") < 0 AndAlso Array.IndexOf(MyStringArray, "040603") < 0 AndAlso Array.IndexOf(MyStringArray, "040604") < 0 AndAlso Array.IndexOf(MyStringArray, "040605") < 0 AndAlso Array.IndexOf(MyStringArray, "0407") < 0 AndAlso Array.IndexOf(MyStringArray, "040701") < 0 AndAlso Array.IndexOf(MyStringArray, "040702") < 0 AndAlso Array.IndexOf(MyStringArray, "040703") < 0 AndAlso Array.IndexOf(MyStringArray, "040704") < 0 AndAlso Array.IndexOf(MyStringArray, "040705") < 0 Then
             Main_SytemSetup.Visible = 0
         ElseIf Array.IndexOf(MyStringArray, "04") < 0 Then
             ' 040106 and 040107 keep Department visible here but control no button.
@@ -256,7 +255,7 @@ Public Class MainForm
             End If
         End If
 
-        If Array.IndexOf(MyStringArray, "05") < 0 AndAlso Array.IndexOf(MyStringArray, "0501") < 0 AndAlso Array.IndexOf(MyStringArray, "0502") < 0 AndAlso Array.IndexOf(MyStringArray, "050201") < 0 AndAlso Array.IndexOf(MyStringArray, "050202") < 0 AndAlso Array.IndexOf(MyStringArray, "0503") < 0 AndAlso Array.IndexOf(MyStringArray, "0504") < 0 AndAlso Array.IndexOf(MyStringArray, "050401") < 0 AndAlso Array.IndexOf(MyStringArray, "050402") < 0 AndAlso Array.IndexOf(MyStringArray, "050403") < 0 AndAlso Array.IndexOf(MyStringArray, "0505") < 0 Then
+        If Array.IndexOf(MyStringArray, "05") < 0 AndAlso Array.IndexOf(MyStringArray, "0501") < 0 AndAlso Array.IndexOf(MyStringArray, "0502") < 0 AndAlso Array.IndexOf(MyStringArray, "050201") < 0 AndAlso Array.IndexOf(MyStringArray, "050202") < 0 AndAlso Array.IndexOf(MyStringArray, "0503") < 0 AndAlso Array.IndexOf(MyStringArray, "0504") < 0 AndAlso Array.IndexOf(MyStringArray, "050401") < 0 AndAlso Array.IndexOf(MyStringArray, "050402") < 0 AndAlso Array.IndexOf(MyStringArray, "050403") < 0 AndAlso Array.IndexOf(MyStringArray, "0505") < 0 AndAlso Array.IndexOf(MyStringArray, "0108") < 0 AndAlso Array.IndexOf(MyStringArray, "010801") < 0 AndAlso Array.IndexOf(MyStringArray, "010802") < 0 Then
             Main_OtherTools.Visible = 0
         ElseIf Array.IndexOf(MyStringArray, "05") < 0 Then
             If Array.IndexOf(MyStringArray, "0501") < 0 Then

@@ -75,4 +75,22 @@ Public Class PrivilegeTests
         Assert.Equal("+ - - + + - - - - - - -", seen)
         Assert.Equal("clerk", MelbeRio.Parameter.RegUser)
     End Sub
+
+    <Fact>
+    Public Sub RightsOnlyToTimeZonesAndToTheUserDataLeadInKeepTheirMenus()
+        Screens.Settle()
+        UI.OnForm("Login", Sub(d) Screens.Later(d, Sub()
+                                                       UI.Find(Of TextBox)(d, "User").Text = "keeper"
+                                                       UI.Find(Of TextBox)(d, "Password1").Text = "secret4"
+                                                       UI.Click(d, "Button1")
+                                                   End Sub))
+        Program.Restart("UPDATE SYSTEM_P SET parameter_1 = '3' WHERE sp_name = 'Login_Switch'",
+                        "INSERT INTO Privilege VALUES ('keeper', 'secret4', '040601,010801')")
+        Dim seen As String = UI.Get(Function()
+                                        Dim m As MelbeRio.MainForm = MelbeRio.My.MyProject.Forms.MainForm
+                                        Dim items As ToolStripItem() = {m.Main_SytemSetup, m.Main_Timezone, m.Main_Group, m.Main_OtherTools, m.Main_UserDataBackup, m.Main_Leadin, m.Msin_UserDataTransfer, m.Main_IPSeacher}
+                                        Return String.Join(" ", items.Select(Function(i) If(i.Available, "+", "-")))
+                                    End Function)
+        Assert.Equal("+ + - + + + - -", seen)
+    End Sub
 End Class
