@@ -181,11 +181,10 @@ Partial Public Class Set_TimeZone
             ' The message box shows again on every blocked attempt to leave the panel.
             e.Cancel = True
         Else
-            ' Hour and minute text are joined and read as one HHMM number, so "08" & "30" gives
-            ' 830 and "17" & "00" gives 1700. The order holds only while the minute text always
-            ' has two digits. CInt needs numeric text here.
-            startTime = CInt(Mon_1_start_h.Text & Mon_1_start_m.Text)
-            endTime = CInt(Mon_1_end_h.Text & Mon_1_end_m.Text)
+            ' Hour and minute are read as one HHMM number, hour * 100 + minute, so 08:30 gives
+            ' 830 and 17:5 gives 1705. CInt needs numeric text here.
+            startTime = CInt(Mon_1_start_h.Text) * 100 + CInt(Mon_1_start_m.Text)
+            endTime = CInt(Mon_1_end_h.Text) * 100 + CInt(Mon_1_end_m.Text)
             ' A range of 00:00 to 00:00 skips the order check and is accepted. Any other pair must
             ' have its start before its end.
             If startTime <> 0 OrElse endTime <> 0 Then
@@ -210,8 +209,8 @@ Partial Public Class Set_TimeZone
             MsgBox("Time set must have value!", MsgBoxStyle.Critical)
             e.Cancel = True
         Else
-            startTime = CInt(Mon_2_start_h.Text & Mon_2_start_m.Text)
-            endTime = CInt(Mon_2_end_h.Text & Mon_2_end_m.Text)
+            startTime = CInt(Mon_2_start_h.Text) * 100 + CInt(Mon_2_start_m.Text)
+            endTime = CInt(Mon_2_end_h.Text) * 100 + CInt(Mon_2_end_m.Text)
             If startTime <> 0 OrElse endTime <> 0 Then
                 If startTime >= endTime Then
                     MsgBox("The Time set is error!" & vbCrLf & "Time set is 00:00 ~ 23:59 !", MsgBoxStyle.Critical)
@@ -231,8 +230,8 @@ Partial Public Class Set_TimeZone
             MsgBox("Time set must have value!", MsgBoxStyle.Critical)
             e.Cancel = True
         Else
-            startTime = CInt(Mon_3_start_h.Text & Mon_3_start_m.Text)
-            endTime = CInt(Mon_3_end_h.Text & Mon_3_end_m.Text)
+            startTime = CInt(Mon_3_start_h.Text) * 100 + CInt(Mon_3_start_m.Text)
+            endTime = CInt(Mon_3_end_h.Text) * 100 + CInt(Mon_3_end_m.Text)
             If startTime <> 0 OrElse endTime <> 0 Then
                 If startTime >= endTime Then
                     MsgBox("The Time set is error!" & vbCrLf & "Time set is 00:00 ~ 23:59 !", MsgBoxStyle.Critical)
@@ -252,8 +251,8 @@ Partial Public Class Set_TimeZone
             MsgBox("Time set must have value!", MsgBoxStyle.Critical)
             e.Cancel = True
         Else
-            startTime = CInt(Tues_1_start_h.Text & Tues_1_start_m.Text)
-            endTime = CInt(Tues_1_end_h.Text & Tues_1_end_m.Text)
+            startTime = CInt(Tues_1_start_h.Text) * 100 + CInt(Tues_1_start_m.Text)
+            endTime = CInt(Tues_1_end_h.Text) * 100 + CInt(Tues_1_end_m.Text)
             If startTime <> 0 OrElse endTime <> 0 Then
                 If startTime >= endTime Then
                     MsgBox("The Time set is error!" & vbCrLf & "Time set is 00:00 ~ 23:59 !", MsgBoxStyle.Critical)
@@ -273,8 +272,8 @@ Partial Public Class Set_TimeZone
             MsgBox("Time set must have value!", MsgBoxStyle.Critical)
             e.Cancel = True
         Else
-            startTime = CInt(Tues_2_start_h.Text & Tues_2_start_m.Text)
-            endTime = CInt(Tues_2_end_h.Text & Tues_2_end_m.Text)
+            startTime = CInt(Tues_2_start_h.Text) * 100 + CInt(Tues_2_start_m.Text)
+            endTime = CInt(Tues_2_end_h.Text) * 100 + CInt(Tues_2_end_m.Text)
             If startTime <> 0 OrElse endTime <> 0 Then
                 If startTime >= endTime Then
                     MsgBox("The Time set is error!" & vbCrLf & "Time set is 00:00 ~ 23:59 !", MsgBoxStyle.Critical)
@@ -294,8 +293,8 @@ Partial Public Class Set_TimeZone
             MsgBox("Time set must have value!", MsgBoxStyle.Critical)
             e.Cancel = True
         Else
-            startTime = CInt(Tues_3_start_h.Text & Tues_3_start_m.Text)
-            endTime = CInt(Tues_3_end_h.Text & Tues_3_end_m.Text)
+            startTime = CInt(Tues_3_start_h.Text) * 100 + CInt(Tues_3_start_m.Text)
+            endTime = CInt(Tues_3_end_h.Text) * 100 + CInt(Tues_3_end_m.Text)
             If startTime <> 0 OrElse endTime <> 0 Then
                 If startTime >= endTime Then
                     MsgBox("The Time set is error!" & vbCrLf & "Time set is 00:00 ~ 23:59 !", MsgBoxStyle.Critical)
@@ -315,8 +314,8 @@ Partial Public Class Set_TimeZone
             MsgBox("Time set must have value!", MsgBoxStyle.Critical)
             e.Cancel = True
         Else
-            startTime = CInt(Wed_1_start_h.Text & Wed_1_start_m.Text)
-            endTime = CInt(Wed_1_end_h.Text & Wed_1_end_m.Text)
+            startTime = CInt(Wed_1_start_h.Text) * 100 + CInt(Wed_1_start_m.Text)
+            endTime = CInt(Wed_1_end_h.Text) * 100 + CInt(Wed_1_end_m.Text)
             If startTime <> 0 OrElse endTime <> 0 Then
                 If startTime >= endTime Then
                     MsgBox("The Time set is error!" & vbCrLf & "Time set is 00:00 ~ 23:59 !", MsgBoxStyle.Critical)
@@ -336,8 +335,8 @@ Partial Public Class Set_TimeZone
             MsgBox("Time set must have value!", MsgBoxStyle.Critical)
             e.Cancel = True
         Else
-            startTime = CInt(Wed_2_start_h.Text & Wed_2_start_m.Text)
-            endTime = CInt(Wed_2_end_h.Text & Wed_2_end_m.Text)
+            startTime = CInt(Wed_2_start_h.Text) * 100 + CInt(Wed_2_start_m.Text)
+            endTime = CInt(Wed_2_end_h.Text) * 100 + CInt(Wed_2_end_m.Text)
             If startTime <> 0 OrElse endTime <> 0 Then
                 If startTime >= endTime Then
                     MsgBox("The Time set is error!" & vbCrLf & "Time set is 00:00 ~ 23:59 !", MsgBoxStyle.Critical)
@@ -357,8 +356,8 @@ Partial Public Class Set_TimeZone
             MsgBox("Time set must have value!", MsgBoxStyle.Critical)
             e.Cancel = True
         Else
-            startTime = CInt(Wed_3_start_h.Text & Wed_3_start_m.Text)
-            endTime = CInt(Wed_3_end_h.Text & Wed_3_end_m.Text)
+            startTime = CInt(Wed_3_start_h.Text) * 100 + CInt(Wed_3_start_m.Text)
+            endTime = CInt(Wed_3_end_h.Text) * 100 + CInt(Wed_3_end_m.Text)
             If startTime <> 0 OrElse endTime <> 0 Then
                 If startTime >= endTime Then
                     MsgBox("The Time set is error!" & vbCrLf & "Time set is 00:00 ~ 23:59 !", MsgBoxStyle.Critical)
@@ -378,8 +377,8 @@ Partial Public Class Set_TimeZone
             MsgBox("Time set must have value!", MsgBoxStyle.Critical)
             e.Cancel = True
         Else
-            startTime = CInt(Thur_1_start_h.Text & Thur_1_start_m.Text)
-            endTime = CInt(Thur_1_end_h.Text & Thur_1_end_m.Text)
+            startTime = CInt(Thur_1_start_h.Text) * 100 + CInt(Thur_1_start_m.Text)
+            endTime = CInt(Thur_1_end_h.Text) * 100 + CInt(Thur_1_end_m.Text)
             If startTime <> 0 OrElse endTime <> 0 Then
                 If startTime >= endTime Then
                     MsgBox("The Time set is error!" & vbCrLf & "Time set is 00:00 ~ 23:59 !", MsgBoxStyle.Critical)
@@ -399,8 +398,8 @@ Partial Public Class Set_TimeZone
             MsgBox("Time set must have value!", MsgBoxStyle.Critical)
             e.Cancel = True
         Else
-            startTime = CInt(Thur_2_start_h.Text & Thur_2_start_m.Text)
-            endTime = CInt(Thur_2_end_h.Text & Thur_2_end_m.Text)
+            startTime = CInt(Thur_2_start_h.Text) * 100 + CInt(Thur_2_start_m.Text)
+            endTime = CInt(Thur_2_end_h.Text) * 100 + CInt(Thur_2_end_m.Text)
             If startTime <> 0 OrElse endTime <> 0 Then
                 If startTime >= endTime Then
                     MsgBox("The Time set is error!" & vbCrLf & "Time set is 00:00 ~ 23:59 !", MsgBoxStyle.Critical)
@@ -420,8 +419,8 @@ Partial Public Class Set_TimeZone
             MsgBox("Time set must have value!", MsgBoxStyle.Critical)
             e.Cancel = True
         Else
-            startTime = CInt(Thur_3_start_h.Text & Thur_3_start_m.Text)
-            endTime = CInt(Thur_3_end_h.Text & Thur_3_end_m.Text)
+            startTime = CInt(Thur_3_start_h.Text) * 100 + CInt(Thur_3_start_m.Text)
+            endTime = CInt(Thur_3_end_h.Text) * 100 + CInt(Thur_3_end_m.Text)
             If startTime <> 0 OrElse endTime <> 0 Then
                 If startTime >= endTime Then
                     MsgBox("The Time set is error!" & vbCrLf & "Time set is 00:00 ~ 23:59 !", MsgBoxStyle.Critical)
@@ -441,8 +440,8 @@ Partial Public Class Set_TimeZone
             MsgBox("Time set must have value!", MsgBoxStyle.Critical)
             e.Cancel = True
         Else
-            startTime = CInt(Fri_1_start_h.Text & Fri_1_start_m.Text)
-            endTime = CInt(Fri_1_end_h.Text & Fri_1_end_m.Text)
+            startTime = CInt(Fri_1_start_h.Text) * 100 + CInt(Fri_1_start_m.Text)
+            endTime = CInt(Fri_1_end_h.Text) * 100 + CInt(Fri_1_end_m.Text)
             If startTime <> 0 OrElse endTime <> 0 Then
                 If startTime >= endTime Then
                     MsgBox("The Time set is error!" & vbCrLf & "Time set is 00:00 ~ 23:59 !", MsgBoxStyle.Critical)
@@ -462,8 +461,8 @@ Partial Public Class Set_TimeZone
             MsgBox("Time set must have value!", MsgBoxStyle.Critical)
             e.Cancel = True
         Else
-            startTime = CInt(Fri_2_start_h.Text & Fri_2_start_m.Text)
-            endTime = CInt(Fri_2_end_h.Text & Fri_2_end_m.Text)
+            startTime = CInt(Fri_2_start_h.Text) * 100 + CInt(Fri_2_start_m.Text)
+            endTime = CInt(Fri_2_end_h.Text) * 100 + CInt(Fri_2_end_m.Text)
             If startTime <> 0 OrElse endTime <> 0 Then
                 If startTime >= endTime Then
                     MsgBox("The Time set is error!" & vbCrLf & "Time set is 00:00 ~ 23:59 !", MsgBoxStyle.Critical)

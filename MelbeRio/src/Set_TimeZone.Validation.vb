@@ -16,11 +16,10 @@ Partial Public Class Set_TimeZone
             Exit Sub
         End If
 
-        ' Hour and minute text are joined and read as one HHMM number, e.g. "08" & "30" gives 830
-        ' and "17" & "05" gives 1705. These numbers sort like clock times only when the minute
-        ' text is two digits.
-        Dim Start As Integer = CInt(Fri_3_start_h.Text & Fri_3_start_m.Text)
-        Dim Finish As Integer = CInt(Fri_3_end_h.Text & Fri_3_end_m.Text)
+        ' Hour and minute are read as one HHMM number, hour * 100 + minute, e.g. 08:30 gives 830
+        ' and 17:5 gives 1705, so the numbers sort like clock times.
+        Dim Start As Integer = CInt(Fri_3_start_h.Text) * 100 + CInt(Fri_3_start_m.Text)
+        Dim Finish As Integer = CInt(Fri_3_end_h.Text) * 100 + CInt(Fri_3_end_m.Text)
 
         ' A range of exactly 00:00 to 00:00 skips the order check, so a range left all zero still
         ' passes.
@@ -44,8 +43,8 @@ Partial Public Class Set_TimeZone
             Exit Sub
         End If
 
-        Dim Start As Integer = CInt(Sat_1_start_h.Text & Sat_1_start_m.Text)
-        Dim Finish As Integer = CInt(Sat_1_end_h.Text & Sat_1_end_m.Text)
+        Dim Start As Integer = CInt(Sat_1_start_h.Text) * 100 + CInt(Sat_1_start_m.Text)
+        Dim Finish As Integer = CInt(Sat_1_end_h.Text) * 100 + CInt(Sat_1_end_m.Text)
 
         If Not Start = 0 OrElse Not Finish = 0 Then
             If Start >= Finish Then
@@ -65,8 +64,8 @@ Partial Public Class Set_TimeZone
             Exit Sub
         End If
 
-        Dim Start As Integer = CInt(Sat_2_start_h.Text & Sat_2_start_m.Text)
-        Dim Finish As Integer = CInt(Sat_2_end_h.Text & Sat_2_end_m.Text)
+        Dim Start As Integer = CInt(Sat_2_start_h.Text) * 100 + CInt(Sat_2_start_m.Text)
+        Dim Finish As Integer = CInt(Sat_2_end_h.Text) * 100 + CInt(Sat_2_end_m.Text)
 
         If Not Start = 0 OrElse Not Finish = 0 Then
             If Start >= Finish Then
@@ -86,8 +85,8 @@ Partial Public Class Set_TimeZone
             Exit Sub
         End If
 
-        Dim Start As Integer = CInt(Sat_3_start_h.Text & Sat_3_start_m.Text)
-        Dim Finish As Integer = CInt(Sat_3_end_h.Text & Sat_3_end_m.Text)
+        Dim Start As Integer = CInt(Sat_3_start_h.Text) * 100 + CInt(Sat_3_start_m.Text)
+        Dim Finish As Integer = CInt(Sat_3_end_h.Text) * 100 + CInt(Sat_3_end_m.Text)
 
         If Not Start = 0 OrElse Not Finish = 0 Then
             If Start >= Finish Then
@@ -107,8 +106,8 @@ Partial Public Class Set_TimeZone
             Exit Sub
         End If
 
-        Dim Start As Integer = CInt(Sun_1_start_h.Text & Sun_1_start_m.Text)
-        Dim Finish As Integer = CInt(Sun_1_end_h.Text & Sun_1_end_m.Text)
+        Dim Start As Integer = CInt(Sun_1_start_h.Text) * 100 + CInt(Sun_1_start_m.Text)
+        Dim Finish As Integer = CInt(Sun_1_end_h.Text) * 100 + CInt(Sun_1_end_m.Text)
 
         If Not Start = 0 OrElse Not Finish = 0 Then
             If Start >= Finish Then
@@ -128,8 +127,8 @@ Partial Public Class Set_TimeZone
             Exit Sub
         End If
 
-        Dim Start As Integer = CInt(Sun_2_start_h.Text & Sun_2_start_m.Text)
-        Dim Finish As Integer = CInt(Sun_2_end_h.Text & Sun_2_end_m.Text)
+        Dim Start As Integer = CInt(Sun_2_start_h.Text) * 100 + CInt(Sun_2_start_m.Text)
+        Dim Finish As Integer = CInt(Sun_2_end_h.Text) * 100 + CInt(Sun_2_end_m.Text)
 
         If Not Start = 0 OrElse Not Finish = 0 Then
             If Start >= Finish Then
@@ -149,8 +148,8 @@ Partial Public Class Set_TimeZone
             Exit Sub
         End If
 
-        Dim Start As Integer = CInt(Sun_3_start_h.Text & Sun_3_start_m.Text)
-        Dim Finish As Integer = CInt(Sun_3_end_h.Text & Sun_3_end_m.Text)
+        Dim Start As Integer = CInt(Sun_3_start_h.Text) * 100 + CInt(Sun_3_start_m.Text)
+        Dim Finish As Integer = CInt(Sun_3_end_h.Text) * 100 + CInt(Sun_3_end_m.Text)
 
         If Not Start = 0 OrElse Not Finish = 0 Then
             If Start >= Finish Then
@@ -170,8 +169,8 @@ Partial Public Class Set_TimeZone
             Exit Sub
         End If
 
-        Dim Start As Integer = CInt(Hol_1_start_h.Text & Hol_1_start_m.Text)
-        Dim Finish As Integer = CInt(Hol_1_end_h.Text & Hol_1_end_m.Text)
+        Dim Start As Integer = CInt(Hol_1_start_h.Text) * 100 + CInt(Hol_1_start_m.Text)
+        Dim Finish As Integer = CInt(Hol_1_end_h.Text) * 100 + CInt(Hol_1_end_m.Text)
 
         If Not Start = 0 OrElse Not Finish = 0 Then
             If Start >= Finish Then
@@ -191,8 +190,8 @@ Partial Public Class Set_TimeZone
             Exit Sub
         End If
 
-        Dim Start As Integer = CInt(Hol_2_start_h.Text & Hol_2_start_m.Text)
-        Dim Finish As Integer = CInt(Hol_2_end_h.Text & Hol_2_end_m.Text)
+        Dim Start As Integer = CInt(Hol_2_start_h.Text) * 100 + CInt(Hol_2_start_m.Text)
+        Dim Finish As Integer = CInt(Hol_2_end_h.Text) * 100 + CInt(Hol_2_end_m.Text)
 
         If Not Start = 0 OrElse Not Finish = 0 Then
             If Start >= Finish Then
@@ -212,8 +211,8 @@ Partial Public Class Set_TimeZone
             Exit Sub
         End If
 
-        Dim Start As Integer = CInt(Hol_3_start_h.Text & Hol_3_start_m.Text)
-        Dim Finish As Integer = CInt(Hol_3_end_h.Text & Hol_3_end_m.Text)
+        Dim Start As Integer = CInt(Hol_3_start_h.Text) * 100 + CInt(Hol_3_start_m.Text)
+        Dim Finish As Integer = CInt(Hol_3_end_h.Text) * 100 + CInt(Hol_3_end_m.Text)
 
         If Not Start = 0 OrElse Not Finish = 0 Then
             If Start >= Finish Then

@@ -63,11 +63,18 @@ Public Class TimeZoneTests
                                            Range(d, "Mon_1", "22", "00", "06", "00")
                                            Dim wrong As Boolean = Leave(d, "TableLayoutPanel2")
                                            Range(d, "Mon_1", "06", "00", "22", "00")
-                                           valid = {wrong, Leave(d, "TableLayoutPanel2")}
+                                           Dim right As Boolean = Leave(d, "TableLayoutPanel2")
+                                           ' Typed one-digit minutes: 08:30 to 17:5 is in order.
+                                           UI.Find(Of ComboBox)(d, "Mon_1_end_h").Text = "17"
+                                           UI.Find(Of ComboBox)(d, "Mon_1_end_m").Text = "5"
+                                           UI.Find(Of ComboBox)(d, "Mon_1_start_h").Text = "08"
+                                           UI.Find(Of ComboBox)(d, "Mon_1_start_m").Text = "30"
+                                           valid = {wrong, right, Leave(d, "TableLayoutPanel2")}
+                                           Range(d, "Mon_1", "06", "00", "22", "00")
                                            UI.Find(Of TextBox)(d, "TextBox1").Text = "always"
                                        End Sub, "Set_Time")
         Screens.Tool(f, 0)
-        Assert.Equal({False, True}, valid)
+        Assert.Equal({False, True, True}, valid)
         Assert.Equal(2L, Program.Scalar("SELECT COUNT(*) FROM Timezone"))
         Assert.Equal({"Time set is error!" & vbCrLf & "Time set is 00:00 ~ 23:59 !", MelbeRio.Parameter.ini("TNNIE") & "!"}, UI.Messages)
     End Sub
