@@ -1255,12 +1255,12 @@ Public Class MainForm
             drr = dsTmp1.Tables(i).CreateDataReader
             Try
                 Do While drr.Read
+                    Select Case dsTmp1.Tables(i).TableName
+                        Case "UserData"
+                            finger1Bytes = New Byte(383) {}
+                            finger2Bytes = New Byte(383) {}
+                    End Select
                     For j = 0 To drr.FieldCount - 1
-                        Select Case dsTmp1.Tables(i).TableName
-                            Case "UserData"
-                                finger1Bytes = New Byte(383) {}
-                                finger2Bytes = New Byte(383) {}
-                        End Select
                         Select Case drr.GetName(j)
                             Case "FINGER1"
                                 If drr.Item(j).ToString <> Nothing Then finger1Bytes = CType(drr.Item(j), Byte())

@@ -190,6 +190,21 @@ Public Class UserDataTests
     End Sub
 
     <Fact>
+    Public Sub HiddenXmlExportAndImportKeepAUsersFinger()
+        OpenUserData()
+        Dim main As MelbeRio.MainForm = UI.Get(Function() MelbeRio.My.MyProject.Forms.MainForm)
+        Dim run = Sub(handler As String) UI.Run(Sub() GetType(MelbeRio.MainForm).GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(main, {Nothing, EventArgs.Empty}))
+        Try
+            run("TestToolStripMenuItem_Click")
+            Program.Execute("DELETE FROM UserData")
+            run("Test1ToolStripMenuItem_Click")
+        Finally
+            IO.File.Delete("e:\test.xml")
+        End Try
+        Assert.Equal(New Byte() {1, 2, 3, 4, 5}, CType(Program.Scalar("SELECT FINGER1 FROM UserData WHERE USER_ID = 65546"), Byte()))
+    End Sub
+
+    <Fact>
     Public Sub DeleteRemovesTickedUsersAndTheirTerminalRows()
         Dim f As MelbeRio.UserData = OpenUserData()
         Tick(f, "255", "1000")
