@@ -158,9 +158,10 @@ Public Class Group
                         s = "Delete from FLOOR where Gid = '" & DataGridView.Rows(i).Cells("Gid").Value.ToString & "'"
                         Decide_Data(s)
 
-                        ' COUNTER (0, 1) sets the FLOORID autonumber to seed 0 with step 1. It
-                        ' runs once for every deleted group.
-                        Decide_Data("ALTER TABLE FLOOR ALTER COLUMN FLOORID COUNTER (0, 1)")
+                        ' COUNTER (n, 1) sets the FLOORID autonumber to seed n with step 1. The
+                        ' seed follows the highest FLOORID left, so other groups' floors keep
+                        ' their ids. It runs once for every deleted group.
+                        Decide_Data("ALTER TABLE FLOOR ALTER COLUMN FLOORID COUNTER (" & CInt(GetOneDataSet("FLOOR", "MAX(FLOORID)")) + 1 & ", 1)")
 
                         s = "Delete from Group_1 where Gid = " & DataGridView.Rows(i).Cells("Gid").Value
                         Decide_Data(s)
