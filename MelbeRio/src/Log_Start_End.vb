@@ -459,8 +459,8 @@ Public Class Log_Start_End
             Label5.Visible = True
 
             ' The header goes in only when the file is new. Repeated exports on the same day
-            ' append to the same yyyyMMdd file without a second header, and the attendance export
-            ' writes to this name too.
+            ' append to the same yyyyMMdd file without a second header. The attendance export
+            ' writes to its own yyyyMMdd_Att file.
             If Not System.IO.File.Exists(Filename) Then
 
                 tmp_str = "NO." + Separator & ini("User_id") & Separator & ini("Employee_id")
@@ -870,12 +870,12 @@ Public Class Log_Start_End
             ' TextBox2 was checked as non-empty above, so this branch is not taken here and the
             ' file always lands in the chosen folder.
             If TextBox2.Text = "" Then
-                Filename = Format(Now, "yyyyMMdd")
+                Filename = Format(Now, "yyyyMMdd") & "_Att"
             Else
                 If Microsoft.VisualBasic.Right(TextBox2.Text, 1) <> "/" Then
                     TextBox2.Text &= "/"
                 End If
-                Filename = TextBox2.Text & Format(Now, "yyyyMMdd")
+                Filename = TextBox2.Text & Format(Now, "yyyyMMdd") & "_Att"
             End If
             If File_Txt.Checked = True Then
                 Filename &= ".txt"
@@ -1130,14 +1130,14 @@ Public Class Log_Start_End
         tmpOverTime = ""
 
         If TextBox2.Text = "" Then
-            Filename = Format(Now, "yyyyMMdd")
+            Filename = Format(Now, "yyyyMMdd") & "_Att"
         Else
             ' Same folder and name rule as Button3_Click, so the lines go into the file that holds
             ' its header.
             If Microsoft.VisualBasic.Right(TextBox2.Text, 1) <> "/" Then
                 TextBox2.Text &= "/"
             End If
-            Filename = TextBox2.Text & Format(Now, "yyyyMMdd")
+            Filename = TextBox2.Text & Format(Now, "yyyyMMdd") & "_Att"
         End If
         If File_Txt.Checked = True Then
             Filename &= ".txt"

@@ -80,7 +80,7 @@ Public Class LogReportTests
     <Fact>
     Public Sub AttendanceAgainstWorkStartAndEnd()
         Program.Restart(Swipes)
-        Dim lines = Report("Button3", ".txt", Sub(d)
+        Dim lines = Report("Button3", "_Att.txt", Sub(d)
                                                   d.One.Checked = True
                                                   d.TextBox1.Text = "1001"
                                               End Sub)
