@@ -74,24 +74,26 @@ Module RDB
         If Conds.Count > 0 Then
             Sql &= " WHERE "
             For i As Integer = 0 To Conds.UBound
-                Sql &= Conds(i) & "=" & Conds.Values(i)
+                Sql &= Conds(i) & "=" & If(ConnectionType.ToUpper = "SQL", "@p" & i, "?")
                 If i <> Conds.UBound Then Sql &= " AND "
             Next
         End If
-        Return GetOneValueFromDB(Sql)
+        Return GetOneValueFromDB(Sql, Conds)
     End Function
 
-    Public Function GetOneValueFromDB(ByVal SqlCmd As String) As String
+    Public Function GetOneValueFromDB(ByVal SqlCmd As String, Optional ByVal Conds As Pairs = Nothing) As String
         If CommonTool.IsStrEmpty(SqlCmd) Then Return Nothing
         Dim Rtn As String = Nothing
         Try
             Select Case ConnectionType.ToUpper()
                 Case "SQL"
                     Dim Cmd As New SqlCommand(SqlCmd, SqlConnections)
+                    AddConds(Cmd, Conds)
                     Dim Obj As Object = Cmd.ExecuteScalar
                     If Obj IsNot Nothing Then Rtn = Obj.ToString
                 Case "ACCESS", "OLE"
                     Dim Cmd As New OleDbCommand(SqlCmd, OleConnections)
+                    AddConds(Cmd, Conds)
                     Dim Obj As Object = Cmd.ExecuteScalar
                     If Obj IsNot Nothing Then Rtn = Obj.ToString
             End Select
@@ -119,26 +121,29 @@ Module RDB
         If Conds.Count > 0 Then
             Sql &= " WHERE "
             For i As Integer = 0 To Conds.UBound
-                Sql &= Conds(i) & "=" & Conds.Values(i)
+                Sql &= Conds(i) & "=" & If(ConnectionType.ToUpper = "SQL", "@p" & i, "?")
                 If i <> Conds.UBound Then Sql &= " AND "
             Next
         End If
-        Return GetDataTableFromDB(Sql)
+        Return GetDataTableFromDB(Sql, Conds)
     End Function
 
-    Public Function GetDataTableFromDB(ByVal SqlCmd As String) As DataTable
+    Public Function GetDataTableFromDB(ByVal SqlCmd As String, Optional ByVal Conds As Pairs = Nothing) As DataTable
         If Not ConnectOK OrElse CommonTool.IsStrEmpty(SqlCmd) Then Return Nothing
         Dim Rtn As New DataTable
         Try
             Select Case ConnectionType.ToUpper
                 Case "SQL"
                     SqlDataAdapters = New SqlDataAdapter(SqlCmd, SqlConnections)
+                    AddConds(SqlDataAdapters.SelectCommand, Conds)
                     SqlDataAdapters.Fill(Rtn)
                 Case "ACCESS"
                     OleDataAdapters = New OleDbDataAdapter(SqlCmd, OleConnections)
+                    AddConds(OleDataAdapters.SelectCommand, Conds)
                     OleDataAdapters.Fill(Rtn)
                 Case Else
                     OleDataAdapters = New OleDbDataAdapter(SqlCmd, OleConnections)
+                    AddConds(OleDataAdapters.SelectCommand, Conds)
                     OleDataAdapters.Fill(Rtn)
             End Select
         Catch ex As Exception
@@ -146,6 +151,14 @@ Module RDB
         End Try
         Return Rtn
     End Function
+
+    ' Each condition value goes in as a parameter, in the order of its placeholder.
+    Private Sub AddConds(ByVal Cmd As Object, ByVal Conds As Pairs)
+        If Conds Is Nothing Then Exit Sub
+        For i As Integer = 0 To Conds.UBound
+            Cmd.Parameters.AddWithValue("@p" & i, Conds.Values(i))
+        Next
+    End Sub
 
     Public Function GetValueFromDataTable(ByRef DataTables As DataTable, ByVal Rows As Integer, ByVal Columns As Integer) As String
         If Not ConnectOK OrElse Rows < 0 OrElse Columns < 0 Then Return Nothing

@@ -189,6 +189,12 @@ Namespace Global.System.Data.OleDb
             Me.New(New OleDbCommand(sql, connection))
         End Sub
 
+        Public ReadOnly Property SelectCommand As OleDbCommand
+            Get
+                Return command
+            End Get
+        End Property
+
         Public Function Fill(ByVal dataSet As DataSet, ByVal srcTable As String) As Integer
             Return JetSql.Run(Function() New SqliteDataAdapter(command.ToSqlite()).Fill(dataSet, srcTable))
         End Function

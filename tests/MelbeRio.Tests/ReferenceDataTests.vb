@@ -123,6 +123,22 @@ Public Class DepartmentTests
         Assert.Equal(MelbeRio.Parameter.ini("LogDeleted") & "!", UI.Messages.Last())
         Assert.Equal("Labs", Program.Scalar("SELECT group_concat(DEPARTMENT_NAME) FROM Department WHERE DEPARTMENT_ID > 0"))
     End Sub
+
+    <Fact>
+    Public Sub RdbFindsADepartmentByANameWithAQuote()
+        Program.Restart("INSERT INTO Department (DEPARTMENT_ID, DEPARTMENT_NAME) VALUES (7, 'O''Brien')")
+        IO.File.WriteAllLines("SystemInfo", {"DB_TYPE:ACCESS", "DB_Provider:Microsoft.Jet.OLEDB.4.0", "DB_DataSource:BF.mdb"})
+        Try
+            Dim conds As New MelbeRio.Pairs
+            conds.Add("DEPARTMENT_NAME", "O'Brien")
+            Assert.True(MelbeRio.RDB.Connect())
+            Assert.Equal("7", MelbeRio.RDB.GetOneValueFromDB("Department", "DEPARTMENT_ID", conds))
+            Assert.Equal(1, MelbeRio.RDB.GetDataTableFromDB("Department", {"DEPARTMENT_ID"}, conds).Rows.Count)
+        Finally
+            MelbeRio.RDB.DisConnect()
+            IO.File.Delete("SystemInfo")
+        End Try
+    End Sub
 End Class
 
 Public Class DesignationTests
