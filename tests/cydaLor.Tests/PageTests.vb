@@ -6,7 +6,7 @@ Public Class PageTests
     Public Sub ExampleSite_ShowsTheValuesFromTheRequestAndExportsTheGrid()
         Dim site As Example.Site = Example.Site.Start(Path.Combine(Path.GetDirectoryName(GetType(PageTests).Assembly.Location), "site"))
         Dim page As String = site.Request("name=new")
-        Assert.Contains("CheckPageValue(name) = &name=old; TextBox now new" & vbLf, page)
+        Assert.Contains("CheckPageValue(name) = &name=old+one; TextBox now new" & vbLf, page)
         Assert.Contains("<input type=""text"" value=""new"" name=""txtName"" id=""txtName"" />", page)
         Assert.Contains("SortDirection =  DESC then  ASC" & vbLf, page)
         Assert.Equal("Content-Disposition: attachment;filename=Doors.xls Content-Type: application/vnd.ms-excel " &

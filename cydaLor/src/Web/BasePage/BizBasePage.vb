@@ -79,8 +79,8 @@ Public Class BizBasePage
     ''' <remarks></remarks>
     Public Function CheckPageValue(ByVal urlname As String, Optional ByVal con As WebControl = Nothing) As String
 
-        ' Returns an "&name=value" fragment holding the control's value from before the request
-        ' value is copied into it. Only exact TextBox, DropDownList or CheckBox types are handled;
+        ' Returns an "&name=value" fragment holding the control's value, URL-encoded, from before
+        ' the request value is copied into it. Only exact TextBox, DropDownList or CheckBox types are handled;
         ' other types give an empty string.
         Dim req As HttpRequest = HttpContext.Current.Request
         Dim rtnvalue As String = String.Empty
@@ -88,19 +88,19 @@ Public Class BizBasePage
             If con.[GetType]().Equals(GetType(TextBox)) Then
                 Dim t1 As TextBox = DirectCast(con, TextBox)
                 If Not req(urlname) Is Nothing Then
-                    rtnvalue += "&" & urlname & "=" & t1.Text
+                    rtnvalue += "&" & urlname & "=" & HttpUtility.UrlEncode(t1.Text)
                     t1.Text = req(urlname)
                 Else
-                    rtnvalue += "&" & urlname & "=" & t1.Text
+                    rtnvalue += "&" & urlname & "=" & HttpUtility.UrlEncode(t1.Text)
                 End If
             End If
             If con.[GetType]().Equals(GetType(DropDownList)) Then
                 Dim t1 As DropDownList = DirectCast(con, DropDownList)
                 If Not req(urlname) Is Nothing Then
-                    rtnvalue += "&" & urlname & "=" & t1.SelectedValue
+                    rtnvalue += "&" & urlname & "=" & HttpUtility.UrlEncode(t1.SelectedValue)
                     cydaLor.Web.Control.Comparison.Instance.setListEquals(t1, req(urlname))
                 Else
-                    rtnvalue += "&" & urlname & "=" & t1.SelectedValue
+                    rtnvalue += "&" & urlname & "=" & HttpUtility.UrlEncode(t1.SelectedValue)
                 End If
             End If
             If con.[GetType]().Equals(GetType(CheckBox)) Then
@@ -117,7 +117,7 @@ Public Class BizBasePage
             ' With no control, the fragment is produced only when the parameter is present in the
             ' request.
             If Not req(urlname) Is Nothing Then
-                rtnvalue += "&" & urlname & "=" & req(urlname)
+                rtnvalue += "&" & urlname & "=" & HttpUtility.UrlEncode(req(urlname))
             End If
         End If
         Return rtnvalue
