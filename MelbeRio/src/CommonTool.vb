@@ -1,5 +1,6 @@
 Imports ADODB
 Imports System.Xml
+Imports System.Security.Cryptography
 Imports System.Data.OleDb
 Imports System.Text.Encoding
 Imports MelbeRio.Zalvilin.MelbeRio.WinAP
@@ -1447,6 +1448,34 @@ Module CommonTool
 #Region "XML"
     Public Function IsXMLValidate(ByRef path As String) As Boolean
 
+    End Function
+#End Region
+#Region "Password"
+    ''' <summary>
+    ''' A login password as Privilege.PW keeps it: "PBKDF2$iterations$salt$hash", a salted
+    ''' PBKDF2-HMAC-SHA256 hash with its salt and hash in Base64.
+    ''' </summary>
+    Public Function HashPassword(ByVal pw As String) As String
+        Using kdf As New Rfc2898DeriveBytes(pw, 16, 600000, HashAlgorithmName.SHA256)
+            Return "PBKDF2$" & kdf.IterationCount & "$" & System.Convert.ToBase64String(kdf.Salt) & "$" & System.Convert.ToBase64String(kdf.GetBytes(32))
+        End Using
+    End Function
+    ''' <summary>
+    ''' True when pw is the password that stored was made from by HashPassword. A stored value of
+    ''' another form is a password kept in plain text before hashing, and must equal pw.
+    ''' </summary>
+    Public Function VerifyPassword(ByVal pw As String, ByVal stored As String) As Boolean
+        Dim part() As String = stored.Split("$"c)
+        If part.Length <> 4 OrElse part(0) <> "PBKDF2" Then Return pw = stored
+        Using kdf As New Rfc2898DeriveBytes(pw, System.Convert.FromBase64String(part(2)), CInt(part(1)), HashAlgorithmName.SHA256)
+            Dim hash() As Byte = kdf.GetBytes(32), want() As Byte = System.Convert.FromBase64String(part(3))
+            ' Every byte is compared, so the time taken tells nothing of where they differ.
+            Dim diff As Integer = hash.Length Xor want.Length
+            For i As Integer = 0 To Math.Min(hash.Length, want.Length) - 1
+                diff = diff Or (hash(i) Xor want(i))
+            Next
+            Return diff = 0
+        End Using
     End Function
 #End Region
 End Module

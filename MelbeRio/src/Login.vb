@@ -39,16 +39,23 @@ Public Class Login
             Else
                 tmp = "ALL"
                 VarValue.Add("USER_ID", User.Text)
-                VarValue.Add("PW", Password1.Text)
+                VarValue.Add("PW", CommonTool.HashPassword(Password1.Text))
                 VarValue.Add("Priv_Value", tmp)
                 If RemoteDB.IsConnOK = False Then RemoteDB.Data_Connect()
                 RemoteDB.Data("Add", "PRIVILEGE", VarValue, Nothing)
                 RemoteDB.Data_Close()
             End If
         Else
-            tmp = "User_id = '" & User.Text.Replace("'", "''") & "' and PW = '" & Password1.Text.Replace("'", "''") & "'"
+            tmp = "User_id = '" & User.Text.Replace("'", "''") & "'"
             If RemoteDB.IsConnOK = False Then RemoteDB.Data_Connect()
+            Dim pw As String = RemoteDB.GetOneDataSet("Privilege", "PW", tmp)
             tmp = RemoteDB.GetOneDataSet("Privilege", "priv_value", tmp)
+            If pw = "0" OrElse CommonTool.VerifyPassword(Password1.Text, pw) = False Then
+                tmp = "0"
+            ElseIf pw = Password1.Text Then
+                ' A password kept in plain text before hashing passes by comparison once; its hash replaces it.
+                RemoteDB.Decide_Data("Update Privilege set PW = ? where User_id = ?", CommonTool.HashPassword(Password1.Text), User.Text)
+            End If
             RemoteDB.Data_Close()
             If tmp = "0" Then
                 User.Text = ""

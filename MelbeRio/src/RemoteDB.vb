@@ -185,9 +185,13 @@ Module RemoteDB
             Return False
         End Try
     End Function
-    Public Function Decide_Data(ByVal str1 As String) As Boolean
+    ' values, when given, fill the statement's ? marks in order.
+    Public Function Decide_Data(ByVal str1 As String, ByVal ParamArray values() As Object) As Boolean
         strSQL = str1
         cmdLiming = New OleDbCommand(strSQL, cn)
+        For Each v As Object In values
+            cmdLiming.Parameters.AddWithValue("?", v)
+        Next
         Try
             retcode = cmdLiming.ExecuteNonQuery()
             Return (retcode > 0)

@@ -58,7 +58,8 @@ Public Class SetPrivilege
             MsgBox(Parameter.ini.Item("PIE") & "!", vbOKOnly + vbExclamation)
             Exit Sub
         End If
-        If Password1.Text.Length < 6 Then
+        ' In an edit, password boxes left empty keep the stored password.
+        If Password1.Text.Length < 6 AndAlso (Parameter.Status = "Add" OrElse Password1.Text <> "") Then
             Password1.Focus()
             MsgBox(Parameter.ini.Item("PIN") & "!", vbOKOnly + vbExclamation)
             Exit Sub
@@ -90,18 +91,18 @@ Public Class SetPrivilege
         Next
         sql = CommonTool.StripStr(sql, "Right", 1)
         P.Add("USER_ID", User.Text)
-        P.Add("PW", Password1.Text)
+        P.Add("PW", If(Parameter.Status <> "Add" AndAlso Password1.Text = "", Parameter.DataS(1), CommonTool.HashPassword(Password1.Text)))
         P.Add("Priv_Value", sql)
         If RemoteDB.IsConnOK() = False Then RemoteDB.Data_Connect()
         If Parameter.Status = "Add" Then
             Success = RemoteDB.Data("Add", "PRIVILEGE", P, Nothing)
         Else
             If Parameter.DataS(2) = "ALL" Then
-                st = "Update Privilege set PW = '" + Replace(Password1.Text, "'", "''") + "' where User_id = '" + Replace(User.Text, "'", "''") + "'"
+                st = "Update Privilege set PW = ? where User_id = '" + Replace(User.Text, "'", "''") + "'"
             Else
-                st = "Update Privilege set PW = '" + Replace(Password1.Text, "'", "''") + "' , Priv_Value = '" + sql + "' where User_id = '" + Replace(User.Text, "'", "''") + "'"
+                st = "Update Privilege set PW = ? , Priv_Value = '" + sql + "' where User_id = '" + Replace(User.Text, "'", "''") + "'"
             End If
-            Success = RemoteDB.Decide_Data(st)
+            Success = RemoteDB.Decide_Data(st, CStr(P("PW")))
         End If
 
         RemoteDB.Data_Close()
@@ -193,8 +194,9 @@ Public Class SetPrivilege
     End Sub
     Private Sub Mod_Pri(ByVal data() As String)
         User.Text = data(0)
-        Password1.Text = data(1)
-        Password2.Text = data(1)
+        ' data(1), the stored password, is a hash: the boxes start empty and, left so, keep it.
+        Password1.Text = ""
+        Password2.Text = ""
         Dim str As String
         Dim Arrstr() As String
         Dim k As Integer

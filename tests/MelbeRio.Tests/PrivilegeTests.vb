@@ -5,6 +5,12 @@ Public Class PrivilegeTests
         UI.Find(Of TextBox)(d, "Password2").Text = pw
     End Sub
 
+    ''' <summary>True when the account's stored PW is not the password itself but a hash that checks it.</summary>
+    Private Shared Function Hashed(ByVal user As String, ByVal pw As String) As Boolean
+        Dim stored As String = CStr(Program.Scalar("SELECT PW FROM Privilege WHERE USER_ID = '" & user & "'"))
+        Return stored <> pw AndAlso MelbeRio.CommonTool.VerifyPassword(pw, stored)
+    End Function
+
     <Fact>
     Public Sub AddEditAndDeleteAccountsAndTurnTheLoginOn()
         Program.Restart("INSERT INTO Privilege VALUES ('admin', 'secret1', 'ALL')")
@@ -16,7 +22,8 @@ Public Class PrivilegeTests
                                             tree.Nodes("04").Nodes("01").Checked = True
                                         End Sub, "Button1")
         Screens.Tool(f, 0)
-        Assert.Equal("secret2|0101,0401", Program.Scalar("SELECT PW || '|' || PRIV_VALUE FROM Privilege WHERE USER_ID = 'clerk'"))
+        Assert.Equal("0101,0401", Program.Scalar("SELECT PRIV_VALUE FROM Privilege WHERE USER_ID = 'clerk'"))
+        Assert.True(Hashed("clerk", "secret2"))
         Assert.Contains("clerk", Screens.Column(f, "user_id"))
 
         ' Edit shows the account's rights ticked and keeps them with the new password.
@@ -29,7 +36,20 @@ Public Class PrivilegeTests
                                         End Sub, "Button1")
         Screens.Tool(f, 2)
         Assert.True(ticked)
-        Assert.Equal("secret3|0101,0401", Program.Scalar("SELECT PW || '|' || PRIV_VALUE FROM Privilege WHERE USER_ID = 'clerk'"))
+        Assert.Equal("0101,0401", Program.Scalar("SELECT PRIV_VALUE FROM Privilege WHERE USER_ID = 'clerk'"))
+        Assert.True(Hashed("clerk", "secret3"))
+
+        ' An edit of the rights alone shows empty password boxes and keeps the stored hash.
+        Dim stored As String = CStr(Program.Scalar("SELECT PW FROM Privilege WHERE USER_ID = 'clerk'"))
+        Dim boxes As String = Nothing
+        Screens.Pick(f, "user_id", "clerk")
+        Screens.Dialog("Set_Privilege", Sub(d)
+                                            boxes = UI.Find(Of TextBox)(d, "Password1").Text & UI.Find(Of TextBox)(d, "Password2").Text
+                                            UI.Find(Of TreeView)(d, "TreeView1").Nodes("04").Nodes("02").Checked = True
+                                        End Sub, "Button1")
+        Screens.Tool(f, 2)
+        Assert.Equal("", boxes)
+        Assert.Equal(stored & "|0101,0401,0402", Program.Scalar("SELECT PW || '|' || PRIV_VALUE FROM Privilege WHERE USER_ID = 'clerk'"))
 
         ' Both ticked: the ALL account stays.
         Screens.Pick(f, "user_id", "clerk", True)
@@ -48,7 +68,7 @@ Public Class PrivilegeTests
                    UI.Click(f, "Button1")
                End Sub)
         Assert.Equal("0", Program.Scalar("SELECT parameter_1 FROM SYSTEM_P WHERE sp_name = 'Login_Switch'"))
-        Assert.Equal({MelbeRio.Parameter.ini("ADIS") & "!", MelbeRio.Parameter.ini("MDIS") & "!", MelbeRio.Parameter.ini("AYSTDD"), MelbeRio.Parameter.ini("LogDeleted") & "!",
+        Assert.Equal({MelbeRio.Parameter.ini("ADIS") & "!", MelbeRio.Parameter.ini("MDIS") & "!", MelbeRio.Parameter.ini("MDIS") & "!", MelbeRio.Parameter.ini("AYSTDD"), MelbeRio.Parameter.ini("LogDeleted") & "!",
                       MelbeRio.Parameter.ini("SIS") & "!", MelbeRio.Parameter.ini("SIS") & "!"}, UI.Messages)
     End Sub
 
@@ -74,6 +94,24 @@ Public Class PrivilegeTests
         ' and Other Tools without Privilege and Door Set.
         Assert.Equal("+ - - + + - - - - - - -", seen)
         Assert.Equal("clerk", MelbeRio.Parameter.RegUser)
+        ' The login hashes a password kept in plain text before.
+        Assert.True(Hashed("clerk", "secret2"))
+    End Sub
+
+    <Fact>
+    Public Sub TheLoginChecksTheStoredHashRefusingAWrongPasswordAndTakingTheRightOne()
+        Screens.Settle()
+        UI.OnForm("Login", Sub(d) Screens.Later(d, Sub()
+                                                       For Each pw As String In {"secret9", "secret2"}
+                                                           UI.Find(Of TextBox)(d, "User").Text = "guard"
+                                                           UI.Find(Of TextBox)(d, "Password1").Text = pw
+                                                           UI.Click(d, "Button1")
+                                                       Next
+                                                   End Sub))
+        Program.Restart("UPDATE SYSTEM_P SET parameter_1 = '3' WHERE sp_name = 'Login_Switch'",
+                        "INSERT INTO Privilege VALUES ('guard', '" & MelbeRio.CommonTool.HashPassword("secret2") & "', '0101')")
+        Assert.Equal({MelbeRio.Parameter.ini("IAPIE") & "!"}, UI.Messages)
+        Assert.Equal("guard", MelbeRio.Parameter.RegUser)
     End Sub
 
     <Fact>

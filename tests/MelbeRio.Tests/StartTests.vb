@@ -34,7 +34,8 @@ Public Class StartTests
         LogIn("admin", {"abc", "abc"}, {"abcdef", "abcdeg"}, {"abcdef", "abcdef"})
         Program.Restart("UPDATE SYSTEM_P SET parameter_1 = '3' WHERE sp_name = 'Login_Switch'")
         Assert.Equal({Parameter.ini("PIN") & "!", Parameter.ini("TPID") & "!"}, UI.Messages)
-        Assert.Equal("ALL", Program.Scalar("SELECT PRIV_VALUE FROM Privilege WHERE USER_ID = 'admin' AND PW = 'abcdef'"))
+        Dim pw As String = CStr(Program.Scalar("SELECT PW FROM Privilege WHERE USER_ID = 'admin' AND PRIV_VALUE = 'ALL'"))
+        Assert.True(pw <> "abcdef" AndAlso CommonTool.VerifyPassword("abcdef", pw))
         Assert.True(UI.Get(Function() Main.Visible))
     End Sub
 
