@@ -11,6 +11,16 @@ Public Class PrivilegeTests
         Return stored <> pw AndAlso MelbeRio.CommonTool.VerifyPassword(pw, stored)
     End Function
 
+    ''' <summary>Answers the login that the next start shows with this account.</summary>
+    Private Shared Sub LogInAtStart(ByVal user As String, ByVal pw As String)
+        Screens.Settle()
+        UI.OnForm("Login", Sub(d) Screens.Later(d, Sub()
+                                                       UI.Find(Of TextBox)(d, "User").Text = user
+                                                       UI.Find(Of TextBox)(d, "Password1").Text = pw
+                                                       UI.Click(d, "Button1")
+                                                   End Sub))
+    End Sub
+
     <Fact>
     Public Sub AddEditAndDeleteAccountsAndTurnTheLoginOn()
         Program.Restart("INSERT INTO Privilege VALUES ('admin', 'secret1', 'ALL')")
@@ -74,12 +84,7 @@ Public Class PrivilegeTests
 
     <Fact>
     Public Sub AUserWithLimitedRightsSeesOnlyTheirMenusAndButtons()
-        Screens.Settle()
-        UI.OnForm("Login", Sub(d) Screens.Later(d, Sub()
-                                                       UI.Find(Of TextBox)(d, "User").Text = "clerk"
-                                                       UI.Find(Of TextBox)(d, "Password1").Text = "secret2"
-                                                       UI.Click(d, "Button1")
-                                                   End Sub))
+        LogInAtStart("clerk", "secret2")
         Program.Restart("UPDATE SYSTEM_P SET parameter_1 = '3' WHERE sp_name = 'Login_Switch'",
                         "INSERT INTO Privilege VALUES ('admin', 'secret1', 'ALL')",
                         "INSERT INTO Privilege VALUES ('clerk', 'secret2', '0101,0401')")
@@ -116,12 +121,7 @@ Public Class PrivilegeTests
 
     <Fact>
     Public Sub RightsOnlyToTimeZonesAndToTheUserDataLeadInKeepTheirMenus()
-        Screens.Settle()
-        UI.OnForm("Login", Sub(d) Screens.Later(d, Sub()
-                                                       UI.Find(Of TextBox)(d, "User").Text = "keeper"
-                                                       UI.Find(Of TextBox)(d, "Password1").Text = "secret4"
-                                                       UI.Click(d, "Button1")
-                                                   End Sub))
+        LogInAtStart("keeper", "secret4")
         Program.Restart("UPDATE SYSTEM_P SET parameter_1 = '3' WHERE sp_name = 'Login_Switch'",
                         "INSERT INTO Privilege VALUES ('keeper', 'secret4', '040601,010801')")
         Dim seen As String = UI.Get(Function()
