@@ -51,6 +51,8 @@ Public Class SetPrivilege
         Dim sql As String = ""
         Dim st As String
         Dim P As New Collections.Hashtable
+        ' In an edit, password boxes left empty keep the stored password.
+        Dim keepStoredPw As Boolean = Parameter.Status <> "Add" AndAlso Password1.Text = ""
         Success = False
         st = ""
         If Password1.Text <> Password2.Text Then
@@ -58,8 +60,7 @@ Public Class SetPrivilege
             MsgBox(Parameter.ini.Item("PIE") & "!", vbOKOnly + vbExclamation)
             Exit Sub
         End If
-        ' In an edit, password boxes left empty keep the stored password.
-        If Password1.Text.Length < 6 AndAlso (Parameter.Status = "Add" OrElse Password1.Text <> "") Then
+        If Password1.Text.Length < 6 AndAlso Not keepStoredPw Then
             Password1.Focus()
             MsgBox(Parameter.ini.Item("PIN") & "!", vbOKOnly + vbExclamation)
             Exit Sub
@@ -91,7 +92,7 @@ Public Class SetPrivilege
         Next
         sql = CommonTool.StripStr(sql, "Right", 1)
         P.Add("USER_ID", User.Text)
-        P.Add("PW", If(Parameter.Status <> "Add" AndAlso Password1.Text = "", Parameter.DataS(1), CommonTool.HashPassword(Password1.Text)))
+        P.Add("PW", If(keepStoredPw, Parameter.DataS(1), CommonTool.HashPassword(Password1.Text)))
         P.Add("Priv_Value", sql)
         If RemoteDB.IsConnOK() = False Then RemoteDB.Data_Connect()
         If Parameter.Status = "Add" Then
