@@ -625,7 +625,7 @@ Public Class SetUSerData
                     TabControl.SelectedTab = TabPage1
                     Password1.Focus()
                     Return -1
-                ElseIf Password1.Text.Length < 6 Then
+                ElseIf Password1.Text <> "" And Password1.Text.Length < 6 Then
                     MsgBox(ini.Item("PIN") & "!", MsgBoxStyle.Exclamation) '"Password is no enough!"
                     TabControl.SelectedTab = TabPage1
                     Password1.Focus()

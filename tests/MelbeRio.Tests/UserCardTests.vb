@@ -155,10 +155,16 @@ Public Class UserCardTests
         Dialog(0, Sub(f)
                       Pick(f, "Work_Mode", "Only Password")
                       UI.Click(f, "Set_UserData")
+                      ' With a finger enrolled, Finger or Password needs no password and goes on to the id.
+                      Tab(f, 1)
+                      UI.Click(f, "Finger1")
+                      Tab(f, 0)
+                      Pick(f, "Work_Mode", "Finger or Password")
+                      UI.Click(f, "Set_UserData")
                       Pick(f, "Work_Mode", "Card")
                       UI.Click(f, "Set_UserData")
                   End Sub)
-        Assert.Equal({MelbeRio.Parameter.ini("PIN") & "!", MelbeRio.Parameter.ini("CE") & "!"}, UI.Messages.ToArray())
+        Assert.Equal({MelbeRio.Parameter.ini("PIN") & "!", MelbeRio.Parameter.ini("CE") & "!", MelbeRio.Parameter.ini("CE") & "!"}, UI.Messages.ToArray())
         Assert.Equal(1L, Program.Scalar("SELECT COUNT(*) FROM UserData"))
         Assert.Equal("Ann", Program.Scalar("SELECT FIRSTNAME FROM UserData"))
     End Sub
