@@ -737,11 +737,10 @@ Public Class MainForm
             Loop
         Finally
             drr.Dispose()
+            ' Also after an exception inside the loop, the form and this timer are turned on again.
+            Me.Enabled = 1
+            Auto_Timer.Enabled = True
         End Try
-        ' Reached only when the rule loop finishes. An exception inside the loop leaves the form
-        ' disabled and this timer off, because the Finally block only disposes the reader.
-        Me.Enabled = 1
-        Auto_Timer.Enabled = True
     End Sub
 
     Private Sub Main_IPSeacher_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Main_IPSeacher.Click

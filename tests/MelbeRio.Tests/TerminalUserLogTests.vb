@@ -204,6 +204,31 @@ Public Class TerminalUserLogTests
     End Sub
 
     <Fact>
+    Public Sub ScheduledDownloadWhoseExportFailsTurnsTheFormAndTimerOnAgain()
+        Dim format As String = IO.Path.Combine(Program.Folder, "GetFormat.ini")
+        Using t As New TerminalStandIn(1)
+            If Date.Now.Second > 45 OrElse Date.Now.Minute = 0 Then Threading.Thread.Sleep((61 - Date.Now.Second) * 1000)
+            t.Swipe(11)
+            Program.Restart(t.Row(), User(11, 1))
+            ' Mono runs a timer's tick outside the message loop's error handling, so an exception
+            ' there ends the process: the tick's handler runs here instead, on a rule due now.
+            Dim main As MelbeRio.MainForm = MelbeRio.My.MyProject.Forms.MainForm
+            UI.Run(Sub() main.Auto_Timer.Enabled = False)
+            GetType(MelbeRio.MainForm).GetField("Timer", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(main, -1)
+            Program.Execute("INSERT INTO AutoBakRule (TERMINAL_GROUP, EVERY_MODE, BAK_DAY, BAK_HOUR, BAK_MIN, AUTO_CONF, AUTO_DEL) VALUES ('1', 'DAY', 0, " & Date.Now.Hour & ", " & Date.Now.Minute & ", 1, 0)")
+            ' The export folder can't be made: a file stands in its path.
+            IO.File.WriteAllText(format, "TYPE=Txt" & vbCrLf & "ROAD=BF.mdb/Export/" & vbCrLf & "FIELNAME=Log,4," & vbCrLf & "1=USER_ID,10,|," & vbCrLf)
+            Try
+                Dim failure As Exception = Assert.Throws(Of Exception)(Sub() UI.Run(Sub() GetType(MelbeRio.MainForm).GetMethod("Auto_Timer_Tick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(main, {Nothing, EventArgs.Empty})))
+                Assert.Contains("IOException", failure.Message)
+                Assert.True(UI.Get(Function() main.Enabled AndAlso main.Auto_Timer.Enabled))
+            Finally
+                IO.File.Delete(format)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub EditingABuiltInDoorKeepsItsRelayTrigger()
         Using t As New TerminalStandIn(1)
             Program.Restart(t.Row(), "INSERT INTO Door (UID, TID, DOOR_ID, DOOR_NAME, LOCK_TIME, OPEN_TIME, CARD_PW, NOLOCK, OPEN_BUTTON, FP_PW, ANTI_PASS_IN, ANTI_PASS_OUT, RELAY_TRIGGER, DOOR_TYPE, IN_READER_TYPE, OUT_READER_TYPE, DOUBLE_BADGE, DOUBLE_APPLIED, ACCESS_LOG) " &
