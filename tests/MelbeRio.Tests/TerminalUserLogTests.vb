@@ -207,7 +207,8 @@ Public Class TerminalUserLogTests
     Public Sub ScheduledDownloadWhoseExportFailsTurnsTheFormAndTimerOnAgain()
         Dim format As String = IO.Path.Combine(Program.Folder, "GetFormat.ini")
         Using t As New TerminalStandIn(1)
-            If Date.Now.Second > 45 OrElse Date.Now.Minute = 0 Then Threading.Thread.Sleep((61 - Date.Now.Second) * 1000)
+            ' The rule is due in the current minute; leave room for the run inside it.
+            If Date.Now.Second > 45 Then Threading.Thread.Sleep((61 - Date.Now.Second) * 1000)
             t.Swipe(11)
             Program.Restart(t.Row(), User(11, 1))
             ' Mono runs a timer's tick outside the message loop's error handling, so an exception
